@@ -839,9 +839,9 @@ L1:
 11670:
             ' Crystal's "in Date(...) to Date(...)" includes both ends. Year, Month and Day parse
             ' the masked-box text as dates.
-            sTxtFrm = sTxtFrm & " AND {BNF_HIST_INDIV.bhiDataOcorrencia} in Date(" & Year(sDtIni) & "," & Month(sDtIni) & "," & Day(sDtIni) & ") "
+            sTxtFrm = sTxtFrm & " AND {BNF_HIST_INDIV.bhiDataOcorrencia} in Date(" & Year(sDtIni) & "," & Month(sDtIni) & "," & DateAndTime.Day(sDtIni) & ") "
 11675:
-            sTxtFrm = sTxtFrm & " to  Date(" & Year(sComp) & "," & Month(sComp) & "," & Day(sComp) & ")"
+            sTxtFrm = sTxtFrm & " to  Date(" & Year(sComp) & "," & Month(sComp) & "," & DateAndTime.Day(sComp) & ")"
 11680:
             If Me.opEmissao(1).Value Then
 11685:

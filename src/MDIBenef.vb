@@ -16,7 +16,7 @@ Partial Friend Class MDIBenef
         Me.ObjectIsInitializing = True
         InitializeComponent()
         mnuArqOpc = New VB6ControlArray(Of VB6Menu)(New VB6Menu() {mnuArqOpc_000, mnuArqOpc_002, mnuArqOpc_003, mnuArqOpc_004, mnuArqOpc_006})
-        mnuCadOpc = New VB6ControlArray(Of VB6Menu)(New VB6Menu() {mnuCadOpc_000, mnuCadOpc_002})
+        mnuCadOpc = New VB6ControlArray(Of VB6Menu)(New VB6Menu() {mnuCadOpc_000, mnuCadOpc_002, mnuCadOpc_004})
         mnuIndOpc = New VB6ControlArray(Of VB6Menu)(New VB6Menu() {mnuIndOpc_000, mnuIndOpc_002, mnuIndOpc_003})
         mnuRelOpc = New VB6ControlArray(Of VB6Menu)(New VB6Menu() {mnuRelOpc_000, mnuRelOpc_002})
         mnuCustomOpc = New VB6ControlArray(Of VB6Menu)(New VB6Menu() {mnuCustomOpc_000})

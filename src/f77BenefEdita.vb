@@ -64,6 +64,72 @@ Private Sub cmdPlist_Click() Handles cmdPlist.Click
 
 End Sub
 
+Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
+
+    On Error GoTo Trata_Erro
+
+    Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+    Select Case button.Key
+        Case "SAI"
+            VB6Methods.Unload6(Me)
+            Exit Sub
+        Case "SALVA"
+            If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, IIf(P_ModoOperacao = 1, CRSegMgr80.crEnumPrivilegios.crArquivosIncluir, CRSegMgr80.crEnumPrivilegios.prvAlter), 0) Then GoTo Sai
+            If Trim(txCodBenef.Text) = "" Then
+                oErr.CR_Msg(475, 16, "Crítica")
+                txCodBenef.SetFocus()
+                GoTo Sai
+            End If
+            If Trim(txDenom.Text) = "" Then
+                oErr.CR_Msg(14, 16, "Crítica")
+                txDenom.SetFocus()
+                GoTo Sai
+            End If
+            If Trim(txCodPrest.Text) = "" Then
+                VB6Methods.MsgBox6("Fornecedor não informado!", MsgBoxStyle.Critical, "Crítica")
+                cmdPlist.SetFocus()
+                GoTo Sai
+            End If
+            If Trim(txNroPontos.Text) = "" Then txNroPontos.Text = 0
+            If Not VB6Methods.IsNumeric6(txNroPontos.Text) Then
+                oErr.CR_Msg(670, 16, "Crítica")
+                txNroPontos.SetFocus()
+                GoTo Sai
+            End If
+            With oBenef
+                .CodEmpresa = P_EmpBenef
+                .CodBeneficio = Trim(txCodBenef.Text)
+                .Denominacao = txDenom.Text
+                .CodPrestador = txCodPrest.Text
+                .Reserva = txCodTabela.Text
+                .NroPontos = CShort(txNroPontos.Text)
+                ' OptPontos(.PontosPorFaixa) is checked on load, so 0 is points per value band.
+                .PontosPorFaixa = IIf(OptPontos(0).Value, 0, 1)
+                .Habilitado = chkDesabilitado.Value
+                .AssistMedica = chkAssistMedica.Value
+                .Salva(P_ModoOperacao)
+                If .Retorno = 15 Or .Retorno = 45 Then oErr.CR_Msg(.Retorno, 16, "Crítica")
+                If .Retorno <> 0 Then GoTo Sai
+            End With
+            oAudit.CR_Registra("Benefícios/" & IIf(P_ModoOperacao = 1, "Inclui/", "Edita/") & "Cód.:" & Trim(txCodBenef.Text))
+            P_CodRetorno = True
+            ' Back to the load state, so closing does not ask to save again.
+            CRTBAR1.CR_SetBarra("0002")
+            VB6Methods.Unload6(Me)
+            Exit Sub
+        Case "CANCELA"
+            CRTBAR1.CR_SetBarra("0002")
+    End Select
+
+Sai:
+    Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+    Exit Sub
+
+Trata_Erro:
+    oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+    Resume Sai
+End Sub
+
 Private Sub Form_Load() Handles MyBase.Load
 
     setaHelpContextID(Me)

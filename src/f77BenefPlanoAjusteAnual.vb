@@ -26,7 +26,7 @@ Friend Class f77BenefPlanoAjusteAnual
             .CodEmpresa = CR77Lib.P_EmpBenef
             .CodBeneficio = B_BEN.P_besCodigo
             .CodPlano = B_BEN.P_plnCodigo
-            .MontaSet()
+            .MontaSet(0)
             If .Retorno <> 0 Then
                 MsgBox6("Não há reajuste calculado para ser efetivado!")
                 Exit Sub
@@ -46,7 +46,7 @@ Friend Class f77BenefPlanoAjusteAnual
             .CodEmpresa = CR77Lib.P_EmpBenef
             .CodBeneficio = B_BEN.P_besCodigo
             .CodPlano = B_BEN.P_plnCodigo
-            .MontaSet()
+            .MontaSet(0)
 
             ' A Retorno of 0 means a row was read. The loop ends at the first nonzero value.
             Do While .Retorno = 0
@@ -62,7 +62,7 @@ Friend Class f77BenefPlanoAjusteAnual
                     .IdadeLimite = oPlnValorTemp.IdadeLimite
                     .PercEmpresa = oPlnValorTemp.PercEmpresa
                     .NroPontos = oPlnValorTemp.NroPontos
-                    .Salva()
+                    .Salva(0)
                 End With
 
                 .LeProximo()
@@ -128,7 +128,7 @@ Same_Err:
             .CodEmpresa = CR77Lib.P_EmpBenef
             .CodBeneficio = B_BEN.P_besCodigo
             .CodPlano = B_BEN.P_plnCodigo
-            .MontaSet()
+            .MontaSet(0)
             If .Retorno = 0 Then
                 If MsgBox6("Já existe um reajuste para este plano, deseja substituir o reajuste atual?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Continuar") <> MsgBoxResult.Yes Then
                     Exit Sub
@@ -145,7 +145,7 @@ Same_Err:
             .CodEmpresa = CR77Lib.P_EmpBenef
             .CodBeneficio = B_BEN.P_besCodigo
             .CodPlano = B_BEN.P_plnCodigo
-            .MontaSet()
+            .MontaSet(0)
 
             Do While .Retorno = 0
                 With oPlnValorTemp

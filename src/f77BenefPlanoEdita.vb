@@ -58,6 +58,64 @@ Friend Class f77BenefPlanoEdita
     End Sub
 
     '-----------------------------------------------------------------
+    Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
+
+        On Error GoTo Trata_Erro
+
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        Select Case button.Key
+            Case "SAI"
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "SALVA"
+                If Trim(txCodPlano.Text) = "" Then
+                    oErr.CR_Msg(476, vbInformation, "Crítica")
+                    txCodPlano.SetFocus()
+                    GoTo Sai
+                End If
+                If Trim(txDenom.Text) = "" Then
+                    oErr.CR_Msg(14, vbInformation, "Crítica")
+                    txDenom.SetFocus()
+                    GoTo Sai
+                End If
+                If Trim(txUnidade.Text) = "" Then
+                    oErr.CR_Msg(24, vbInformation, "Crítica")
+                    cmdPlst.SetFocus()
+                    GoTo Sai
+                End If
+                With oPlano
+                    .CodEmpresa = P_EmpBenef
+                    .CodBeneficio = P_besCodigo
+                    .CodPlano = Trim(txCodPlano.Text)
+                    .Denominacao = txDenom.Text
+                    .Unidade = txUnidade.Text
+                    .UsaValorAdicional = chkValorAdicional.Value
+                    ' Form_Load checks opAdmLim(.AnoMes), so 0 is the first option.
+                    .AnoMes = IIf(opAdmLim(0).Value = True, 0, 1)
+                    .Salva(lfModoEdicao)
+                    If .Retorno = 15 Or .Retorno = 45 Then oErr.CR_Msg(.Retorno, 16, "Crítica")
+                    If .Retorno <> 0 Then GoTo Sai
+                End With
+                oAudit.CR_Registra("Planos de Benefício/" & IIf(lfModoEdicao = 1, "Inclui/", "Edita/") & "Cód.:" & P_besCodigo & "/Plano:" & Trim(txCodPlano.Text))
+                P_CodRetorno = True
+                ' Back to the load state, so closing does not ask to save again.
+                CRTBAR1.CR_SetBarra("00022")
+                VB6Methods.Unload6(Me)
+                Exit Sub
+            Case "CANCELA"
+                CRTBAR1.CR_SetBarra("00022")
+        End Select
+
+Sai:
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+Trata_Erro:
+        oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Operação", 0)
+        Resume Sai
+    End Sub
+
+    '-----------------------------------------------------------------
     Private Sub Form_Load() Handles MyBase.Load
         setaHelpContextID(Me)
         Me.Icon = FMDI.Icon

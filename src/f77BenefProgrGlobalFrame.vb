@@ -542,6 +542,191 @@ SaiProcedimento:
         I_ProcGeracaoAtivo = I_ProcGeracaoAtivo - 1
     End Sub
 
+    ''' <summary>
+    ''' Lists in List1, all marked, the company's active collaborators that pass the filters of
+    ''' the selection tabs (person type, GPS, contract type, branch, admission date, lotações,
+    ''' cargos, sindicatos), in the order of opOrdem. The text and ItemData of each item are those
+    ''' of CRMATR1_Resposta, which cmdPrograma_Click reads.
+    ''' </summary>
+    Private Sub cmdExecSelec_Click() Handles cmdExecSelec.Click
+        Dim sSql As String, sData As String
+        Dim vValores As New List(Of Object)
+        Dim rs As ADODB.Recordset
+
+        On Error GoTo TrataErro
+
+        sSql = "SELECT mteCodPessoa, mteNroMatrExterno, mteNomeExtenso, mteUltSituacao FROM MATRICULA_EXTERNA"
+        sSql = sSql & " LEFT JOIN PESSOA_FUNC ON pfuCodPessoa = mteCodPessoa LEFT JOIN PESSOA_FIS_FUNC ON pffCodPessoa = mteCodPessoa"
+        sSql = sSql & " WHERE mteCodEmpresa = ? AND mteUltSituacao <> '3' AND (mteCandidato = 0 OR mteCandidato IS NULL)"
+        vValores.Add(HSIS.CodEmpresa)
+
+        ' The person type and branch globals are also set by CRMATR1, so they are read again from
+        ' their combos.
+        If cbTpPes.ListIndex >= 0 Then
+            Call cbTpPes_Click()
+            If chkTpPessoa.Value = VBRUN.CheckBoxConstants.vbChecked Then
+                sSql = sSql & " AND mteTipoPessoa = ?"
+                vValores.Add(B_bglTipoPessoa)
+            Else
+                sSql = sSql & " AND mteTipoPessoa IN (SELECT tpeCodTipo FROM TIPO_PESSOA WHERE tpeCodAgrupMatr = ?)"
+                vValores.Add(B_bglCodAgrupMatr)
+            End If
+        End If
+        If Trim(txCodGPS.Text) <> "" Then
+            sSql = sSql & " AND pfuCodGPS = ?"
+            vValores.Add(Trim(txCodGPS.Text))
+        End If
+        If Trim(txTpContr.Text) <> "" Then
+            sSql = sSql & " AND pfuTipoContrato = ?"
+            vValores.Add(Trim(txTpContr.Text))
+        End If
+        If cbFilial.ListIndex >= 0 Then
+            Call cbFilial_Click()
+            sSql = sSql & " AND mteNroFilial = ?"
+            vValores.Add(B_bglNroFilial)
+        End If
+        If Trim(CRLib80.CRBiblioteca.GetTextBoxValue(txeDataAdmissao)) <> "" Then
+            sData = txeDataAdmissao.FormattedText
+            If Not VB6Methods.IsDate6(sData) Then
+                Call oErr.CR_Msg(22, 16, "Crítica")
+                SSTab2.Tab = 0
+                txeDataAdmissao.SetFocus()
+                Exit Sub
+            End If
+            sSql = sSql & " AND pfuDtInicioContrato " & Choose(iCondicao + 1, "=", ">", "<", ">=", "<=", "<>") & " ?"
+            vValores.Add(Mid(sData, 7, 4) & "-" & Mid(sData, 4, 2) & "-" & VB.Left(sData, 2))
+        End If
+
+        Call fSelLotacao()
+        Call fSelCargo()
+        Call fSelSind()
+        sSql = sSql & fFiltroLista("pfuCodLotacao", vLotacao, vValores)
+        sSql = sSql & fFiltroLista("pffCodCargo", vCargo, vValores)
+        sSql = sSql & fFiltroLista("pfuCodSindicato", vSind, vValores)
+
+        If opOrdem(0).Value Then
+            sSql = sSql & " ORDER BY mteNomeExtenso, mteNroMatrExterno"
+        Else
+            sSql = sSql & " ORDER BY mteNroMatrExterno"
+        End If
+
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        List1.Clear()
+        rs = B_fConsulta(HSIS.BDConexao, sSql, vValores.ToArray())
+        Do While Not rs.EOF
+            List1.AddItem(CStr(rs.Fields("mteNroMatrExterno").Value) & " - " & Trim(rs.Fields("mteNomeExtenso").Value & "") & "  -  " & fSituacao(Trim(rs.Fields("mteUltSituacao").Value & "")))
+            List1.ItemData(List1.NewIndex) = rs.Fields("mteCodPessoa").Value
+            List1.Selected(List1.NewIndex) = True
+            rs.MoveNext()
+        Loop
+        rs.Close()
+
+        iTipoProgBeneficio = 1
+        lblTipoTransferencia.Caption = "Programação Coletiva"
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        If List1.ListCount = 0 Then
+            Call oErr.CR_Msg(289, 16, "Crítica")
+        End If
+        Exit Sub
+
+TrataErro:
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        oErr.CR_TrataErros(Err.Number, ErrorToString(), 16, "Seleção de Colaboradores")
+    End Sub
+
+    ''' <summary>
+    ''' " AND pCampo IN (?, ...)" for the codes of pCodigos (from index 1, as fSelLotacao fills
+    ''' them), adding them to pValores; "" when no code is checked.
+    ''' </summary>
+    Private Function fFiltroLista(ByVal pCampo As String, ByVal pCodigos() As String, ByVal pValores As List(Of Object)) As String
+        Dim i As Short
+        fFiltroLista = ""
+        For i = 1 To UBound(pCodigos)
+            fFiltroLista = fFiltroLista & IIf(i = 1, " AND " & pCampo & " IN (?", ", ?")
+            pValores.Add(Trim(pCodigos(i)))
+        Next
+        If fFiltroLista <> "" Then fFiltroLista = fFiltroLista & ")"
+    End Function
+
+    ''' <summary>The situation shown after the name, as in CRMATR1_Resposta.</summary>
+    Private Function fSituacao(ByVal pSituacao As String) As String
+        Select Case pSituacao
+            Case "4" : fSituacao = "(Serv.Militar)"
+            Case "5" : fSituacao = "(Aux.Doença)"
+            Case "6" : fSituacao = "(Acid.Trabalho)"
+            Case "7" : fSituacao = "(Aux.Maternidade)"
+            Case "8" : fSituacao = "(Lic.s/Remun.)"
+            Case "9" : fSituacao = "(Lic.c/Remun.)"
+            Case "10" : fSituacao = "(Atest.Médico Doença)"
+            Case "11" : fSituacao = "(Atest.Méd. Ac.Trab.)"
+            Case Else : fSituacao = "(Ativo)"
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Clears every selection filter and the list of collaborators, back to a collective
+    ''' programming. Setting the combos to no item may raise their Click handlers on an empty
+    ''' text, hence Resume Next.
+    ''' </summary>
+    Private Sub cmdInicialFiltros_Click() Handles cmdInicialFiltros.Click
+        On Error Resume Next
+        cbTpPes.ListIndex = -1
+        chkTpPessoa.Value = VBRUN.CheckBoxConstants.vbUnchecked
+        B_bglTipoPessoa = ""
+        B_bglCodAgrupMatr = ""
+        txCodGPS.Text = ""
+        lblGPS.Caption = ""
+        txTpContr.Text = ""
+        cbFilial.ListIndex = -1
+        B_bglNroFilial = 0
+        txeDataAdmissao.Text = ""
+        cbCond.ListIndex = 0
+        Call cmdDesmLotacTodos_Click()
+        Call cmdDesmCrgTodos_Click()
+        Call cmdDesmSindTodos_Click()
+        List1.Clear()
+        iTipoProgBeneficio = 1
+        lblTipoTransferencia.Caption = "Programação Coletiva"
+    End Sub
+
+    ''' <summary>
+    ''' The four pick-list buttons; PL1_Change fills the field of Indice: 0 contract type (the
+    ''' characteristic named in txTpContr.Tag), 1 benefit, 2 plan of the chosen benefit, 3 GPS code.
+    ''' </summary>
+    Private Sub cmdPList_Click(ByRef Index As Short)
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        PL1.DBClasse = HSIS.BDClasse
+        PL1.DBConexao = HSIS.BDConexao
+        PL1.Indice = Index
+        Select Case Index
+            Case 0
+                PL1.Tipo = CRPLst80.crEnumTipoPickList.eTpPL_PickList
+                PL1.Titulo = "Tipos de Contrato"
+                PL1.Sql = txTpContr.Tag
+            Case 1
+                PL1.Tipo = CRPLst80.crEnumTipoPickList.TABELA
+                PL1.Titulo = "Benefícios"
+                PL1.Campo1 = "bnfCodBeneficio"
+                PL1.Campo2 = "bnfDenominacao"
+                PL1.Sql = "BENEFICIO WHERE bnfCodEmpresa='" & Replace(P_EmpBenef, "'", "''") & "' AND (bnfHabilitado = 0 OR bnfHabilitado Is Null)"
+                PL1.SqlOrdCod = "ORDER BY bnfCodBeneficio ASC"
+                PL1.SqlOrdAlfa = "ORDER BY bnfDenominacao ASC"
+            Case 2
+                PL1.Tipo = CRPLst80.crEnumTipoPickList.TABELA
+                PL1.Titulo = "Planos de Benefícios"
+                PL1.Campo1 = "bnpCodPlano"
+                PL1.Campo2 = "bnpDenominacao"
+                PL1.Sql = "BNF_BENEFICIO_PLANO WHERE bnpCodEmpresa='" & Replace(P_EmpBenef, "'", "''") & "' AND bnpCodBeneficio='" & Replace(txCodBenef.Text, "'", "''") & "'"
+                PL1.SqlOrdCod = "ORDER BY bnpCodPlano ASC"
+                PL1.SqlOrdAlfa = "ORDER BY bnpDenominacao ASC"
+            Case 3
+                PL1.Tipo = CRPLst80.crEnumTipoPickList.eTpPL_PickList
+                PL1.Titulo = "Códigos de GPS"
+                PL1.Sql = "CODGPS"
+        End Select
+        PL1.Ativa()
+    End Sub
+
     Private Sub opOrdem_Click(ByRef Index As Short)
         Call cmdExecSelec_Click()
     End Sub

@@ -1359,7 +1359,7 @@ TrataErro:
 
         ' When this check on the detail table fails, the summary/detail choice is hidden and
         ' opSnAn(0) is cleared.
-        If Not CR77Lib.oModObj.CR_f77ExisteColunaTabela("BNF_BENEFICIO_RESUM_DETALHE", "*") Then
+        If Not CR77Lib.oModObj.CR_f77ExisteColunaTabela("BNF_BENEFICIO_RESUMO_DETALHE", "*") Then
             opSnAn(0).Value = False
             frSnAn.Visible = False
         End If

@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports CRPLst80
+Imports CRLib80
 Imports CRLib80.CRBiblioteca
 Imports AdmBen.CR77Lib
 Imports AdmBen.CR77LibView

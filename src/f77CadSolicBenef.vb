@@ -7,7 +7,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class f77CadSolicBenef
     Inherits VBLibrary.VB6Form
 
-    Public of77Benef As New AdmBen.f77BenefOpcaoIndivEdita
+    Public WithEvents of77Benef As New AdmBen.f77BenefOpcaoIndivEdita
     Private oCadSolic As New AdmBen.o77CadSolicBenef
     Private oSolic As New AdmBen.o77SolicBenef
     Dim lsUsrPrivInd As String = ""
@@ -246,7 +246,7 @@ Partial Friend Class f77CadSolicBenef
     ''' Returns the provider code of an enabled benefit, where bnfHabilitado is 0 or Null. It
     ''' returns "" when there is no matching row or when any error occurs.
     ''' </summary>
-    Public Function CR_fGetCodPrestador(ByVal pEmp As String, ByVal pCodBenef) As String
+    Public Function CR_fGetCodPrestador(ByVal pEmp As String, ByVal pCodBenef As Object) As String
         '-- pega cod prestador se o benef tipo ''0'-plano default''
         Dim lsQuery As String = ""
         Dim rsPesq As ADODB.Recordset
@@ -293,7 +293,7 @@ L1:
 
     End Function
 
-    Private Sub f77CadSolicBenef_Selecao(ByVal bEfetiva As Boolean)
+    Private Sub f77CadSolicBenef_Selecao(ByVal bEfetiva As Boolean) Handles of77Benef.Selecao
 
         ' Only a confirmed selection passes the request to oCadSolic.Edita as approved.
         If bEfetiva Then
@@ -425,7 +425,7 @@ TrataErro:
             End If
 
 
-            .Carrega(CR77LibLogin.HSIS.CodEmpresa)
+            .Carrega(CR77LibLogin.HSIS.CodEmpresa, 0)
             ' The For Each reuses the form field oSolic as its loop variable. After the loop,
             ' oSolic holds the last request listed, and the fModoExibe branch below reads that
             ' object.

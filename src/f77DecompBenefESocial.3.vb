@@ -362,7 +362,7 @@ Buscalan:
                                             If HSIS.CustomID = "CST0004" Then
                                                 If (VB6Methods.IsDate6(B_BEN.VtBnfr(x).bopDataInclusaoBenef)) Then
                                                     If Year(B_BEN.VtBnfr(x).bopDataInclusaoBenef) = Year(dsetdet.Fields("finDtInicVigencia").Value) And Month(B_BEN.VtBnfr(x).bopDataInclusaoBenef) = Month(dsetdet.Fields("finDtInicVigencia").Value) Then
-                                                        If Day(B_BEN.VtBnfr(x).bopDataInclusaoBenef) <> 1 Then
+                                                        If DateAndTime.Day(B_BEN.VtBnfr(x).bopDataInclusaoBenef) <> 1 Then
                                                             ' Joining in the month of finDtInicVigencia on a day
                                                             ' other than the 1st prorates on a 30-day base: days
                                                             ' = last day of month - join day + 1. Example:
@@ -370,7 +370,7 @@ Buscalan:
                                                             ' days, so a 300.00 band gives 300 / 30 * 20 =
                                                             ' 200.00.
                                                             vlDiasAfast = oLib.CR_fUltimoDiaMes(Month(B_BEN.VtBnfr(x).bopDataInclusaoBenef), Year(B_BEN.VtBnfr(x).bopDataInclusaoBenef))
-                                                            vlDiasAfast = vlDiasAfast - Day(B_BEN.VtBnfr(x).bopDataInclusaoBenef) + 1
+                                                            vlDiasAfast = vlDiasAfast - DateAndTime.Day(B_BEN.VtBnfr(x).bopDataInclusaoBenef) + 1
                                                             vlSalMin = VB6Methods.Format6(B_BEN.BFX_E(p).VALOR / 30 * vlDiasAfast, "#,##0.00", 0, 0)
                                                         End If
                                                     End If

@@ -90,14 +90,14 @@ Partial Friend Class f77DecompBenefESocial
                         AndAlso (VB6Methods.IsDate6(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) _
                         AndAlso ((Year(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) = Year(CDate(dsetdet.Fields("finDtInicVigencia").Value))) _
                         And (Month(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) = Month(CDate(dsetdet.Fields("finDtInicVigencia").Value)))) _
-                        AndAlso (Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) <> 1) _
+                        AndAlso (DateAndTime.Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) <> 1) _
                     Then
                         'Data Inclusao Benefício <> 01/MM/YYYY e Mesma data da Compet/Vigencia Ficha Financ
                         iDiaProp = CR77Lib.oLib.CR_fUltimoDiaMes(Month(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)), Year(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)))
                         ' The days from the inclusion date to the end of that month are counted
                         ' inclusively, on a 30-day base. Including on the 10th of a 31-day month
                         ' gives 22 days, so a value of 300 becomes 300 / 30 * 22 = 220.00.
-                        iDiaProp = iDiaProp - Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) + 1
+                        iDiaProp = iDiaProp - DateAndTime.Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) + 1
                         ValorBenf = VB6Methods.Format6(((B_BEN.BFX_E(i).VALOR / 30) * iDiaProp), "#,##0.00", 0, 0)
                     End If
 
@@ -166,11 +166,11 @@ Partial Friend Class f77DecompBenefESocial
                         AndAlso (VB6Methods.IsDate6(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) _
                         AndAlso ((Year(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) = Year(CDate(dsetdet.Fields("finDtInicVigencia").Value))) _
                         And (Month(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) = Month(CDate(dsetdet.Fields("finDtInicVigencia").Value)))) _
-                        AndAlso (Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) <> 1) _
+                        AndAlso (DateAndTime.Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) <> 1) _
                     Then
                         'Data Inclusao Benefício <> 01/MM/YYYY e Mesma data da Compet/Vigencia Ficha Financ
                         iDiaProp = CR77Lib.oLib.CR_fUltimoDiaMes(Month(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)), Year(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)))
-                        iDiaProp = iDiaProp - Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) + 1
+                        iDiaProp = iDiaProp - DateAndTime.Day(CDate(B_BEN.VtBnfr(iNrOcr).bopDataInclusaoBenef)) + 1
                         ValorBenf = VB6Methods.Format6(((B_BEN.BFX_E(i).VALOR / 30) * iDiaProp), "#,##0.00", 0, 0)
                     End If
 

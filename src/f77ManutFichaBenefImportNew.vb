@@ -1,6 +1,6 @@
 Partial Class f77ManutFichaBenefImportNew
     Inherits VBLibrary.VB6Form
-    Dim oCmDialog As New VBLibrary.VB6CommonDialog
+    Dim oCmDialog As ClsCommonDialog = CR77LibConfig.oCmdDialog
 
     ''' <summary>
     ''' Kept at form level because sGeraTotEvBenef reads rsPri. Both are closed at the end of

@@ -1,6 +1,6 @@
 Partial Class frmSelDir
     Inherits VBLibrary.VB6Form
-    Private lForm As VBLibrary.VB6Form
+    Private lForm As Object
     Dim sDiretorio As String = ""
     ''' <summary>
     ''' Set only seeds the starting folder and must run before Load. Get returns the current

@@ -185,6 +185,7 @@ Friend Class o77CadBenefFornecedor
 
         With pObjeto
             vSQL = "UPDATE BNF_BENEFICIO_FORNECEDOR SET "
+            vSQL = vSQL & "CodFornecedor =$[" & .CodFornecedor & "]"
             vSQL = vSQL & " WHERE CodEmpresa =$[" & .CodEmpresa & "]"
             vSQL = vSQL & " AND CodBeneficio =$[" & .CodBeneficio & "]"
             vSQL = vSQL & " AND DataCompet = %" & CStr(.DataCompet)

@@ -185,6 +185,7 @@ Friend Class o77CadBenefRubrica
 
         With pObjeto
             vSQL = "UPDATE BNF_BENEFICIO_RUBRICA SET "
+            vSQL = vSQL & "CodigoRubrica = %" & CStr(.CodigoRubrica)
             vSQL = vSQL & " WHERE CodEmpresa =$[" & .CodEmpresa & "]"
             vSQL = vSQL & " AND CodBeneficio =$[" & .CodBeneficio & "]"
             vSQL = vSQL & " AND DataCompet = %" & CStr(.DataCompet)
