@@ -2,7 +2,7 @@
 
 -- Descriptions and defaults of the module options that CROpcMgr80's dialog lists; the values
 -- themselves are in SIS_OPCAO_MODULO (schema-cr77.sql). A value of "0" means off.
-CREATE TABLE SIS_OPCAO_DESCRICAO (
+CREATE OR REPLACE TABLE SIS_OPCAO_DESCRICAO (
   odeNroModulo SMALLINT NOT NULL,
   odeNroOpcao SMALLINT NOT NULL,
   odeDescricao VARCHAR(80) NOT NULL,

@@ -77,9 +77,9 @@ CREATE OR REPLACE TABLE BNF_TABELA_HEADER (
 
 CREATE OR REPLACE TABLE BNF_TABELA_FAIXA (
   btfCodEmpresa VARCHAR(20) NOT NULL, btfCodTabela VARCHAR(20) NOT NULL, btfDtInicVigencia DATE NOT NULL,
-  btfDtFimVigencia DATE, btfNroFaixa SMALLINT NOT NULL, btfValorLimiteSup DECIMAL(15,5),
+  btfDtFimVigencia DATE, btfNroFaixa SMALLINT NOT NULL, btfValorLimiteSup DECIMAL(18,5),
   btfFatorMultiplic DECIMAL(15,5), btfFatorDivisao DECIMAL(15,5), btfValorSoma DECIMAL(15,5),
-  btfValorDeduzir DECIMAL(15,5), btfTeto DECIMAL(15,5), btfReservaDados VARCHAR(100), btfNomeFaixa VARCHAR(100),
+  btfValorDeduzir DECIMAL(15,5), btfTeto DECIMAL(18,5), btfReservaDados VARCHAR(100), btfNomeFaixa VARCHAR(100),
   btfDias INT,
   PRIMARY KEY (btfCodEmpresa, btfCodTabela, btfDtInicVigencia, btfNroFaixa));
 
@@ -106,9 +106,6 @@ CREATE OR REPLACE TABLE BNF_BENEFICIO_RESUMO_DETALHE (
   crrCodEmpresa VARCHAR(20), crrNroFilial SMALLINT, crrCodLotacao VARCHAR(20), crrCodCargo VARCHAR(20),
   crrCodPessoa INT, crrCodLinha SMALLINT, crrDenomGrupamento VARCHAR(100), crrValor1 DOUBLE, crrValor2 DOUBLE,
   crrValor3 DOUBLE, crrValor4 DOUBLE, crrValor5 DOUBLE, crrTaxa DOUBLE);
-
--- f77BenefResumoDetalhe looks for the detail table under this shorter name.
-CREATE OR REPLACE VIEW BNF_BENEFICIO_RESUM_DETALHE AS SELECT * FROM BNF_BENEFICIO_RESUMO_DETALHE;
 
 CREATE OR REPLACE TABLE BENEF_COLAB (
   bncCodEmpresa VARCHAR(20), bncNroFilial SMALLINT, bncCodLotacao VARCHAR(20), bncEmpBenef VARCHAR(20),
@@ -205,7 +202,7 @@ CREATE OR REPLACE TABLE CES_CARGO (
 
 CREATE OR REPLACE TABLE MATRICULA_EXTERNA (
   mteCodPessoa INT NOT NULL, mteCodEmpresa VARCHAR(20), mteNroFilial SMALLINT, mteNroMatrExterno INT,
-  mteNomeExtenso VARCHAR(100), mteUltSituacao VARCHAR(2), mteCandidato SMALLINT,
+  mteNomeExtenso VARCHAR(100), mteUltSituacao VARCHAR(2), mteCandidato SMALLINT, mteTipoPessoa VARCHAR(20),
   PRIMARY KEY (mteCodPessoa));
 
 CREATE OR REPLACE TABLE PESSOA_PESS (
@@ -218,10 +215,11 @@ CREATE OR REPLACE TABLE PESSOA_FISICA (
 
 CREATE OR REPLACE TABLE PESSOA_FUNC (
   pfuCodPessoa INT NOT NULL, pfuCodLotacao VARCHAR(20), pfuTipoContrato VARCHAR(20), pfuDtInicioContrato DATE,
+  pfuCodGPS VARCHAR(4), pfuCodSindicato VARCHAR(20),
   PRIMARY KEY (pfuCodPessoa));
 
 CREATE OR REPLACE TABLE PESSOA_FIS_FUNC (
-  pffCodPessoa INT NOT NULL, pffCodCargo VARCHAR(20), pffTipoBeneficiario VARCHAR(2),
+  pffCodPessoa INT NOT NULL, pffCodCargo VARCHAR(20), pffTipoBeneficiario VARCHAR(2), pffNroPontosBenef SMALLINT,
   PRIMARY KEY (pffCodPessoa));
 
 CREATE OR REPLACE TABLE TIPO_DEPEND (
@@ -284,3 +282,8 @@ CREATE OR REPLACE TABLE GRUPAMENTO (
 CREATE OR REPLACE TABLE GRUPAMENTO_RUBRICA (
   grrCodGrupo SMALLINT NOT NULL, grrCodSubGrupo SMALLINT NOT NULL, grrCodigoRubrica SMALLINT NOT NULL,
   PRIMARY KEY (grrCodGrupo, grrCodSubGrupo, grrCodigoRubrica));
+
+-- Unions, listed by oSindicato in the "Sindicatos" tab of f77BenefProgrGlobal (enabled: 0 or NULL).
+CREATE OR REPLACE TABLE SINDICATO (
+  sinCodSindicato VARCHAR(20) NOT NULL, sinNomeSindicato VARCHAR(100), sinHabilitado SMALLINT,
+  PRIMARY KEY (sinCodSindicato));

@@ -14,8 +14,9 @@ Partial Module CR77Lib
     Private mCustomizacoes As New List(Of Integer)
 
     ''' <summary>
-    ''' Creates the session objects, reads the toolbar-titles choice from the registry manager,
-    ''' reads SIS_MODULO into CR_vModulo and turns the audit trail on as the module's row says.
+    ''' Creates the session objects, sends the report requests to HSIS.DiretorioTemp, reads the
+    ''' toolbar-titles choice from the registry manager, reads SIS_MODULO into CR_vModulo and turns
+    ''' the audit trail on as the module's row says.
     ''' </summary>
     Public Function CR_f77BootUp() As Boolean
         Dim rs As ADODB.Recordset, n As Short
@@ -28,6 +29,7 @@ Partial Module CR77Lib
         oSQL = New CRSql80.CRSql
         oSegMgr = New CRSegMgr80.CRSegMgr
         oCalend = New CRCalUnv80.CRCalendario
+        CRRelMgr80.CRGerenciadorRelatorios.DiretorioSaida = HSIS.DiretorioTemp
         oRegistry = New CRRegMgr80.CRGerenciadorRegistro
         With oRegistry
             .CR_HKEY = CRRegMgr80.crEnumTipoHKEY.CR_HKEY_CURRENT_USER

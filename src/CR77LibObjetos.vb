@@ -14,8 +14,8 @@ Friend Class CR77Erro
     End Function
 
     ''' <summary>
-    ''' With pTipo 0 a number outside the catalogue is a runtime error shown with pDescricao; a
-    ''' catalogue text gets pDescricao on a second line.
+    ''' A catalogue number shows its text, with pDescricao on a second line; any other number is a
+    ''' runtime error shown with pDescricao. pTipo (0 error, 1 check) does not change the text.
     ''' </summary>
     Public Function CR_ExibeErros(ByVal pCodErro As Integer, ByVal pDescricao As String, ByVal pEstilo As Integer, ByVal pOnde As String, Optional ByVal pTipo As Short = 0) As Short
         Dim sTexto As String

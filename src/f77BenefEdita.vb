@@ -113,10 +113,10 @@ Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
             End With
             oAudit.CR_Registra("Benefícios/" & IIf(P_ModoOperacao = 1, "Inclui/", "Edita/") & "Cód.:" & Trim(txCodBenef.Text))
             P_CodRetorno = True
-            ' Back to the load state, so closing does not ask to save again.
+            ' The benefit now exists: later saves edit it, and closing does not ask to save again.
+            P_ModoOperacao = 0
+            txCodBenef.Enabled = False
             CRTBAR1.CR_SetBarra("0002")
-            VB6Methods.Unload6(Me)
-            Exit Sub
         Case "CANCELA"
             CRTBAR1.CR_SetBarra("0002")
     End Select

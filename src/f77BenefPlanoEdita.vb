@@ -98,10 +98,10 @@ Friend Class f77BenefPlanoEdita
                 End With
                 oAudit.CR_Registra("Planos de Benefício/" & IIf(lfModoEdicao = 1, "Inclui/", "Edita/") & "Cód.:" & P_besCodigo & "/Plano:" & Trim(txCodPlano.Text))
                 P_CodRetorno = True
-                ' Back to the load state, so closing does not ask to save again.
+                ' The plan now exists: later saves edit it, and closing does not ask to save again.
+                lfModoEdicao = 0
+                txCodPlano.Enabled = False
                 CRTBAR1.CR_SetBarra("00022")
-                VB6Methods.Unload6(Me)
-                Exit Sub
             Case "CANCELA"
                 CRTBAR1.CR_SetBarra("00022")
         End Select

@@ -143,9 +143,7 @@ TrataErro:
   End Sub
 
   Private Sub Form_Unload(ByRef Cancel As Short) Handles Me.Unload
-    ' Releasing the default instance makes the next open build a fresh form. The print form is
-    ' closed with this one.
-    My.Forms.f77ManutFichaBenef = Nothing
+    ' The print form is closed with this one.
     Unload6(My.Forms.f77ManutFichaBenefImprime)
   End Sub
 

@@ -16,7 +16,7 @@ Public Class I12DecomposicaoTests
         Sessao.Inicia()
         Sessao.Recarrega("i12.sql")
         Ui(Sub()
-               With My.Forms.MDIBenef.cbEmpresa
+               With Telas.MDIBenef.cbEmpresa
                    For i As Integer = 0 To .ListCount - 1
                        If .List(i).StartsWith("002") AndAlso .ListIndex <> i Then .ListIndex = i
                    Next
@@ -38,7 +38,7 @@ Public Class I12DecomposicaoTests
     ''' "Decomposição do Benefício".</summary>
     Private Function Abre(ByVal codBenef As String) As f77DecompBenefESocial
         Return Ui(Function()
-                      My.Forms.MDIBenef.mnuCadOpc(0).PerformClick()
+                      Telas.MDIBenef.mnuCadOpc(0).PerformClick()
                       With Aberta(Of f77BenefCadGuiaNovo)()
                           .TVBenef.ClicaNo(.TVBenef.Nodes("B" & codBenef))
                           .SSTab1.Tab = 2

@@ -51,6 +51,7 @@ Public Module Sessao
             Case MsgBoxStyle.YesNo, MsgBoxStyle.YesNoCancel : Return MsgBoxResult.Yes
             Case MsgBoxStyle.OkCancel : Return MsgBoxResult.Ok
             Case MsgBoxStyle.RetryCancel : Return MsgBoxResult.Cancel
+            Case MsgBoxStyle.AbortRetryIgnore : Return MsgBoxResult.Abort
             Case Else : Return MsgBoxResult.Ok
         End Select
     End Function
@@ -84,22 +85,29 @@ Public Module Sessao
     End Sub
 
     Private Sub Principal()
-        VBLibrary.VisualBasic6_Support.EnsureVB6LibraryInitialization()
+        VisualBasic6_Support.EnsureVB6LibraryInitialization()
         B_BEN.oOpcMgr = New CROpcMgr80.CRGerenciadorOpcoes
         HSIS.NroModulo = 2
         HSIS.NroChaveModKey = 120100002
-        HSIS.VERSAO = VBLibrary.App6.Major & "." & VBLibrary.App6.Minor
+        HSIS.VERSAO = App6.Major & "." & App6.Minor
         If Not (CR_f77BuscaConfiguracao() AndAlso CR_f77AbreConexao(0, False, 0, False, "", "") AndAlso
                 CR_f77Login(False, False, "") AndAlso CR_f77BootUp()) Then Return
         AddHandler Application.Idle, AddressOf Aberto
-        VBLibrary.VB6Methods.Load6(My.Forms.MDIBenef)
+        VBLibrary.VB6Methods.Load6(Telas.MDIBenef)
     End Sub
 
     Private Sub Aberto(ByVal sender As Object, ByVal e As EventArgs)
         RemoveHandler Application.Idle, AddressOf Aberto
-        mdi = My.Forms.MDIBenef
+        mdi = Telas.MDIBenef
         pronto.Set()
     End Sub
+
+    ''' <summary>The program's default form instances (My.Forms of AdmBen) of the calling thread: use inside Ui.</summary>
+    Friend ReadOnly Property Telas As AdmBen.My.MyProject.MyForms
+        Get
+            Return AdmBen.My.MyProject.Forms
+        End Get
+    End Property
 
     ''' <summary>Runs f on the UI thread and returns its result (the screens are the UI thread's default instances).</summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T

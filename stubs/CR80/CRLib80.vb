@@ -27,15 +27,15 @@ Namespace CRLib80
     ''' <summary>Value formatting for SQL text (the type of oLib). Dates come out as ISO literals, numbers with '.'.</summary>
     Public Class CRLib
 
-        ' Dates arrive as Date, as dd/mm/yyyy text (possibly with a time) or as ISO text.
+        ' Dates arrive as Date or as text: in the current culture (the program's is pt-BR: dd/mm/yyyy, maybe with a time), or dd/mm/yyyy, or ISO.
         Friend Shared Function LeData(ByVal v As Object, ByRef d As Date) As Boolean
             If v Is Nothing OrElse IsDBNull(v) Then Return False
             If TypeOf v Is Date Then d = CDate(v) : Return True
             Dim s As String = Trim(CStr(v))
             If s = "" Then Return False
-            Dim formatos() As String = {"d/M/yyyy", "d/M/yyyy H:mm:ss", "d/M/yyyy H:mm", "yyyy-M-d", "yyyy-M-d H:mm:ss", "ddMMyyyy", "d.M.yyyy", "d-M-yyyy"}
-            If Date.TryParseExact(s, formatos, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, d) Then Return True
-            Return Date.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.AllowWhiteSpaces, d)
+            If Date.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.AllowWhiteSpaces, d) Then Return True
+            Dim formatos() As String = {"d/M/yyyy", "d/M/yyyy H:mm:ss", "d/M/yyyy H:mm", "yyyy-M-d", "yyyy-M-d H:mm:ss", "ddMMyyyy"}
+            Return Date.TryParseExact(s, formatos, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, d)
         End Function
 
         Friend Shared Function LiteralData(ByVal d As Date) As String

@@ -144,9 +144,12 @@ Namespace CRPLst80
                     escolha = Dialogo(r)
                 End If
             Catch ex As Exception
+                Campo3 = "" : Campo4 = ""
                 RaiseEvent TrapError(0, If(Err.Number <> 0, Err.Number, 5), ex.Message, "PL.Ativa")
                 Exit Sub
             End Try
+            ' The extra columns serve one list: callers set Campo3/Campo4 only for the lists that have them.
+            Campo3 = "" : Campo4 = ""
             If escolha >= 0 AndAlso escolha < r.Count Then
                 Dim l() As String = r(escolha)
                 Retorno1 = l(0)

@@ -245,18 +245,29 @@ Namespace VBLibrary
             End Get
             Set(ByVal value As StatusStrip)
                 mStatusStrip = value
-                If value Is Nothing Then Return
-                For Each it As ToolStripItem In value.Items
-                    Dim painel As ToolStripStatusLabel = TryCast(it, ToolStripStatusLabel)
-                    If painel IsNot Nothing AndAlso ValorTag(it.Tag, "AutoSize") = "1" Then painel.Spring = True
-                Next
+                AjustaPaineis()
             End Set
         End Property
+
+        ''' <summary>VB6 AutoSize of each panel (in its Tag): 1 takes the free width, 2 fits the text.</summary>
+        Private Sub AjustaPaineis()
+            If mStatusStrip Is Nothing Then Return
+            For Each it As ToolStripItem In mStatusStrip.Items
+                Dim painel As ToolStripStatusLabel = TryCast(it, ToolStripStatusLabel)
+                If painel Is Nothing Then Continue For
+                Select Case ValorTag(it.Tag, "AutoSize")
+                    Case "1" : painel.Spring = True
+                    Case "2" : painel.AutoSize = True
+                End Select
+            Next
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        ''' <summary>The designer adds the panels after pairing the strip: they are read here.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            AjustaPaineis()
         End Sub
     End Class
 

@@ -178,8 +178,11 @@ End Namespace
 Partial Public Module VisualBasic6_Support
     Friend ReadOnly FormsCarregados As New List(Of VBLibrary.VB6Form)
 
-    ''' <summary>Called first thing in Sub Main.</summary>
+    ''' <summary>Called first thing in Sub Main. The thread takes the pt-BR culture the code was written for
+    ''' (CStr, CDbl, IsNumeric … then agree with Format6).</summary>
     Public Sub EnsureVB6LibraryInitialization()
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = VBLibrary.VB6Methods.Cultura
+        Threading.Thread.CurrentThread.CurrentCulture = VBLibrary.VB6Methods.Cultura
         Try
             Application.SetCompatibleTextRenderingDefault(False)
         Catch ex As InvalidOperationException

@@ -18,6 +18,7 @@ Namespace VBLibrary
         Private mDescarregando As Boolean
         Private mDescarregado As Boolean
         Private mModal As Boolean
+        Private mEscondido As Boolean
         Private mMousePointer As VBRUN.MousePointerConstants
 
         Public Property ObjectIsInitializing As Boolean
@@ -74,6 +75,7 @@ Namespace VBLibrary
                     If dono Is Nothing Then ShowDialog() Else ShowDialog(dono)
                 Finally
                     mModal = False
+                    mEscondido = False
                 End Try
                 If mDescarregado AndAlso Not IsDisposed Then Dispose()
             Else
@@ -141,7 +143,7 @@ Namespace VBLibrary
         Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
             MyBase.OnFormClosing(e)
             If e.Cancel OrElse mDescarregando OrElse mDescarregado OrElse Not mCarregado Then Return
-            If mModal AndAlso e.CloseReason = CloseReason.None Then Return ' Hide of a modal dialog ends its loop only
+            If mEscondido Then Return
             Dim modo As Short
             Select Case e.CloseReason
                 Case CloseReason.MdiFormClosing : modo = vbFormMDIForm
@@ -158,8 +160,14 @@ Namespace VBLibrary
             If Not PerguntaDescarga(modo) OrElse Not FinalizaDescarga() Then e.Cancel = True
         End Sub
 
+        ''' <summary>Hide of a modal dialog ends its loop without unloading it (WinForms closes the dialog then).</summary>
+        Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+            If Not value AndAlso mModal AndAlso Not mDescarregando Then mEscondido = True
+            MyBase.SetVisibleCore(value)
+        End Sub
+
         Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
-            If Not mModal Then mDescarregado = True
+            If Not mModal AndAlso Not mEscondido Then mDescarregado = True
             If mDescarregado Then FormsCarregados.Remove(Me)
             MyBase.OnFormClosed(e)
         End Sub
