@@ -398,6 +398,8 @@ Erro:
                             Exit Sub
                         End If
                         oAudit.CR_Registra("Módulo bloqueado por limite do tempo de inatividade")
+                    Else
+                        Exit Sub
                     End If
                 Else
                     oAudit.CR_Registra("Módulo bloqueado por entrada em horário restrito")
@@ -500,8 +502,11 @@ Erro:
                 vSelecionou = CR_f76Executando("Calculadora")
                 ' The calculator is started only when one is not already running.
                 If Not vSelecionou Then
-                    Call Shell("calc.exe", vbNormalFocus)
-
+                    Try
+                        Call Shell("calc.exe", vbNormalFocus)
+                    Catch
+                        oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Calculadora", 0)
+                    End Try
                 End If
                 MousePointer = MousePointerConstants.vbDefault
             Case "AJUDA"

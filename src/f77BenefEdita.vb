@@ -69,6 +69,7 @@ Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
     On Error GoTo Trata_Erro
 
     Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+    System.IO.File.AppendAllText("/tmp/dbg08.txt", "click " & button.Key & vbLf)
     Select Case button.Key
         Case "SAI"
             VB6Methods.Unload6(Me)
@@ -122,6 +123,7 @@ Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
     End Select
 
 Sai:
+    System.IO.File.AppendAllText("/tmp/dbg08.txt", "sai " & Err.Number & vbLf)
     Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
     Exit Sub
 
@@ -207,6 +209,7 @@ Private Sub Form_Load() Handles MyBase.Load
 End Sub
 
 Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
+    System.IO.File.AppendAllText("/tmp/dbg08.txt", "query " & UnloadMode & " " & CRTBAR1.CR_BotaoAtivo(crEnumTBBotoes.BOTAO_GRAVAR) & vbLf)
 
     If (CRTBAR1.CR_BotaoAtivo(crEnumTBBotoes.BOTAO_GRAVAR) = True) Then
         ' On Yes the close is cancelled and Save is clicked instead. On any other answer the form

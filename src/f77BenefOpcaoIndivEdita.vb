@@ -1335,10 +1335,10 @@ Erro_CRTBAR1_Clicado:
     Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
     End Sub
     Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
-        ' When exit is available and the user confirms, this close is cancelled and the exit
-        ' button is clicked instead. The SAI path then raises Selecao and unloads through
-        ' Unload6.
-        If CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoSair) Then
+        ' When the window is closed by the user, exit is available and the user confirms, this
+        ' close is cancelled and the exit button is clicked instead. The SAI path then raises
+        ' Selecao and unloads through Unload6, which closes by code and is not asked again.
+        If UnloadMode = vbFormControlMenu AndAlso CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoSair) Then
             If oErr.CR_Msg(1, 36, "Saída") = 6 Then
                 Cancel = -1
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crBotaoSair)

@@ -105,6 +105,11 @@ Public Class I08BeneficiosTests
            End Sub)
         Assert.Equal("Odonto Mais", Ui(Function() Aberta(Of f77BenefEdita)().lblPrest.Caption))
         Salva()
+        Threading.Thread.Sleep(2000)
+        Dim d1 As String = Ui(Function() String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Visible & ":" & CType(x, VBLibrary.VB6Form).MousePointer)))
+        Ui(Sub() VBLibrary.VB6Methods.Unload6(Aberta(Of f77BenefEdita)()))
+        Threading.Thread.Sleep(1000)
+        Assert.True(False, d1 & " || " & UltimasMensagens() & "|" & Ui(Function() String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Visible))) & "|" & Ui(Function() Beneficios()))
         Espera(Function() Aberta(Of f77BenefEdita)() Is Nothing)
         Assert.Equal("001|08CR|Auxílio Creche I08|98765432000110||7|1|0|0",
                      Valor("SELECT CONCAT_WS('|', bnfCodEmpresa, bnfCodBeneficio, bnfDenominacao, bnfCodPrestador, bnfReserva, bnfNroPontos," &
@@ -207,7 +212,7 @@ Public Class I08BeneficiosTests
                End With
            End Sub)
         Botao(Function() Aberta(Of f77BenefImprime)().CRTBAR1, Imprime)
-        Assert.Contains("Fórmula de seleção: {BENEFICIO.bnfCodEmpresa} = '001' AND {PRESTADOR_BENEFICIO.prsCodEmpresa} = '001'" & vbCrLf,
+        Assert.Contains("Fórmula de seleção: {BENEFICIO.bnfCodEmpresa} = '001' AND {PRESTADOR_BENEFICIO.prsCodEmpresa} = '001'" & vbLf,
                         Ui(Function() Relatorio()))
     End Sub
 
@@ -248,7 +253,7 @@ Public Class I08BeneficiosTests
         Dim r As String = Ui(Function() Relatorio())
         Assert.Contains("RPT\rbcrbn.rpt", r)
         Assert.Contains("Fórmula de seleção: {BENEFICIO.bnfCodEmpresa} = '001' AND {BNF_BENEFICIO_CARGO.bcrCodEmpCargo} = '002'" &
-                        " AND {BENEFICIO.bnfCodBeneficio} = '08AM'" & vbCrLf, r)
+                        " AND {BENEFICIO.bnfCodBeneficio} = '08AM'" & vbLf, r)
 
         Ui(Sub()
                With Aberta(Of f77BenefCargoImprime)()
@@ -259,7 +264,7 @@ Public Class I08BeneficiosTests
         Botao(Function() Aberta(Of f77BenefCargoImprime)().CRTBAR1, Imprime)
         r = Ui(Function() Relatorio())
         Assert.Contains("RPT\rbbncr.rpt", r)
-        Assert.Contains("Fórmula de seleção: {BENEFICIO.bnfCodEmpresa} = '001' AND {BNF_BENEFICIO_CARGO.bcrCodEmpCargo} = '002'" & vbCrLf, r)
+        Assert.Contains("Fórmula de seleção: {BENEFICIO.bnfCodEmpresa} = '001' AND {BNF_BENEFICIO_CARGO.bcrCodEmpCargo} = '002'" & vbLf, r)
         Botao(Function() Aberta(Of f77BenefCargoImprime)().CRTBAR1, crBotaoSair)
         Espera(Function() Aberta(Of f77BenefCargoImprime)() Is Nothing)
     End Sub

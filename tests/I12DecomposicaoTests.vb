@@ -160,19 +160,19 @@ Public Class I12DecomposicaoTests
     ''' branch 2), one branch, and "only if the holder has the option" (1203 has none) narrow the run.</summary>
     <Fact>
     Public Sub FiltrosDaAbrangencia()
-        Const Pagas As String = "finDataPagto >= '2012-03-01'"
+        Const Pagas As String = "finCodBeneficio = '12AM' AND finCodigoIdentificacaoTipo = 0 AND finDataPagto >= '2012-03-01'"
         Gera("12AM", Sub(f)
                          Competencias(f, "2012/04", "2012/04")
                          f.opFormaDecomposicao(2).Value = True
                      End Sub)
-        Assert.Equal("1201/0/201203/501=430.00 SUPB", Linhas(Pagas))
+        Assert.Equal("1201/0/201202/501=999.99 SUPA; 1201/0/201203/501=430.00 SUPB", Linhas(Pagas))
 
         Gera("12AM", Sub(f)
                          Ano(f, "2012")
                          f.CRMATR1.CR_Busca("122")
                          f.opFormaDecomposicao(2).Value = True
                      End Sub)
-        Assert.Equal("1202/0/201202/501=150.00 SUPA; 1201/0/201203/501=430.00 SUPB", Linhas(Pagas))
+        Assert.Equal("1201/0/201202/501=999.99 SUPA; 1202/0/201202/501=150.00 SUPA; 1201/0/201203/501=430.00 SUPB", Linhas(Pagas))
 
         Gera("12AM", Sub(f)
                          Ano(f, "2012")

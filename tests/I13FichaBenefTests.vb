@@ -26,7 +26,7 @@ Public Class I13FichaBenefTests
     Public Sub Dispose() Implements IDisposable.Dispose
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
-               For Each f As Form In Application.OpenForms.OfType(Of VBLibrary.VB6Form)().Where(Function(x) TypeOf x IsNot MDIBenef).ToList()
+               For Each f As Form In Application.OpenForms.OfType(Of VBLibrary.VB6Form)().Where(Function(x) TypeOf x IsNot MDIBenef).ToList
                    VBLibrary.VB6Methods.Unload6(f)
                Next
            End Sub)
@@ -38,7 +38,7 @@ Public Class I13FichaBenefTests
         End Get
     End Property
 
-    ''' <summary>Raises a control's protected WinForms event (focus leaving, a key) as the user's action does.</summary>
+    ''' <summary>Raises a control's protected WinForms event (focus leaving) as the user's action does.</summary>
     Private Shared Sub Evento(ByVal c As Control, ByVal metodo As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
@@ -57,8 +57,9 @@ Public Class I13FichaBenefTests
            End Sub)
     End Sub
 
-    ''' <summary>INCLUI, then the entry's fields (holder when dependente is "") and SALVA.</summary>
-    Private Shared Sub Inclui(ByVal dependente As String, ByVal rubrica As String, ByVal fornecedor As String, ByVal beneficio As String, ByVal valor As String)
+    ''' <summary>INCLUI, then the entry's fields (the holder when dependente is "") and SALVA.</summary>
+    Private Shared Sub Inclui(ByVal dependente As String, ByVal rubrica As String, ByVal fornecedor As String,
+                              ByVal beneficio As String, ByVal valor As String)
         Ui(Sub()
                With Ficha
                    .CRTBAR1.CR_ClicaBotao(3)
@@ -75,18 +76,27 @@ Public Class I13FichaBenefTests
            End Sub)
     End Sub
 
-    Private Shared Function Contagem(ByVal filtro As String) As Integer
-        Return CInt(Valor("SELECT COUNT(*) AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND " & filtro))
+    ''' <summary>Columns (SQL expressions) of person 1301's rows of a ledger table, joined by spaces.</summary>
+    Private Shared Function Campos(ByVal colunas As String, ByVal tabela As String, ByVal filtro As String) As String
+        Return CStr(Valor("SELECT CONCAT_WS(' ', " & colunas & ") AS V FROM " & tabela & " WHERE finCodPessoa = 1301 AND " & filtro))
+    End Function
+
+    Private Const Entradas As String = "FICHAFINANC_DETALHE_BENEF", Eventos As String = "FICHAFINANC_DETALHE_BENEF_CORE"
+
+    ''' <summary>Competence column of the ledger grid's first n rows.</summary>
+    Private Shared Function Competencias(ByVal n As Integer) As String
+        Return String.Join(" ", Enumerable.Range(1, n).Select(Function(i) Ficha.grGrid.get_TextMatrix(i, 2)))
     End Function
 
     <Fact>
     Public Sub HistoricoDescontos_IncluiAlteraEExcluiLancamentos()
         Seleciona("2023", "1301")
-        ' the holder's entry comes from the last normal payroll paid in 2023 (2023/11); the dependant's too
+        ' both new entries take the last normal payroll paid in 2023 (2023/11)
         Inclui("", "1352", "13000000000272", "1302", "45,50")
         Inclui("2", "1351", "13000000000191", "1301", "60")
-        Assert.Equal(45.5D, CDec(Valor("SELECT finValorMonetario AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND finNroDependente = 0 AND finDataCompet = 202311 AND finCodigoRubrica = 1352 AND finCodBeneficio = '1302'")))
-        Assert.Equal("55566677708 1301", Valor("SELECT CONCAT(finBenefCPF, ' ', finCodBeneficio) AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND finNroDependente = 2 AND finDataCompet = 202311 AND finCodigoRubrica = 1351"))
+        Dim colunas As String = "finValorMonetario, finBenefCPF, finCodBeneficio"
+        Assert.Equal("45.50 12345678909 1302", Campos(colunas, Entradas, "finNroDependente = 0 AND finDataCompet = 202311 AND finCodigoRubrica = 1352"))
+        Assert.Equal("60.00 55566677708 1301", Campos(colunas, Entradas, "finNroDependente = 2 AND finDataCompet = 202311 AND finCodigoRubrica = 1351"))
         ' grid: 2023/10 holder, 2023/10 son, 2023/11 holder, 2023/11 wife
         Assert.Equal("Lívia Prado", Ui(Function() Ficha.grGrid.get_TextMatrix(4, 1)))
         Ui(Sub()
@@ -97,8 +107,8 @@ Public Class I13FichaBenefTests
                Ficha.grGrid.ClicaCelula(4, 0)
                Ficha.CRTBAR1.CR_ClicaBotao(5)
            End Sub)
-        Assert.Equal(275D, CDec(Valor("SELECT finValorMonetario AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND finNroDependente = 0 AND finDataCompet = 202310")))
-        Assert.Equal(0, Contagem("finNroDependente = 2"))
+        Assert.Equal("275.00", Campos("finValorMonetario", Entradas, "finNroDependente = 0 AND finDataCompet = 202310"))
+        Assert.Equal("0", Campos("COUNT(*)", Entradas, "finNroDependente = 2"))
         Assert.Equal("440,50", Ui(Function() Ficha.txTotal.Text))
         Assert.Equal("Confirma a exclusão?", UltimasMensagens())
     End Sub
@@ -116,7 +126,7 @@ Public Class I13FichaBenefTests
     <Fact>
     Public Sub ReembolsosCoparticipacao_GravaEExcluiEventos()
         Dim c As f77ManutFichaBenefCore = AbreCore()
-        Dim ficha As f77ManutFichaBenef = Ui(Function() Aberta(Of f77ManutFichaBenef)())
+        Dim tela As f77ManutFichaBenef = Ui(Function() Aberta(Of f77ManutFichaBenef)())
         Assert.Equal("Clínica Dr. Treze", Ui(Function() c.grGridRe.get_TextMatrix(1, 1)))
         Ui(Sub()
                c.cmdIncluiReemb.PerformClick()
@@ -132,12 +142,14 @@ Public Class I13FichaBenefTests
                c.grGridCo.ClicaCelula(1, 0)
                c.cmdExcluiCopart.PerformClick()
            End Sub)
-        Assert.Equal("2 2 13131313131 150.00", Valor("SELECT CONCAT(COUNT(*), ' ', MAX(finTpInscrPrest), ' ', MAX(finNrInscrPrest), ' ', SUM(finVlrReembAnoAtu)) AS V FROM FICHAFINANC_DETALHE_BENEF_CORE WHERE finCodPessoa = 1301 AND finTpEvento = 1"))
-        Assert.Equal("1 2 20.00", Valor("SELECT CONCAT(COUNT(*), ' ', MAX(finNroSeq), ' ', SUM(finVlrCoParticipacao)) AS V FROM FICHAFINANC_DETALHE_BENEF_CORE WHERE finCodPessoa = 1301 AND finTpEvento = 2"))
+        Assert.Equal("2 2 13131313131 150.00", Campos("COUNT(*), MAX(finTpInscrPrest), MAX(finNrInscrPrest), SUM(finVlrReembAnoAtu)", Eventos, "finTpEvento = 1"))
+        Assert.Equal("1 2 1 20.00", Campos("COUNT(*), MAX(finNroSeq), MAX(finTpInscrPrest), SUM(finVlrCoParticipacao)", Eventos, "finTpEvento = 2"))
         ' the entry carries the totals of its events
-        Assert.Equal("150.00 10.00 20.00", Valor("SELECT CONCAT(finVlrReembAnoAtu, ' ', finVlrReembAnoAnt, ' ', finVlrCoParticipacao) AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND finNroDependente = 0 AND finDataCompet = 202310"))
+        Assert.Equal("150.00 10.00 20.00", Campos("finVlrReembAnoAtu, finVlrReembAnoAnt, finVlrCoParticipacao", Entradas,
+                                                  "finNroDependente = 0 AND finDataCompet = 202310"))
+        ' leaving goes back to the ledger
         Ui(Sub() c.CRTBAR1.CR_ClicaBotao(1))
-        Assert.True(Ui(Function() ficha.Visible AndAlso Not ficha.IsDisposed))
+        Assert.True(Ui(Function() tela.Visible AndAlso Not tela.IsDisposed))
         Assert.Equal("Confirma a exclusão?", UltimasMensagens())
     End Sub
 
@@ -146,7 +158,7 @@ Public Class I13FichaBenefTests
         Seleciona("2023", "1301")
         Ui(Sub() Ficha.CRTBAR1.CR_ClicaBotao(9))
         Dim r As f77ManutFichaBenefImprime = Ui(Function() Aberta(Of f77ManutFichaBenefImprime)())
-        ' the person chosen on the ledger, one benefit, page per employee
+        ' the person chosen on the ledger, one benefit, a page per employee
         Ui(Sub()
                r.TxAno.Text = "2023"
                r.chkBenefEspecifico.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked
@@ -177,12 +189,13 @@ Public Class I13FichaBenefTests
     <Fact>
     Public Sub Abertura_AcertaCPFDosDependentesEMostraOsPagosNoAnoBase()
         ' Form_Load rewrote the son's CPF kept in the old "/" form
-        Assert.Equal("22233344405", Valor("SELECT finBenefCPF AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND finNroDependente = 1"))
+        Assert.Equal("22233344405", Campos("finBenefCPF", Entradas, "finNroDependente = 1"))
         Seleciona("2023", "1301")
-        Assert.Equal("370,00 2023/10 2023/10 ", Ui(Function() Ficha.txTotal.Text & " " & Ficha.grGrid.get_TextMatrix(1, 2) & " " & Ficha.grGrid.get_TextMatrix(2, 2) & " " & Ficha.grGrid.get_TextMatrix(3, 2)))
+        Assert.Equal("370,00 2023/10 2023/10 ", Ui(Function() Ficha.txTotal.Text & " " & Competencias(3)))
         ' the 2023/12 entry was paid in 2024
         Seleciona("2024", "1301")
-        Assert.Equal("70,00 2023/12 ", Ui(Function() Ficha.txTotal.Text & " " & Ficha.grGrid.get_TextMatrix(1, 2) & " " & Ficha.grGrid.get_TextMatrix(2, 2)))
+        Assert.Equal("70,00 2023/12 ", Ui(Function() Ficha.txTotal.Text & " " & Competencias(2)))
+        Assert.Equal("", UltimasMensagens())
     End Sub
 
     <Fact>
@@ -210,25 +223,26 @@ Public Class I13FichaBenefTests
                    .CRTBAR1.CR_ClicaBotao(6)
                End With
            End Sub)
-        Assert.Equal("Competência inválida. | Rubrica não informada. | Não existe folha normal na ficha financeira para este colaborador para as datas informadas!", UltimasMensagens())
-        Assert.Equal(2, Contagem("finDataCompet BETWEEN 202309 AND 202311"))
+        Assert.Equal("Competência inválida. | Rubrica não informada. | " &
+                     "Não existe folha normal na ficha financeira para este colaborador para as datas informadas!", UltimasMensagens())
+        Assert.Equal("2", Campos("COUNT(*)", Entradas, "finDataCompet BETWEEN 202309 AND 202311"))
     End Sub
 
     <Fact>
-    Public Sub Exclui_RecusaMantemEConfirmacaoLevaReembolsos()
+    Public Sub Exclui_RecusaMantemEConfirmacaoLevaOsEventos()
         Seleciona("2023", "1301")
         Respostas.Enqueue(MsgBoxResult.No)
         Ui(Sub()
                Ficha.grGrid.ClicaCelula(1, 0)
                Ficha.CRTBAR1.CR_ClicaBotao(5)
            End Sub)
-        Assert.Equal(1, Contagem("finNroDependente = 0 AND finDataCompet = 202310"))
+        Assert.Equal("1", Campos("COUNT(*)", Entradas, "finNroDependente = 0 AND finDataCompet = 202310"))
         Ui(Sub()
                Ficha.grGrid.ClicaCelula(1, 0)
                Ficha.CRTBAR1.CR_ClicaBotao(5)
            End Sub)
-        Assert.Equal(0, Contagem("finNroDependente = 0 AND finDataCompet = 202310"))
-        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) AS V FROM FICHAFINANC_DETALHE_BENEF_CORE WHERE finCodPessoa = 1301")))
+        Assert.Equal("0", Campos("COUNT(*)", Entradas, "finNroDependente = 0 AND finDataCompet = 202310"))
+        Assert.Equal("0", Campos("COUNT(*)", Eventos, "finDataCompet = 202310"))
     End Sub
 
     <Fact>
@@ -240,6 +254,7 @@ Public Class I13FichaBenefTests
                c.txvrReembAnoAtu.Text = "50,00"
                c.cmdGravaReemb.PerformClick()
            End Sub)
+        ' the next sequence of the entry's reimbursements, refused without a provider
         Assert.Equal("2 Valor não informado ou inválido.", Ui(Function() c.txNroSeq.Text) & " " & UltimasMensagens())
         ' an existing co-participation is rewritten and the entry's total follows
         Ui(Sub()
@@ -248,8 +263,9 @@ Public Class I13FichaBenefTests
                c.txvrCoparticipacao.Text = "35,00"
                c.cmdGravaCopart.PerformClick()
            End Sub)
-        Assert.Equal("1 35.00", Valor("SELECT CONCAT(COUNT(*), ' ', SUM(finVlrCoParticipacao)) AS V FROM FICHAFINANC_DETALHE_BENEF_CORE WHERE finCodPessoa = 1301"))
-        Assert.Equal("100.00 35.00", Valor("SELECT CONCAT(finVlrReembAnoAtu, ' ', finVlrCoParticipacao) AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finCodPessoa = 1301 AND finNroDependente = 0 AND finDataCompet = 202310"))
+        Assert.Equal("1 35.00", Campos("COUNT(*), SUM(finVlrCoParticipacao)", Eventos, "finTpEvento = 2"))
+        Assert.Equal("100.00 35.00", Campos("finVlrReembAnoAtu, finVlrCoParticipacao", Entradas, "finNroDependente = 0 AND finDataCompet = 202310"))
+        Assert.Equal("", UltimasMensagens())
     End Sub
 
     <Fact>

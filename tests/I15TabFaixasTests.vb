@@ -63,7 +63,11 @@ Public Class I15TabFaixasTests
 
     ''' <summary>Exclui Tabela, Yes, then the dialog's choice (-1 Cancela, 0 this occurrence, 1 the whole table).</summary>
     Private Shared Sub ExcluiTabela(ByVal opcao As Integer)
-        UiInicia(Sub() Tela.cmdExcTab.PerformClick())
+        Dim fim As Boolean
+        UiInicia(Sub()
+                     Tela.cmdExcTab.PerformClick()
+                     fim = True
+                 End Sub)
         Espera(Function() If(Aberta(Of f77TabFaixaExclusao)()?.Visible, False))
         Ui(Sub()
                Dim d As f77TabFaixaExclusao = Aberta(Of f77TabFaixaExclusao)()
@@ -74,8 +78,7 @@ Public Class I15TabFaixasTests
                    d.cmdOK.PerformClick()
                End If
            End Sub)
-        Espera(Function() Aberta(Of f77TabFaixaExclusao)() Is Nothing)
-        Ui(Sub() Application.DoEvents())
+        Espera(Function() fim)
     End Sub
 
     <Fact>

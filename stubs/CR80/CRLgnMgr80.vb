@@ -14,9 +14,9 @@ Namespace CRLgnMgr80
     ''' </summary>
     Public Class CRGerenciadorLogin
 
-        ''' <summary>Password change is not offered by this stand-in: always False.</summary>
+        ''' <summary>No password is kept here: the change is accepted for a user CR_LoginInterno accepts.</summary>
         Public Function CR_TrocaSenha(ByVal pUsuario As String) As Boolean
-            Return False
+            Return CR_LoginInterno(pUsuario) IsNot Nothing
         End Function
 
         ''' <summary>The user's profile, or Nothing when he is unknown, disabled or has no access to the module.</summary>

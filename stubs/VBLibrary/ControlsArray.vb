@@ -111,7 +111,7 @@ Namespace VBLibrary
             Dim nossa As Assembly = GetType(VB6ControlArray(Of T)).Assembly
             Do While t IsNot Nothing
                 For Each ev As EventInfo In t.GetEvents(BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
-                    If Not vistos.Add(ev.Name) Then Continue For
+                    If Not vistos.Add(If(ev.Name = "DoubleClick", "DblClick", ev.Name)) Then Continue For
                     If t.Assembly Is nossa OrElse Array.IndexOf(EventosWinForms, ev.Name) >= 0 Then Liga(e, ev)
                 Next
                 t = t.BaseType

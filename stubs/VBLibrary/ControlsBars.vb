@@ -73,33 +73,6 @@ Namespace VBLibrary
                 Item.Enabled = value
             End Set
         End Property
-
-        Public Property Visible As Boolean
-            Get
-                Return Item.Available
-            End Get
-            Set(ByVal value As Boolean)
-                Item.Available = value
-            End Set
-        End Property
-
-        Public Property Caption As String
-            Get
-                Return Item.Text
-            End Get
-            Set(ByVal value As String)
-                Item.Text = value
-            End Set
-        End Property
-
-        Public Property ToolTipText As String
-            Get
-                Return Item.ToolTipText
-            End Get
-            Set(ByVal value As String)
-                Item.ToolTipText = value
-            End Set
-        End Property
     End Class
 
     ''' <summary>The Buttons of a Toolbar: by 1-based index (separators count, as in VB6) or by Key.</summary>

@@ -167,7 +167,8 @@ Namespace VBLibrary
         End Sub
     End Class
 
-    ''' <summary>Click is raised whenever the option becomes selected, by the user or by code (VB6).</summary>
+    ''' <summary>Click is raised whenever the option becomes selected, by the user or by code, and when code sets
+    ''' Value to True on the selected option (VB6).</summary>
     Public Class VB6OptionButton
         Inherits RadioButton
 
@@ -178,16 +179,11 @@ Namespace VBLibrary
                 Return Checked
             End Get
             Set(ByVal value As Boolean)
-                Checked = value
-            End Set
-        End Property
-
-        Public Property Caption As String
-            Get
-                Return Text
-            End Get
-            Set(ByVal value As String)
-                Text = value
+                If value AndAlso Checked Then
+                    If Not EmInicializacao(Me) Then RaiseEvent Click()
+                Else
+                    Checked = value
+                End If
             End Set
         End Property
 
@@ -216,22 +212,9 @@ Namespace VBLibrary
             End Set
         End Property
 
-        Public Property Caption As String
-            Get
-                Return Text
-            End Get
-            Set(ByVal value As String)
-                Text = value
-            End Set
-        End Property
-
         Protected Overrides Sub OnCheckStateChanged(ByVal e As EventArgs)
             MyBase.OnCheckStateChanged(e)
             If Not EmInicializacao(Me) Then RaiseEvent Click()
-        End Sub
-
-        Public Sub SetFocus()
-            Focus()
         End Sub
     End Class
 
@@ -259,24 +242,6 @@ Namespace VBLibrary
         Public Sub SetFocus()
             Focus()
         End Sub
-
-        Public Property SelStart As Integer
-            Get
-                Return SelectionStart
-            End Get
-            Set(ByVal value As Integer)
-                SelectionStart = value
-            End Set
-        End Property
-
-        Public Property SelLength As Integer
-            Get
-                Return SelectionLength
-            End Get
-            Set(ByVal value As Integer)
-                SelectionLength = value
-            End Set
-        End Property
 
         Public Shadows Property ScrollBars As VBRUN.ScrollBarConstants
             Get
@@ -438,8 +403,6 @@ Namespace VBLibrary
         Public Property Name6 As String Implements IVB6Component.Name6
         Public Property ParentForm As Form Implements IVB6Component.ParentForm
         Public Property BorderWidth As Short = 1
-        Public Property BorderColor As Color = SystemColors.WindowText
-        Public Property Visible As Boolean = True
 
         Public Property Container As Control
             Get
@@ -494,8 +457,7 @@ Namespace VBLibrary
         End Sub
 
         Private Sub Desenha(ByVal sender As Object, ByVal e As PaintEventArgs)
-            If Not Visible Then Return
-            Using p As New Pen(BorderColor, Math.Max(1, CInt(BorderWidth)))
+            Using p As New Pen(SystemColors.WindowText, Math.Max(1, CInt(BorderWidth)))
                 e.Graphics.DrawLine(p, PxDeTwips(mX1), PxDeTwips(mY1), PxDeTwips(mX2), PxDeTwips(mY2))
             End Using
         End Sub

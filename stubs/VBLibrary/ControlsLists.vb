@@ -110,10 +110,6 @@ Namespace VBLibrary
             MyBase.OnSelectedIndexChanged(e)
             If Not EmInicializacao(Me) Then RaiseEvent Click()
         End Sub
-
-        Public Sub SetFocus()
-            Focus()
-        End Sub
     End Class
 
     ''' <summary>A VB6 ListBox. Click is raised whenever the selection changes.</summary>

@@ -20,6 +20,7 @@ Namespace VBLibrary
         Private mModal As Boolean
         Private mEscondido As Boolean
         Private mMousePointer As VBRUN.MousePointerConstants
+        Private Shared ReadOnly mModais As New List(Of VB6Form)
 
         Public Property ObjectIsInitializing As Boolean
         Public Property MDIChild As Boolean
@@ -61,19 +62,21 @@ Namespace VBLibrary
             Carrega6()
         End Sub
 
-        ''' <summary>VB6 Show: modal runs a dialog over the MDI form (or the active form); modeless shows an MDI child
+        ''' <summary>VB6 Show: modal runs a dialog over the open modal dialog, else the MDI form; modeless shows an MDI child
         ''' inside the loaded MDI form, other forms on their own.</summary>
         Public Shadows Sub Show(Optional ByVal Modal As VBRUN.FormShowConstants = VBRUN.FormShowConstants.vbModeless, Optional ByVal OwnerForm As Object = Nothing)
             Carrega6()
             If mDescarregado OrElse IsDisposed Then Return
             Dim dono As Form = TryCast(OwnerForm, Form)
             If Modal = VBRUN.FormShowConstants.vbModal Then
-                If dono Is Nothing Then dono = If(CType(VB6MdiForm.Atual, Form), Form.ActiveForm)
+                If dono Is Nothing Then dono = If(mModais.LastOrDefault(Function(f) f.Visible), If(CType(VB6MdiForm.Atual, Form), Form.ActiveForm))
                 If dono Is Me OrElse (dono IsNot Nothing AndAlso (dono.IsDisposed OrElse Not dono.Visible)) Then dono = Nothing
                 mModal = True
+                mModais.Add(Me)
                 Try
                     If dono Is Nothing Then ShowDialog() Else ShowDialog(dono)
                 Finally
+                    mModais.Remove(Me)
                     mModal = False
                     mEscondido = False
                 End Try

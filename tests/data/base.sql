@@ -28,17 +28,17 @@ INSERT INTO CES_CARGO (CodEmpresa, CodCargo, Denominacao, Habilitado) VALUES
   ('002', 'VND01', 'Vendedor', 0);
 
 -- People: 1001-1003 in company 001, 1004 in 002. Situation '3' = terminated.
-INSERT INTO MATRICULA_EXTERNA VALUES
+INSERT INTO MATRICULA_EXTERNA (mteCodPessoa, mteCodEmpresa, mteNroFilial, mteNroMatrExterno, mteNomeExtenso, mteUltSituacao, mteCandidato) VALUES
   (1001, '001', 1, 101, 'Ana Paula Ferreira', '1', 0),
   (1002, '001', 2, 102, 'Bruno Costa Lima', '1', 0),
   (1003, '001', 1, 103, 'Carla Mendes Rocha', '3', 0),
   (1004, '002', 1, 201, 'Diego Alves Souza', '1', 0);
 INSERT INTO PESSOA_PESS VALUES (1001), (1002), (1003), (1004);
 INSERT INTO PESSOA_FISICA (pfiCodPessoa, pfiDataNascim) VALUES (1001, '1985-03-12'), (1002, '1979-11-02'), (1003, '1990-07-25'), (1004, '1995-01-30');
-INSERT INTO PESSOA_FUNC VALUES
+INSERT INTO PESSOA_FUNC (pfuCodPessoa, pfuCodLotacao, pfuTipoContrato, pfuDtInicioContrato) VALUES
   (1001, '0101', 'CLT', '2015-02-01'), (1002, '02', 'CLT', '2018-06-11'), (1003, '01', 'CLT', '2020-03-02'),
   (1004, '01', 'CLT', '2021-09-01');
-INSERT INTO PESSOA_FIS_FUNC VALUES (1001, 'ANL01', '1'), (1002, 'OPR01', '1'), (1003, 'ANL01', '1'), (1004, 'VND01', '1');
+INSERT INTO PESSOA_FIS_FUNC (pffCodPessoa, pffCodCargo, pffTipoBeneficiario) VALUES (1001, 'ANL01', '1'), (1002, 'OPR01', '1'), (1003, 'ANL01', '1'), (1004, 'VND01', '1');
 
 INSERT INTO TIPO_DEPEND VALUES ('1', 'Cônjuge'), ('3', 'Filho(a)');
 -- depSexoDepend: '0' male, '1' female.

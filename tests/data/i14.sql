@@ -17,15 +17,16 @@ DELETE FROM BENEFICIO WHERE bnfCodBeneficio = '1401';
 DELETE FROM BNF_IMP_ESTRUT;
 
 -- 1401 and 1402 active; 1403 terminated (situation '3').
-INSERT INTO MATRICULA_EXTERNA VALUES
+INSERT INTO MATRICULA_EXTERNA (mteCodPessoa, mteCodEmpresa, mteNroFilial, mteNroMatrExterno, mteNomeExtenso, mteUltSituacao,
+  mteCandidato) VALUES
   (1401, '001', 1, 1401, 'Helena Prado', '1', 0),
   (1402, '001', 1, 1402, 'Igor Nunes', '1', 0),
   (1403, '001', 1, 1403, 'Joana Reis', '3', 0);
 INSERT INTO PESSOA_PESS VALUES (1401), (1402), (1403);
 INSERT INTO PESSOA_FISICA (pfiCodPessoa, pfiDataNascim, pfiCPFNumeroDigito) VALUES
   (1401, '1980-03-15', '14014014001'), (1402, '1990-01-01', '14024024002'), (1403, '1988-07-07', '14034034003');
-INSERT INTO PESSOA_FUNC VALUES
-  (1401, '01', 'CLT', '2016-03-01'), (1402, '02', 'CLT', '2012-08-01'), (1403, '01', 'CLT', '2011-02-01');
+INSERT INTO PESSOA_FUNC (pfuCodPessoa, pfuCodLotacao, pfuTipoContrato, pfuDtInicioContrato) VALUES
+  (1401, '01', 'CLT', '2010-03-01'), (1402, '02', 'CLT', '2012-08-01'), (1403, '01', 'CLT', '2011-02-01');
 INSERT INTO DEPENDENTE VALUES
   (1401, 1, 'Rafael Prado', '1', '2', '0', '1984-02-10', '14014014101', NULL),
   (1401, 2, 'Lia Prado', '3', '2', '1', '2010-09-09', '', NULL);
@@ -33,7 +34,7 @@ INSERT INTO DEPENDENTE VALUES
 INSERT INTO RUBRICA (rubCodigoRubrica, rubDenominacao, rubTipo, rubComposicao, rubHabilitada) VALUES
   (1401, 'Plano de Saúde Importado', 'D', 'N', 0);
 INSERT INTO TIPOFOLHA (tflCodEmpresa, tflCodFolha, tflDenominRotina, tflTipoFolha) VALUES ('001', '1401', 'Folha Mensal Plano', 1);
-INSERT INTO PRESTADOR_BENEFICIO VALUES ('001', '14000000000191', 'Operadora Vida Plena', 0);
+INSERT INTO PRESTADOR_BENEFICIO (prsCodEmpresa, prsCodPrestador, prsRazaoSocial, prsHabilitado) VALUES ('001', '14000000000191', 'Operadora Vida Plena', 0);
 INSERT INTO BENEFICIO (bnfCodEmpresa, bnfCodBeneficio, bnfDenominacao, bnfCodPrestador, bnfHabilitado, bnfAssistMedica)
   VALUES ('001', '1401', 'Plano Vida Plena', '14000000000191', 0, 1);
 

@@ -1,0 +1,282 @@
+Imports System.Threading
+
+''' <summary>
+''' Issue 7: the MDI form's own jobs (J3 password, J4 lock, J5 toolbar titles, J7 automatic lock, J8 calendar,
+''' J9 calculator, J10 recorder, J47 options, J50 customizations, J51 help, J52 session info). Data:
+''' tests/data/i07.sql (USR07 under restricted hours; customizations C07A, a program of this machine, and C07B,
+''' a missing one).
+''' </summary>
+Public Class I07MDITests
+    Implements IDisposable
+
+    Public Sub New()
+        Sessao.Inicia()
+        Sessao.Recarrega("i07.sql")
+        CRCalUnv80.CRCalendario.EscolhaAutomatica = Nothing
+        CROpcMgr80.CRGerenciadorOpcoes.EscolhaAutomatica = Nothing
+        Ui(Sub() Seleciona("001"))
+        UltimasMensagens()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui(Sub()
+               For Each f As Form In Telas.MDIBenef.MdiChildren
+                   VBLibrary.VB6Methods.Unload6(f)
+               Next
+           End Sub)
+        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then
+            Assert.True(Ui(Function() CR_f77Login(False, False, "ADMIN") AndAlso CR_f77BootUp() AndAlso CR_f76CarregaEmpresasUsuario()))
+        End If
+    End Sub
+
+    ''' <summary>Picks the company in the MDI selector as a user does (a fresh choice, so cbEmpresa_Click runs).</summary>
+    Private Shared Sub Seleciona(ByVal codigo As String)
+        Dim cb As VBLibrary.VB6ComboBox = Telas.MDIBenef.cbEmpresa, i As Integer
+        For i = 0 To cb.ListCount - 1
+            If cb.List(i).StartsWith(codigo) Then Exit For
+        Next
+        If cb.ListIndex = i Then cb.ListIndex = If(i = 0, 1, 0)
+        cb.ListIndex = i
+    End Sub
+
+    Private Shared Sub Executa(ByVal sql As String)
+        Ui(Sub() HSIS.BDConexao.Execute(sql))
+    End Sub
+
+    Private Shared Function Trilha(ByVal usuario As String, ByVal texto As String) As Long
+        Return CLng(Valor("SELECT COUNT(*) AS V FROM SIS_TRILHA_AUDITORIA WHERE traCodUsuario = '" & usuario & "' AND traTexto = '" & texto & "'"))
+    End Function
+
+    Private Shared Sub Botao(ByVal chave As String)
+        Telas.MDIBenef.Toolbar.Buttons(chave).Item.PerformClick()
+    End Sub
+
+    Private Shared Function Janela(ByVal titulo As String) As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text.StartsWith(titulo))
+    End Function
+
+    ''' <summary>J3: "Altera a Senha..." is accepted by the sign-in service and leaves its audit row.</summary>
+    <Fact>
+    Public Sub TrocaDeSenha_RegistraNaTrilha()
+        Ui(Sub() Telas.MDIBenef.mnuArqOpc(2).PerformClick())
+        Assert.Equal(1L, Trilha("ADMIN", "Troca de Senha"))
+    End Sub
+
+    ''' <summary>J4: locking is refused while a screen is open; locked, the menus are off and the status says so;
+    ''' unlocking (internal login of the user) turns them on again.</summary>
+    <Fact>
+    Public Sub Bloqueio_RecusadoComTelaAbertaEDesbloqueio()
+        Try
+            Dim r As Object() = Ui(Function()
+                                       With Telas.MDIBenef
+                                           .mnuCadOpc(0).PerformClick()
+                                           .mnuArqOpc(3).PerformClick()
+                                           Dim recusou As Boolean = .stBar.Panels(3).Text = "ATIVO"
+                                           For Each f As Form In .MdiChildren
+                                               VBLibrary.VB6Methods.Unload6(f)
+                                           Next
+                                           .mnuArqOpc(3).PerformClick()
+                                           Return New Object() {recusou, .stBar.Panels(3).Text, .mnuArqOpc(3).Caption, .mnuCadastros.Enabled,
+                                               .mnuArqOpc(0).Enabled Or .mnuArqOpc(2).Enabled Or .mnuArqOpc(4).Enabled, .Toolbar.Buttons("EMPRESA").Enabled}
+                                       End With
+                                   End Function)
+            Assert.Equal(New Object() {True, "BLOQUEADO", "&Desbloqueia Módulo...", False, False, False}, r)
+            Assert.Equal("Feche todas as telas para bloquear o Módulo!", UltimasMensagens())
+            r = Ui(Function()
+                       With Telas.MDIBenef
+                           .mnuArqOpc(3).PerformClick()
+                           Return New Object() {.stBar.Panels(3).Text, .mnuArqOpc(3).Caption, .mnuCadastros.Enabled,
+                               .mnuArqOpc(0).Enabled And .mnuArqOpc(2).Enabled And .mnuArqOpc(4).Enabled}
+                       End With
+                   End Function)
+            Assert.Equal(New Object() {"ATIVO", "&Bloqueia Módulo...", True, True}, r)
+        Finally
+            Ui(Sub() If Telas.MDIBenef.mnuArqOpc(3).Tag = "B" Then Telas.MDIBenef.mnuArqOpc(3).PerformClick())
+        End Try
+    End Sub
+
+    ''' <summary>J5: "Mostra títulos Toolbar" off: a screen opened afterwards shows its toolbar without captions.</summary>
+    <Fact>
+    Public Sub TitulosDaToolbar_LidosPelaTelaQueAbre()
+        Try
+            Dim r As Object() = Ui(Function()
+                                       With Telas.MDIBenef
+                                           Dim antes As Boolean = .mnuArqOpc(4).Checked
+                                           .mnuArqOpc(4).PerformClick()
+                                           .mnuCadOpc(0).PerformClick()
+                                           Dim barra As ToolStrip = CType(Aberta(Of f77BenefCadGuiaNovo)().CRTBAR1.Controls(0), ToolStrip)
+                                           Return New Object() {antes, .mnuArqOpc(4).Checked, HSIS.MostraTituloTBar,
+                                               barra.Items.OfType(Of ToolStripButton)().All(Function(b) b.DisplayStyle = ToolStripItemDisplayStyle.Image)}
+                                       End With
+                                   End Function)
+            Assert.Equal(New Object() {True, False, False, True}, r)
+        Finally
+            Ui(Sub() If Not Telas.MDIBenef.mnuArqOpc(4).Checked Then Telas.MDIBenef.mnuArqOpc(4).PerformClick())
+        End Try
+    End Sub
+
+    ''' <summary>J7: USR07 works under restricted hours. The start chain's timer locks the module when his period
+    ''' begins (audit row, menus and Sair off); a generation is running, so the login waits for input: the user
+    ''' moves the mouse and the internal login unlocks it.</summary>
+    <Fact>
+    Public Sub BloqueioAutomatico_HorarioRestritoEDesbloqueioNaEntrada()
+        Try
+            Assert.True(Ui(Function() CR_f77Login(False, False, "USR07") AndAlso CR_f77BootUp() AndAlso CR_f76CarregaEmpresasUsuario()))
+            Ui(Sub()
+                   Seleciona("001")
+                   I_ProcGeracaoAtivo = 1
+                   CR_f77Inicializa(False, "", HSIS.NroModulo)
+               End Sub)
+            Assert.True(Ui(Function() Telas.MDIBenef.Timer1.Enabled))
+            Thread.Sleep(2500)
+            Assert.Equal("ATIVO", Ui(Function() Telas.MDIBenef.stBar.Panels(3).Text))
+            Executa("INSERT INTO SIS_RESTRICAO_HORARIO VALUES ('USR07', 0, '00:00', '24:00')")
+            Espera(Function() Telas.MDIBenef.stBar.Panels(3).Text = "BLOQUEADO")
+            Thread.Sleep(1500)
+            Dim r As Object() = Ui(Function() New Object() {Telas.MDIBenef.stBar.Panels(3).Text, Telas.MDIBenef.mnuCadastros.Enabled,
+                                                           Telas.MDIBenef.mnuArqOpc(6).Enabled, Telas.MDIBenef.mnuArqOpc(3).Enabled})
+            Assert.Equal(New Object() {"BLOQUEADO", False, False, False}, r)
+            Assert.Equal(1L, Trilha("USR07", "Módulo bloqueado por entrada em horário restrito"))
+
+            Executa("DELETE FROM SIS_RESTRICAO_HORARIO WHERE rhoCodUsuario = 'USR07'")
+            Ui(Sub()
+                   Cursor.Position = Telas.MDIBenef.PointToScreen(New Drawing.Point(150, 150))
+                   Cursor.Position = Telas.MDIBenef.PointToScreen(New Drawing.Point(170, 160))
+               End Sub)
+            Espera(Function() Telas.MDIBenef.stBar.Panels(3).Text = "ATIVO")
+            Assert.True(Ui(Function() Telas.MDIBenef.mnuArqOpc(6).Enabled And Telas.MDIBenef.mnuCadastros.Enabled))
+            Assert.Equal(1L, Trilha("USR07", "Módulo desbloqueado"))
+        Finally
+            Executa("DELETE FROM SIS_RESTRICAO_HORARIO WHERE rhoCodUsuario = 'USR07'")
+            Ui(Sub() I_ProcGeracaoAtivo = 0)
+            Espera(Function() Not I_ModBloqInatRestAcesso)
+            Ui(Sub() Telas.MDIBenef.Timer1.Enabled = False)
+        End Try
+    End Sub
+
+    ''' <summary>J8: the calendar opens on today and gives back the day picked.</summary>
+    <Fact>
+    Public Sub Calendario_DevolveODiaEscolhido()
+        UiInicia(Sub() Botao("CALENDAR"))
+        Espera(Function() Janela("Calendário") IsNot Nothing)
+        Ui(Sub()
+               With Janela("Calendário")
+                   Dim cal As MonthCalendar = .Controls.OfType(Of MonthCalendar)().First()
+                   Assert.Equal(Today, cal.SelectionStart)
+                   cal.SetDate(New Date(2024, 5, 17))
+                   .Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+               End With
+           End Sub)
+        Espera(Function() Janela("Calendário") Is Nothing)
+        Assert.Equal(New Date(2024, 5, 17), Ui(Function() I_dArgRet))
+    End Sub
+
+    ''' <summary>J9: with a "Calculadora" window open nothing is started; otherwise calc.exe is started, and its
+    ''' absence on this machine ends in the error message, the module going on.</summary>
+    <Fact>
+    Public Sub Calculadora_JaAbertaOuAusente()
+        Ui(Sub()
+               Using f As New Form With {.Text = "Calculadora"}
+                   f.Show()
+                   Botao("CALC")
+               End Using
+           End Sub)
+        Assert.Equal("", UltimasMensagens())
+        Ui(Sub() Botao("CALC"))
+        Assert.Equal("Erro 53: File not found.", UltimasMensagens())
+        Assert.True(Ui(Function() Telas.MDIBenef.Visible AndAlso Telas.MDIBenef.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault))
+    End Sub
+
+    ''' <summary>J10: the screen recorder BIN\GRAVATELA.EXE is not on this machine: the code's error message.
+    ''' Module option 9/26 set to "1" hides its button when the module starts.</summary>
+    <Fact>
+    Public Sub GravadorDeTela_AusenteDaErroEOpcaoOculta()
+        Ui(Sub() Botao("GRAVATELA"))
+        Assert.Equal("Erro 53: File not found.", UltimasMensagens())
+        Assert.Equal("visível", Ui(Function() BotaoGravador()))
+        Executa("INSERT INTO SIS_OPCAO_MODULO VALUES (9, 26, '1')")
+        Try
+            Assert.StartsWith("aberto|oculto|", I05InicioTests.EmNovaSessao(AddressOf BotaoGravador))
+        Finally
+            Executa("DELETE FROM SIS_OPCAO_MODULO WHERE opmNroModulo = 9")
+        End Try
+    End Sub
+
+    Private Shared Function BotaoGravador() As String
+        Return If(Telas.MDIBenef.Toolbar.Buttons("GRAVATELA").Item.Available, "visível", "oculto")
+    End Function
+
+    ''' <summary>J47: the options dialog saves what the user changed and the module takes it at once (option 2 is
+    ''' inverted: checked means no history).</summary>
+    <Fact>
+    Public Sub Opcoes_GravaERecarrega()
+        Try
+            UiInicia(Sub() Telas.MDIBenef.mnuOpcoes.PerformClick())
+            Espera(Function() Janela("Opções") IsNot Nothing)
+            Ui(Sub()
+                   With Janela("Opções")
+                       Dim lista As CheckedListBox = .Controls.OfType(Of CheckedListBox)().First()
+                       Assert.Equal(New Boolean() {False, True, False}, Enumerable.Range(0, 3).Select(Function(i) lista.GetItemChecked(i)).ToArray())
+                       lista.SetItemChecked(0, True)
+                       lista.SetItemChecked(2, True)
+                       .Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                   End With
+               End Sub)
+            Espera(Function() Janela("Opções") Is Nothing)
+            Assert.Equal("0=1 2=1", CStr(Valor("SELECT GROUP_CONCAT(CONCAT(opmNroOpcao, '=', opmValor) ORDER BY opmNroOpcao SEPARATOR ' ') AS V FROM SIS_OPCAO_MODULO WHERE opmNroModulo = 2")))
+            Assert.Equal(New Boolean() {True, True, False}, Ui(Function() New Boolean() {B_Opcoes.BenefPorCargo, B_Opcoes.EditaPontos, B_Opcoes.GeraHistorico}))
+        Finally
+            Executa("DELETE FROM SIS_OPCAO_MODULO WHERE opmNroModulo = 2")
+            Ui(Sub()
+                   oOpcMgr.CR_Inicializa()
+                   B_sCarregaOpcoes()
+               End Sub)
+        End Try
+    End Sub
+
+    ''' <summary>J50: the Customização menu lists the module's customizations; one runs its program (audit row),
+    ''' a missing program ends in the error message.</summary>
+    <Fact>
+    Public Sub Customizacoes_ListaEExecuta()
+        Dim r As Object() = Ui(Function()
+                                   Dim n As Short = CR_f77CarregaCustomizacoes()
+                                   With Telas.MDIBenef
+                                       Dim itens As String = .mnuCustomOpc(0).Caption & "|" & .mnuCustomOpc(1).Caption
+                                       .mnuCustomOpc(0).PerformClick()
+                                       .mnuCustomOpc(1).PerformClick()
+                                       Return New Object() {n, itens}
+                                   End With
+                               End Function)
+        Try
+            Assert.Equal(New Object() {2S, "Conferência noturna|Exportação ao banco"}, r)
+            Assert.Equal(1L, Trilha("ADMIN", "Customização C07A"))
+            Assert.Equal(0L, Trilha("ADMIN", "Customização C07B"))
+            Assert.Equal("Erro 53: File not found.", UltimasMensagens())
+        Finally
+            Ui(Sub() CR_s77FechaCustomizacoes())
+        End Try
+    End Sub
+
+    ''' <summary>J51: help (toolbar or menu) opens AJUDA\CRBen77.chm; no such file here: the code's message.</summary>
+    <Fact>
+    Public Sub Ajuda_SemArquivoDaMensagem()
+        Ui(Sub() Botao("AJUDA"))
+        Dim msg As String = UltimasMensagens()
+        Assert.StartsWith("Erro 53: Arquivo de ajuda não encontrado: ", msg)
+        Assert.EndsWith("AJUDA\CRBen77.chm", msg)
+    End Sub
+
+    ''' <summary>J52: "Sobre o Mitadex..." shows the session's facts (user, company, database, no password).</summary>
+    <Fact>
+    Public Sub InfoSessao_MostraOsDadosDaSessao()
+        UiInicia(Sub() Telas.MDIBenef.mnuAjuOpc(2).PerformClick())
+        Espera(Function() Aberta(Of f77InfoSessao)() IsNot Nothing)
+        Dim texto As String = Ui(Function() Aberta(Of f77InfoSessao)().txInfo.Text)
+        Ui(Sub() Aberta(Of f77InfoSessao)().cmdOK.PerformClick())
+        Espera(Function() Aberta(Of f77InfoSessao)() Is Nothing)
+        Assert.Contains("Usuário: ADMIN (Administrador)", texto)
+        Assert.Contains("Empresa: 001 - Metalúrgica Horizonte Ltda", texto)
+        Assert.Contains("Database=admben", texto)
+        Assert.DoesNotContain("Password", texto, StringComparison.OrdinalIgnoreCase)
+    End Sub
+End Class

@@ -1,0 +1,209 @@
+''' <summary>Issue 17 (J36-J41): Benefícios Individuais › Opção Individual, opened as a user does: company 001,
+''' the menu, a person typed in the selector.</summary>
+Public Class I17OpcaoIndividualTests
+    Implements IDisposable
+
+    Public Sub New()
+        Sessao.Inicia()
+        Sessao.Recarrega("i17.sql")
+        UltimasMensagens()
+        CRPLst80.PL.EscolhaAutomatica = Nothing
+        Opcoes(False, True, True)
+        Ui(Sub()
+               With Telas.MDIBenef.cbEmpresa
+                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
+               End With
+               Telas.MDIBenef.mnuIndOpc(0).PerformClick()
+           End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CRPLst80.PL.EscolhaAutomatica = Nothing
+        Ui(Sub()
+               HSIS.CustomID = ""
+               For Each f As Form In Application.OpenForms.OfType(Of VBLibrary.VB6Form)().Where(Function(x) TypeOf x IsNot MDIBenef).ToList()
+                   VBLibrary.VB6Methods.Unload6(f)
+               Next
+           End Sub)
+    End Sub
+
+    ''' <summary>The module options through the Opções dialog (option 2 is inverted: checked = no history).</summary>
+    Private Shared Sub Opcoes(ByVal porCargo As Boolean, ByVal editaPontos As Boolean, ByVal geraHistorico As Boolean)
+        CROpcMgr80.CRGerenciadorOpcoes.EscolhaAutomatica = Function(d, a) New Boolean() {porCargo, editaPontos, Not geraHistorico}
+        Try
+            Ui(Sub() Telas.MDIBenef.mnuOpcoes.PerformClick())
+        Finally
+            CROpcMgr80.CRGerenciadorOpcoes.EscolhaAutomatica = Nothing
+        End Try
+    End Sub
+
+    Private Shared ReadOnly Property Tela As f77BenefOpcaoIndivid
+        Get
+            Return Telas.f77BenefOpcaoIndivid
+        End Get
+    End Property
+
+    ''' <summary>The person typed in the selector.</summary>
+    Private Shared Sub Seleciona(ByVal matricula As String)
+        Ui(Sub() Tela.CRMATR1.CR_Busca(matricula))
+    End Sub
+
+    Private Shared Function Linha(ByVal g As VBLibrary.VB6MSFlexGrid, ByVal r As Integer) As String
+        Return String.Join("|", Enumerable.Range(0, g.Cols).Select(Function(c) g.get_TextMatrix(r, c)))
+    End Function
+
+    ''' <summary>J36: the collaborator's beneficiaries (relation from TIPO_DEPEND) and points total / used / balance.</summary>
+    <Fact>
+    Public Sub Seleciona_MostraBeneficiariosEPontos()
+        Seleciona("1701")
+        Dim r As String() = Ui(Function() New String() {Linha(Tela.grDepend, 1), Linha(Tela.grDepend, 2), Linha(Tela.grDepend, 3),
+                                                         Tela.lblPtsTot.Caption & "/" & Tela.lblPtsUsados.Caption & "/" & Tela.lblPtsSaldo.Caption})
+        Assert.Equal({"0|Rita Souza Campos|1|Titular|Colaborador", "1|Paulo Campos|2|Dependente|Cônjuge",
+                      "2|Davi Campos|2|Dependente|Filho(a)", "100/20/80"}, r)
+        Seleciona("1702")
+        Assert.Equal("50/20/30", Ui(Function() Tela.lblPtsTot.Caption & "/" & Tela.lblPtsUsados.Caption & "/" & Tela.lblPtsSaldo.Caption))
+        Assert.Equal("", UltimasMensagens())
+    End Sub
+
+    ''' <summary>J37: "..." and SALVA set the person's total points (a wrong number gets the code's message).</summary>
+    <Fact>
+    Public Sub Pontos_GravaOTotalDaPessoa()
+        Seleciona("1701")
+        Ui(Sub()
+               Tela.cmdPontosCadastro.PerformClick()
+               Tela.txNroPtsCad.Text = "-3"
+               Tela.CRTBAR1.CR_ClicaBotao(6)
+           End Sub)
+        Assert.Equal("Número de pontos inválido.", UltimasMensagens())
+        Ui(Sub()
+               Tela.txNroPtsCad.Text = "120"
+               Tela.CRTBAR1.CR_ClicaBotao(6)
+           End Sub)
+        Assert.Equal("120/20/100", Ui(Function() Tela.lblPtsTot.Caption & "/" & Tela.lblPtsUsados.Caption & "/" & Tela.lblPtsSaldo.Caption))
+        Seleciona("1702")
+        Ui(Sub()
+               Tela.cmdPontosCadastro.PerformClick()
+               Tela.txNroPtsCad.Text = ""
+               Tela.CRTBAR1.CR_ClicaBotao(6)
+           End Sub)
+        Assert.Equal("1701=120 1702=0", Valor("SELECT GROUP_CONCAT(CONCAT(pffCodPessoa, '=', pffNroPontosBenef) ORDER BY pffCodPessoa SEPARATOR ' ') AS V FROM PESSOA_FIS_FUNC WHERE pffCodPessoa IN (1701, 1702)"))
+        Assert.Equal("", UltimasMensagens())
+    End Sub
+
+    ''' <summary>The pick-lists choose the row whose first column is codigo.</summary>
+    Private Shared Sub Escolhe(ByVal codigo As String)
+        CRPLst80.PL.EscolhaAutomatica = Function(pl, linhas) linhas.FindIndex(Function(l) l(0) = codigo)
+    End Sub
+
+    ''' <summary>Clicks the beneficiary's row and "Benefícios Contratados" (modal).</summary>
+    Private Shared Function AbreContratados(ByVal linha As Integer) As f77BenefOpcaoIndivEdita
+        Ui(Sub() Tela.grDepend.ClicaCelula(linha, 0))
+        UiInicia(Sub() Tela.cmdListaBenefs.PerformClick())
+        Espera(Function() If(Aberta(Of f77BenefOpcaoIndivEdita)()?.Visible, False))
+        Return Ui(Function() Aberta(Of f77BenefOpcaoIndivEdita)())
+    End Function
+
+    ''' <summary>Runs what asks for the history date and answers it.</summary>
+    Private Shared Sub ComHistorico(ByVal acao As Action, ByVal data As String)
+        UiInicia(acao)
+        Espera(Function() If(Aberta(Of f76BenefGeraHistorico)()?.Visible, False))
+        Ui(Sub()
+               With Aberta(Of f76BenefGeraHistorico)()
+                   .txeDtOcorr.Text = data
+                   .cmdOK.PerformClick()
+               End With
+           End Sub)
+        Espera(Function() Aberta(Of f76BenefGeraHistorico)() Is Nothing)
+    End Sub
+
+    Private Shared Function Opcoes(ByVal pessoa As Integer) As String
+        Return CStr(Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bopNroDependente, bopCodBeneficio, bopCodPlano, bopNroFaixa, bopTipoBeneficiario, bopEnquadramento) ORDER BY bopNroDependente, bopCodBeneficio SEPARATOR ', ') AS V FROM BNF_OPCAO_PESSOA WHERE bopCodPessoa = " & pessoa))
+    End Function
+
+    Private Shared Function Historico(ByVal pessoa As Integer, ByVal desde As String) As String
+        Return CStr(Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bhiNroBeneficiario, bhiDataOcorrencia, bhiTipoOcorrencia, bhiCodBeneficio, bhiCodPlano, bhiNroFaixaEsp, bhiNroPtsUsados, bhiNroFaixa) ORDER BY bhiDataOcorrencia, bhiNroBeneficiario SEPARATOR ', ') AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = " & pessoa & " AND bhiDataOcorrencia >= '" & desde & "'"))
+    End Function
+
+    ''' <summary>J38: a dependant's benefit is included, its band changed and then removed; each step asks for the
+    ''' history date and writes a history row with the band's points (negative on removal).</summary>
+    <Fact>
+    Public Sub BeneficiosContratados_IncluiAlteraEExcluiComHistorico()
+        Seleciona("1701")
+        Dim e As f77BenefOpcaoIndivEdita = AbreContratados(3)
+        Ui(Sub()
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("17AM") : e.cmdPlst(0).PerformClick()
+               Escolhe("ENF") : e.cmdPlst(1).PerformClick()
+               e.chkEnquadramento.Value = VBLibrary.VBRUN.CheckBoxConstants.vbUnchecked
+           End Sub)
+        ComHistorico(Sub() e.CRTBAR1.CR_ClicaBotao(6), "15/07/2024")
+        Assert.Equal("0 17AM ENF 2 1 1, 1 17AM ENF 2 2 0, 2 17AM ENF 1 2 1", Opcoes(1701))
+        Assert.Equal("17AM|Assistência Médica 17|ENF|Enfermaria 17|1|Não|", Ui(Function() Linha(e.grBnfDep, 1)))
+        Ui(Sub()
+               e.grBnfDep.ClicaCelula(1, 0)
+               e.cbFaixa.ListIndex = 1
+           End Sub)
+        ComHistorico(Sub() e.CRTBAR1.CR_ClicaBotao(6), "01/08/2024")
+        ComHistorico(Sub()
+                         e.grBnfDep.ClicaCelula(1, 0)
+                         e.CRTBAR1.CR_ClicaBotao(5)
+                     End Sub, "31/08/2024")
+        Assert.Equal("0 17AM ENF 2 1 1, 1 17AM ENF 2 2 0", Opcoes(1701))
+        Assert.Equal("2 2024-07-15 0 17AM ENF 1 4 Faixa 1-Valor: 80,00000, 2 2024-08-01 1 17AM ENF 2 5 Faixa 2 Valor: 90,00000, " &
+                     "2 2024-08-31 2 17AM ENF 2 -5 Faixa 2 Valor: 90,00000", Historico(1701, "2024-07-01"))
+        Assert.Equal("Confirma a exclusão?", UltimasMensagens())
+    End Sub
+
+    ''' <summary>Opens a modal screen with what acao does and returns it once shown.</summary>
+    Private Shared Function Abre(Of F As Form)(ByVal acao As Action) As F
+        UiInicia(acao)
+        Espera(Function() If(Aberta(Of F)()?.Visible, False))
+        Return Ui(Function() Aberta(Of F)())
+    End Function
+
+    ''' <summary>J39: the holder's history: an occurrence is included (the empty date gets the code's message), one
+    ''' edited and one removed; back on the main screen the points used are read again.</summary>
+    <Fact>
+    Public Sub Historico_IncluiAlteraEExcluiOcorrencias()
+        Seleciona("1701")
+        Ui(Sub() Tela.grDepend.ClicaCelula(1, 0))
+        Dim h As f77BenefHistorico = Abre(Of f77BenefHistorico)(Sub() Tela.cmdHistorico.PerformClick())
+        Assert.Equal("01/03/2024|Alteração|17AM|Assistência Médica 17|ENF|Enfermaria 17|Faixa 2-Valor: 250,00000|100|5|",
+                     Ui(Function() Linha(h.grHist, 1)))
+        Dim ed As f77BenefHistIndivEdita = Abre(Of f77BenefHistIndivEdita)(Sub() h.CRTBAR1.CR_ClicaBotao(3))
+        Ui(Sub()
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.txeDtOcorr.Text = "20/09/2024"
+               ed.optTipo(1).Value = True
+               Escolhe("17AM") : ed.cmdPlst(0).PerformClick()
+               Escolhe("APT") : ed.cmdPlst(1).PerformClick()
+               ed.cbFaixa.ListIndex = 1
+               ed.txPtsUsados.Text = "25"
+               ed.txObserv.Text = "Troca de plano"
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.CRTBAR1.CR_ClicaBotao(1)
+           End Sub)
+        Espera(Function() Aberta(Of f77BenefHistIndivEdita)() Is Nothing)
+        ed = Abre(Of f77BenefHistIndivEdita)(Sub()
+                                                 h.grHist.ClicaCelula(1, 0)
+                                                 h.CRTBAR1.CR_ClicaBotao(4)
+                                             End Sub)
+        Ui(Sub()
+               ed.txPtsUsados.Text = "30"
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.CRTBAR1.CR_ClicaBotao(1)
+           End Sub)
+        Espera(Function() Aberta(Of f77BenefHistIndivEdita)() Is Nothing)
+        Ui(Sub()
+               h.grHist.ClicaCelula(2, 0)
+               h.CRTBAR1.CR_ClicaBotao(5)
+               h.CRTBAR1.CR_ClicaBotao(1)
+           End Sub)
+        Espera(Function() Aberta(Of f77BenefHistorico)() Is Nothing)
+        Assert.Equal("0 2024-01-10 0 17AM ENF 1 10 Faixa 1-Valor: 150,00000, 1 2024-01-10 0 17AM ENF 0 5 Automática, " &
+                     "0 2024-09-20 1 17AM APT 1 30 Faixa 1-Valor: 300,00000", Historico(1701, "2024-01-01"))
+        Assert.Equal("Troca de plano 100", Valor("SELECT CONCAT_WS(' ', bhiObservacao, bhiNroPontos) AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = 1701 AND bhiCodPlano = 'APT'"))
+        Assert.Equal("100/45/55", Ui(Function() Tela.lblPtsTot.Caption & "/" & Tela.lblPtsUsados.Caption & "/" & Tela.lblPtsSaldo.Caption))
+        Assert.Equal("Data inválida ou não informada. | Confirma a exclusão?", UltimasMensagens())
+    End Sub
+End Class
