@@ -277,9 +277,9 @@ Erro:
     ''' </summary>
     Public Function CR_fGetMascEdicao(ByVal pTipo As Short, ByVal pEscopo As String, ByRef pMascara As String, ByRef pFormato As String) As Short
         Select Case pTipo
-            Case 4 : pMascara = "##.###.###/####-##"
-            Case 5 : pMascara = "##.###.#####/##"
-            Case 6 : pMascara = "###.###.###-##"
+            Case 4 : pMascara = "##\.###\.###\/####\-##"
+            Case 5 : pMascara = "##\.###\.#####\/##"
+            Case 6 : pMascara = "###\.###\.###\-##"
             Case Else : Return 1
         End Select
         pFormato = Replace(pMascara, "#", "@")

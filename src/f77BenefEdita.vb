@@ -69,7 +69,6 @@ Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
     On Error GoTo Trata_Erro
 
     Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
-    System.IO.File.AppendAllText("/tmp/dbg08.txt", "click " & button.Key & vbLf)
     Select Case button.Key
         Case "SAI"
             VB6Methods.Unload6(Me)
@@ -123,7 +122,6 @@ Private Sub CRTBAR1_Clicado(ByVal button As VB6Button)
     End Select
 
 Sai:
-    System.IO.File.AppendAllText("/tmp/dbg08.txt", "sai " & Err.Number & vbLf)
     Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
     Exit Sub
 
@@ -209,7 +207,6 @@ Private Sub Form_Load() Handles MyBase.Load
 End Sub
 
 Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
-    System.IO.File.AppendAllText("/tmp/dbg08.txt", "query " & UnloadMode & " " & CRTBAR1.CR_BotaoAtivo(crEnumTBBotoes.BOTAO_GRAVAR) & vbLf)
 
     If (CRTBAR1.CR_BotaoAtivo(crEnumTBBotoes.BOTAO_GRAVAR) = True) Then
         ' On Yes the close is cancelled and Save is clicked instead. On any other answer the form

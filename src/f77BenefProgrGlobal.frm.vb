@@ -47,7 +47,7 @@ Imports ADODB
 			If .Retorno = 0 Then
 				' With points per range, the box is cleared here and filled later by cbFaixa_Click
 				' from the chosen range.
-				If .PontosPorFaixa = 1 Then
+				If .PontosPorFaixa = 0 Then
 					fPontoPorFaixa = True
 					txPtsUsados.Text = ""
 					lblTitNroPontos.Caption = "Número de pontos por Faixa de Valores"

@@ -142,7 +142,7 @@ L1:         CR77Lib.oErr.CR_TrataErros(Err.Number, ErrorToString(), 0, "Carrega 
             chkEnqOrig.Value = .Enquadramento
             sGetNroPontosBeneficio(.CodBeneficio)
             If fPontoPorFaixa Then
-                txPtsUsados.Text = B_fGetFaixaPontos(.CodBeneficio, .CodPlano, B_apbTipoBeneficiario, .NroFaixa + 1)
+                txPtsUsados.Text = B_fGetFaixaPontos(.CodBeneficio, .CodPlano, B_apbTipoBeneficiario, .NroFaixa)
             End If
             ' For a change, the proposal starts as a copy of the current benefit and the
             ' benefit picker stays disabled, so only plan, band and framing can differ.
@@ -256,7 +256,7 @@ L1:         CR77Lib.oErr.CR_TrataErros(Err.Number, ErrorToString(), 0, "Carrega 
                         cmdPlst(1).SetFocus()
                         Exit Sub
                     End If
-                    If txCodBenef.Text = B_Beneficio.CodBeneficio And txCodPlano.Text = B_Beneficio.CodPlano And cbFaixa.ListIndex = B_Beneficio.NroFaixa Then
+                    If txCodBenef.Text = B_Beneficio.CodBeneficio And txCodPlano.Text = B_Beneficio.CodPlano And cbFaixa.ListIndex + 1 = B_Beneficio.NroFaixa Then
                         CR77Lib.oErr.CR_Msg(539, 16, "Crítica")
                         Exit Sub
                     End If
@@ -450,7 +450,7 @@ L4:         lwRetVal = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 1
                 lblPlano.Caption = PL1.Retorno2
                 With oOpcInd
                     .CodPessoa = B_BEN.P_opcCodPessoa
-                    .NroDependente = B_BEN.P_opcNroBeneficiario
+                    .NroDependente = B_BEN.B_apbNroBeneficiario
                     .CodBeneficio = txCodBenef.Text
                     .CodPlano = txCodPlano.Text
                     .TotalSet = False

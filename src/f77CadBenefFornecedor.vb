@@ -170,7 +170,7 @@ Friend Class f77CadBenefFornecedor
 
             Case "EXCLUI"
 
-                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, 3, 0) Then
+                If Not CR_f76ChecaUsrPriv(sUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExc, 0) Then
                     Exit Sub
                 End If
 

@@ -17,12 +17,12 @@ Public Class I05InicioTests
     End Sub
 
     ''' <summary>The start chain's login, objects and company list for another user.</summary>
-    Private Sub Entra(ByVal usuario As String)
+    Friend Shared Sub Entra(ByVal usuario As String)
         Assert.True(Ui(Function() CR_f77Login(False, False, usuario) AndAlso CR_f77BootUp() AndAlso CR_f76CarregaEmpresasUsuario()))
     End Sub
 
     ''' <summary>Picks the company in the MDI selector as a user does (a fresh choice, so cbEmpresa_Click runs).</summary>
-    Private Shared Sub Seleciona(ByVal codigo As String)
+    Friend Shared Sub Seleciona(ByVal codigo As String)
         Dim cb As VBLibrary.VB6ComboBox = Telas.MDIBenef.cbEmpresa, i As Integer
         For i = 0 To cb.ListCount - 1
             If cb.List(i).StartsWith(codigo) Then Exit For

@@ -14,7 +14,7 @@ Public Class I07MDITests
         Sessao.Recarrega("i07.sql")
         CRCalUnv80.CRCalendario.EscolhaAutomatica = Nothing
         CROpcMgr80.CRGerenciadorOpcoes.EscolhaAutomatica = Nothing
-        Ui(Sub() Seleciona("001"))
+        Ui(Sub() I05InicioTests.Seleciona("001"))
         UltimasMensagens()
     End Sub
 
@@ -24,19 +24,7 @@ Public Class I07MDITests
                    VBLibrary.VB6Methods.Unload6(f)
                Next
            End Sub)
-        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then
-            Assert.True(Ui(Function() CR_f77Login(False, False, "ADMIN") AndAlso CR_f77BootUp() AndAlso CR_f76CarregaEmpresasUsuario()))
-        End If
-    End Sub
-
-    ''' <summary>Picks the company in the MDI selector as a user does (a fresh choice, so cbEmpresa_Click runs).</summary>
-    Private Shared Sub Seleciona(ByVal codigo As String)
-        Dim cb As VBLibrary.VB6ComboBox = Telas.MDIBenef.cbEmpresa, i As Integer
-        For i = 0 To cb.ListCount - 1
-            If cb.List(i).StartsWith(codigo) Then Exit For
-        Next
-        If cb.ListIndex = i Then cb.ListIndex = If(i = 0, 1, 0)
-        cb.ListIndex = i
+        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then I05InicioTests.Entra("ADMIN")
     End Sub
 
     Private Shared Sub Executa(ByVal sql As String)
@@ -115,15 +103,16 @@ Public Class I07MDITests
         End Try
     End Sub
 
-    ''' <summary>J7: USR07 works under restricted hours. The start chain's timer locks the module when his period
-    ''' begins (audit row, menus and Sair off); a generation is running, so the login waits for input: the user
-    ''' moves the mouse and the internal login unlocks it.</summary>
+    ''' <summary>J7: USR07 works under restricted hours, with no idle limit. The start chain's timer leaves the
+    ''' module alone outside his period and locks it when the period begins (audit row, menus and Sair off); a
+    ''' generation is running, so the login waits for input: the user moves the mouse and the internal login
+    ''' unlocks it.</summary>
     <Fact>
     Public Sub BloqueioAutomatico_HorarioRestritoEDesbloqueioNaEntrada()
         Try
-            Assert.True(Ui(Function() CR_f77Login(False, False, "USR07") AndAlso CR_f77BootUp() AndAlso CR_f76CarregaEmpresasUsuario()))
+            I05InicioTests.Entra("USR07")
             Ui(Sub()
-                   Seleciona("001")
+                   I05InicioTests.Seleciona("001")
                    I_ProcGeracaoAtivo = 1
                    CR_f77Inicializa(False, "", HSIS.NroModulo)
                End Sub)

@@ -69,9 +69,14 @@ Public Class I08BeneficiosTests
         Espera(Function() Aberta(Of f77BenefEdita)() IsNot Nothing)
     End Sub
 
-    ''' <summary>SALVA of the edit screen.</summary>
+    ''' <summary>SALVA of the edit screen (it stays open).</summary>
     Private Shared Sub Salva()
         Botao(Function() Aberta(Of f77BenefEdita)().CRTBAR1, BOTAO_GRAVAR)
+    End Sub
+
+    Private Shared Sub Sai()
+        Botao(Function() Aberta(Of f77BenefEdita)().CRTBAR1, crBotaoSair)
+        Espera(Function() Aberta(Of f77BenefEdita)() Is Nothing)
     End Sub
 
     <Fact>
@@ -105,15 +110,11 @@ Public Class I08BeneficiosTests
            End Sub)
         Assert.Equal("Odonto Mais", Ui(Function() Aberta(Of f77BenefEdita)().lblPrest.Caption))
         Salva()
-        Threading.Thread.Sleep(2000)
-        Dim d1 As String = Ui(Function() String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Visible & ":" & CType(x, VBLibrary.VB6Form).MousePointer)))
-        Ui(Sub() VBLibrary.VB6Methods.Unload6(Aberta(Of f77BenefEdita)()))
-        Threading.Thread.Sleep(1000)
-        Assert.True(False, d1 & " || " & UltimasMensagens() & "|" & Ui(Function() String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & ":" & x.Visible))) & "|" & Ui(Function() Beneficios()))
-        Espera(Function() Aberta(Of f77BenefEdita)() Is Nothing)
         Assert.Equal("001|08CR|Auxílio Creche I08|98765432000110||7|1|0|0",
                      Valor("SELECT CONCAT_WS('|', bnfCodEmpresa, bnfCodBeneficio, bnfDenominacao, bnfCodPrestador, bnfReserva, bnfNroPontos," &
                            " bnfPontosPorFaixa, bnfHabilitado, bnfAssistMedica) AS V FROM BENEFICIO WHERE bnfCodBeneficio = '08CR'"))
+        Assert.False(Ui(Function() Aberta(Of f77BenefEdita)().txCodBenef.Enabled))
+        Sai()
         Espera(Function() Beneficios().Contains("08CR-Auxílio Creche I08    (Habilitado)"))
 
         ' the node's benefit opens loaded; it is disabled and made a health benefit with its table code
@@ -135,10 +136,10 @@ Public Class I08BeneficiosTests
                End With
            End Sub)
         Salva()
-        Espera(Function() Aberta(Of f77BenefEdita)() Is Nothing)
         Assert.Equal("Odontológico Plus I08|98765432000110|#TAB08|5|1|1|1",
                      Valor("SELECT CONCAT_WS('|', bnfDenominacao, bnfCodPrestador, bnfReserva, bnfNroPontos, bnfPontosPorFaixa, bnfHabilitado," &
                            " bnfAssistMedica) AS V FROM BENEFICIO WHERE bnfCodEmpresa = '001' AND bnfCodBeneficio = '08OD'"))
+        Sai()
         Espera(Function() Not Beneficios().Contains("08OD"))
         Assert.Equal("", UltimasMensagens())
     End Sub
@@ -169,8 +170,7 @@ Public Class I08BeneficiosTests
         Assert.Equal("Assistência Médica I08", Valor("SELECT bnfDenominacao AS V FROM BENEFICIO WHERE bnfCodBeneficio = '08AM'"))
 
         Respostas.Enqueue(MsgBoxResult.No)
-        Botao(Function() Aberta(Of f77BenefEdita)().CRTBAR1, crBotaoSair)
-        Espera(Function() Aberta(Of f77BenefEdita)() Is Nothing)
+        Sai()
         Assert.Equal("A tela tem uma operação em andamento. Deseja concluí-la pela barra de ferramentas?", UltimasMensagens())
         Assert.Equal("08AM; 08OD; 08VT", Linhas("SELECT bnfCodBeneficio AS x FROM BENEFICIO"))
     End Sub

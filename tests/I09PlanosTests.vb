@@ -67,8 +67,8 @@ Public Class I09PlanosTests
 
     ''' <summary>plan/type/band=value (age from-to, company %, points) of the bands in the table.</summary>
     Private Shared Function Faixas(Optional ByVal tabela As String = "BNF_PLANO_VALOR") As String
-        Return Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', bpvValor + 0, ' (', bpvIdadeInicial, '-'," &
-                      " bpvIdadeLimite, ', ', bpvPercEmpresa + 0, '%, ', bpvNroPontos, ')') AS x FROM " & tabela)
+        Return Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE), ' (', bpvIdadeInicial, '-'," &
+                      " bpvIdadeLimite, ', ', CAST(bpvPercEmpresa AS DOUBLE), '%, ', bpvNroPontos, ')') AS x FROM " & tabela)
     End Function
 
     Private Shared Function Nos(ByVal arvore As VBLibrary.VB6TreeView) As String
@@ -99,6 +99,7 @@ Public Class I09PlanosTests
            End Sub)
         Assert.Equal("Inclui Plano de Benefício|PC|Percentual do salário", Ui(Function() f.lblTitulo.Caption & "|" & f.txUnidade.Text & "|" & f.lblUnidade.Caption))
         Botao(Function() f.CRTBAR1, BOTAO_GRAVAR)
+        Botao(Function() f.CRTBAR1, crBotaoSair)
         EsperaFechar(Of f77BenefPlanoEdita)()
         Assert.Equal("001/09AM/COP/Coparticipação I09/PC/1/1",
                      Valor("SELECT CONCAT_WS('/', bnpCodEmpresa, bnpCodBeneficio, bnpCodPlano, bnpDenominacao, bnpUnidade, bnpAnoMes," &
@@ -115,6 +116,7 @@ Public Class I09PlanosTests
                f.opAdmLim(0).Value = True
            End Sub)
         Botao(Function() f.CRTBAR1, BOTAO_GRAVAR)
+        Botao(Function() f.CRTBAR1, crBotaoSair)
         EsperaFechar(Of f77BenefPlanoEdita)()
         Assert.Equal("Odontológico I09/VL/0/0", Valor("SELECT CONCAT_WS('/', bnpDenominacao, bnpUnidade, bnpAnoMes, bnpUsaValorAdicional) AS V" &
                                                      " FROM BNF_BENEFICIO_PLANO WHERE bnpCodPlano = 'ODO'"))
@@ -243,7 +245,7 @@ Public Class I09PlanosTests
            End Sub)
         Assert.Equal("Exclusão não permitida: existem registros vinculados em" & vbCrLf & "Opção Individual", UltimasMensagens())
         Assert.Equal("APT/1/1=400 (0-0, 50%, 0); APT/2/1=250 (0-0, 20%, 0)", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/'," &
-                     " bpvNroFaixa, '=', bpvValor + 0, ' (', bpvIdadeInicial, '-', bpvIdadeLimite, ', ', bpvPercEmpresa + 0, '%, ', bpvNroPontos, ')') AS x" &
+                     " bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE), ' (', bpvIdadeInicial, '-', bpvIdadeLimite, ', ', CAST(bpvPercEmpresa AS DOUBLE), '%, ', bpvNroPontos, ')') AS x" &
                      " FROM BNF_PLANO_VALOR WHERE bpvCodPlano = 'APT'"))
     End Sub
 
@@ -262,9 +264,9 @@ Public Class I09PlanosTests
         Assert.Equal("Reajuste Realizado com sucesso!", UltimasMensagens())
         Assert.Equal("ENF/1/1=210 (0-29, 50%, 2) antes 200 +0 5%; ENF/1/2=367.5 (30-0, 40%, 3) antes 350 +0 5%; " &
                      "ENF/2/1=126 (0-0, 0%, 1) antes 120 +0 5%",
-                     Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', bpvValor + 0, ' (', bpvIdadeInicial, '-'," &
-                            " bpvIdadeLimite, ', ', bpvPercEmpresa + 0, '%, ', bpvNroPontos, ') antes ', bpvValorAntigo + 0, ' +'," &
-                            " bpvValorAdicional + 0, ' ', bpvPercentual + 0, '%') AS x FROM BNF_PLANO_VALOR_TEMP"))
+                     Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE), ' (', bpvIdadeInicial, '-'," &
+                            " bpvIdadeLimite, ', ', CAST(bpvPercEmpresa AS DOUBLE), '%, ', bpvNroPontos, ') antes ', CAST(bpvValorAntigo AS DOUBLE), ' +'," &
+                            " CAST(bpvValorAdicional AS DOUBLE), ' ', CAST(bpvPercentual AS DOUBLE), '%') AS x FROM BNF_PLANO_VALOR_TEMP"))
         Assert.Contains("ENF/1/1=200 (0-29, 50%, 2)", Faixas())
 
         Dim v As F77VisualizaReajuste = AbreModal(Of F77VisualizaReajuste)(Sub() f.cmdVisualiza.PerformClick())
@@ -284,7 +286,7 @@ Public Class I09PlanosTests
         Dim r As String = Ui(Function() IO.File.ReadAllText(CRRelMgr80.CRGerenciadorRelatorios.UltimoArquivo))
         Assert.Contains("RPT\rbbeesT.rpt", r)
         Assert.Contains("Fórmula de seleção: {BENEFICIO.bnfCodEmpresa} = '001' AND {PRESTADOR_BENEFICIO.prsCodEmpresa} = '001'" &
-                        " AND {BENEFICIO.bnfCodBeneficio} = '09AM'" & vbCrLf, r)
+                        " AND {BENEFICIO.bnfCodBeneficio} = '09AM'" & vbLf, r)
     End Sub
 
     ''' <summary>APT uses an additional value: 10% plus 5.00 gives 400 → 445 and 250 → 280. The checks: nothing to
@@ -309,7 +311,7 @@ Public Class I09PlanosTests
                f.txValorAdicional.Text = "5"
                f.cmdReajuste.PerformClick()
            End Sub)
-        Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', bpvValor + 0)" &
+        Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE))" &
                                                        " AS x FROM BNF_PLANO_VALOR_TEMP"))
         Respostas.Enqueue(MsgBoxResult.No)
         Ui(Sub()
@@ -317,7 +319,7 @@ Public Class I09PlanosTests
                f.cmdReajuste.PerformClick()
            End Sub)
         Assert.Equal("Já existe um reajuste para este plano, deseja substituir o reajuste atual?", UltimasMensagens())
-        Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', bpvValor + 0)" &
+        Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE))" &
                                                        " AS x FROM BNF_PLANO_VALOR_TEMP"))
     End Sub
 End Class

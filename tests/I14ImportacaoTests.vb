@@ -129,6 +129,8 @@ Public Class I14ImportacaoTests
                             "finDataCompet = 201405"))
         Assert.Equal("4 14000000000191 1401 001_1401_201405_01/05/2014_0_maio.csv 2014-06-05",
                      Valor("SELECT CONCAT_WS(' ', COUNT(*), MIN(finCodFornecedor), MIN(finCodBeneficio), MAX(finCodigoIdentificacao), MAX(finDataPagto)) AS V FROM FICHAFINANC_DETALHE_BENEF WHERE finDataCompet = 201405 AND finCodigoIdentificacaoTipo = 1"))
+        ' the log and the audit trail name the file chosen
+        Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) AS V FROM SIS_TRILHA_AUDITORIA WHERE traTexto = 'Importação Movimento Planos de Saúde maio.csv'")))
         Dim textoLog As String = Log()
         Assert.Contains("Erro: Nenhum colaborador localizado com o CPF informado! Linha Processada: 5", textoLog)
         Assert.Contains("Erro: Nome do titular não informado! Linha Processada: 6", textoLog)

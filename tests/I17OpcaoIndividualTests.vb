@@ -206,4 +206,67 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("100/45/55", Ui(Function() Tela.lblPtsTot.Caption & "/" & Tela.lblPtsUsados.Caption & "/" & Tela.lblPtsSaldo.Caption))
         Assert.Equal("Data inválida ou não informada. | Confirma a exclusão?", UltimasMensagens())
     End Sub
+
+    Private Shared Function Arvore(ByVal p As f77BenefProgramacao) As String
+        Return Ui(Function() String.Join("|", Enumerable.Range(1, p.TVProg.Nodes.Count).Select(Function(i) p.TVProg.Nodes(i).Text)))
+    End Function
+
+    Private Shared Function Programadas() As String
+        Return CStr(Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', apbCompetVigencia, apbNroDependente, apbTipoRegistro, apbCodBeneficio, apbCodPlano, apbNroFaixa, apbCodBenefProp, apbCodPlanoProp, apbNroFaixaProp, apbNroPtsUsados, apbOperacao, apbExecutado, apbEnquadramento) ORDER BY apbCompetVigencia, apbNroDependente SEPARATOR ', ') AS V FROM BNF_BENEF_ALTPROG WHERE apbCodPessoa = 1701"))
+    End Function
+
+    ''' <summary>A click on a node of the schedule tree: the node click first runs INCLUI, which opens the edit
+    ''' screen; the user leaves it (SAI) and the node stays selected for EXCLUI.</summary>
+    Private Shared Sub ClicaNo(ByVal p As f77BenefProgramacao, ByVal chave As String)
+        Dim ed As f77BenefProgramacaoEdita = Abre(Of f77BenefProgramacaoEdita)(Sub() p.TVProg.ClicaNo(p.TVProg.Nodes(chave)))
+        Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(1))
+        Espera(Function() Aberta(Of f77BenefProgramacaoEdita)() Is Nothing)
+    End Sub
+
+    ''' <summary>J40: the collaborator's schedule: the son's inclusion and the holder's change of band (chosen in the
+    ''' list of contracted benefits) are scheduled for 2025/03, then the holder's is removed. An invalid competence
+    ''' and a proposal equal to the current benefit get the code's messages.</summary>
+    <Fact>
+    Public Sub Programacao_IncluiEExcluiAlteracoes()
+        Seleciona("1701")
+        Dim p As f77BenefProgramacao = Abre(Of f77BenefProgramacao)(Sub() Tela.cmdProgramacao.PerformClick())
+        Assert.Equal("Alterações Programadas|Vigência: 2024/06|2 - Dep 2 - Davi Campos|Inclui |Benefício: 17AM-Assistência Médica 17|" &
+                     "Plano: ENF - Enfermaria 17|Faixa: Faixa: 1-Valor: 80,00000|Vigência: 2025/02|2 - Dep 1 - Paulo Campos|Altera |" &
+                     "Benefício: 17AM-Assistência Médica 17|Plano: APT - Apartamento 17|Faixa: Faixa: 1-Valor: 120,00000", Arvore(p))
+        Dim ed As f77BenefProgramacaoEdita = Abre(Of f77BenefProgramacaoEdita)(Sub() p.CRTBAR1.CR_ClicaBotao(3))
+        Ui(Sub()
+               ed.cbBeneficiario.ListIndex = 2
+               ed.optOperacao(1).Value = True
+               Escolhe("17AM") : ed.cmdPlst(0).PerformClick()
+               Escolhe("APT") : ed.cmdPlst(1).PerformClick()
+               ed.txeDtIniVigencia.Text = "2025/13"
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.txeDtIniVigencia.Text = "2025/03"
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.cbBeneficiario.ListIndex = 0
+               ed.optOperacao(0).Value = True
+           End Sub)
+        Dim l As f77BenefListaContratados = Abre(Of f77BenefListaContratados)(Sub() ed.cmdLista.PerformClick())
+        Assert.Equal("17AM|Assistência Médica 17|ENF|Enfermaria 17|2|250,00|Não", Ui(Function() Linha(l.grBnfDep, 1)))
+        Ui(Sub() l.grBnfDep.ClicaCelula(1, 0, True))
+        Espera(Function() Aberta(Of f77BenefListaContratados)() Is Nothing AndAlso ed.cbFaixa.ListCount = 2)
+        Ui(Sub()
+               ed.cbFaixa.ListIndex = 1
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.cbFaixa.ListIndex = 0
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.CRTBAR1.CR_ClicaBotao(1)
+           End Sub)
+        ' the tree is read again (24 nodes) once the edit screen is closed
+        Espera(Function() Aberta(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.TVProg.Nodes.Count = 24)
+        Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, " &
+                     "202503 0 0 17AM ENF 2 17AM ENF 1 10 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
+        Assert.Equal("Vigência: 2025/03|1 - Colaborador|Altera |Benefício: 17AM-Assistência Médica 17|Plano: ENF - Enfermaria 17|" &
+                     "Faixa: Faixa: 1-Valor: 150,00000", Ui(Function() String.Join("|", {"VIG202503", "D2025030", "OP202503002", "B202503OP20250300217AM",
+                     "B202503OP20250300217AMENF", "B202503OP20250300217AMENF1"}.Select(Function(k) p.TVProg.Nodes(k).Text))))
+        ClicaNo(p, "D2025030")
+        Ui(Sub() p.CRTBAR1.CR_ClicaBotao(5))
+        Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 0", Programadas())
+        Assert.Equal("Competência inválida. | O benefício, plano e faixa propostos são iguais aos atuais. | Confirma a exclusão?", UltimasMensagens())
+    End Sub
 End Class

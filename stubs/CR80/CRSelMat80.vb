@@ -160,9 +160,9 @@ Namespace CRSelMat80
             Dim havia As Boolean = CR_oCodPessoa <> 0
             Try
                 Dim valores As List(Of Object) = Nothing
-                Dim sql As String = "SELECT mteCodPessoa, mteNroMatrExterno, mteNomeExtenso, mteNroFilial, mteUltSituacao, pfuTipoContrato, tpeCodAgrupMatr," &
+                Dim sql As String = "SELECT mteCodPessoa, mteNroMatrExterno, mteNomeExtenso, mteNroFilial, mteUltSituacao, mteTipoPessoa, tpeCodAgrupMatr," &
                     " tpeCadNorRed, pfiCodPessoa FROM MATRICULA_EXTERNA LEFT JOIN PESSOA_FUNC ON pfuCodPessoa = mteCodPessoa" &
-                    " LEFT JOIN TIPO_PESSOA ON tpeCodTipo = pfuTipoContrato LEFT JOIN PESSOA_FISICA ON pfiCodPessoa = mteCodPessoa" &
+                    " LEFT JOIN TIPO_PESSOA ON tpeCodTipo = mteTipoPessoa LEFT JOIN PESSOA_FISICA ON pfiCodPessoa = mteCodPessoa" &
                     Filtro(valores) & " AND " & pCampo & " = ? ORDER BY mteCodPessoa"
                 valores.Add(pValor)
                 Dim rs As ADODB.Recordset = CRLib80.CRBD.Executa(CR_DBConexao, sql, valores.ToArray)
@@ -179,7 +179,7 @@ Namespace CRSelMat80
                 CR_oNomePessoa = Trim(CRLib80.CRBD.Texto(rs.Fields("mteNomeExtenso").Value))
                 CR_oNroFilial = CShort(0 & CRLib80.CRBD.Texto(rs.Fields("mteNroFilial").Value))
                 CR_oUltimaSituacao = Trim(CRLib80.CRBD.Texto(rs.Fields("mteUltSituacao").Value))
-                CR_oTpPessoaCodigo = Trim(CRLib80.CRBD.Texto(rs.Fields("pfuTipoContrato").Value))
+                CR_oTpPessoaCodigo = Trim(CRLib80.CRBD.Texto(rs.Fields("mteTipoPessoa").Value))
                 CR_oCodAgrupMatr = Trim(CRLib80.CRBD.Texto(rs.Fields("tpeCodAgrupMatr").Value))
                 CR_oTpPessoaCadastro = CShort(0 & CRLib80.CRBD.Texto(rs.Fields("tpeCadNorRed").Value))
                 CR_oTpPessoaFisica = CShort(If(IsDBNull(rs.Fields("pfiCodPessoa").Value), 2, 1))

@@ -148,6 +148,8 @@ Namespace VBLibrary
                 Return SelectedIndex
             End Get
             Set(ByVal value As Integer)
+                ' A multi-select list keeps its selection: there ListIndex only moves the current item (VB6).
+                If SelectionMode = SelectionMode.MultiSimple OrElse SelectionMode = SelectionMode.MultiExtended Then Exit Property
                 SelectedIndex = value
             End Set
         End Property

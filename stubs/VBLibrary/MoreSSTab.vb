@@ -12,6 +12,7 @@ Namespace VBLibrary
         Private ReadOnly Desabilitadas As New HashSet(Of Integer)
         Private mAnterior As Integer = -1
         Private mIniciando As Boolean
+        Private mPorCodigo As Boolean   ' Tab being set by the code, which may pick a disabled page
 
         Public Property TabCaptionAlignment As StringAlignment = StringAlignment.Center
         Public Property TabMaxWidth As Single
@@ -22,7 +23,9 @@ Namespace VBLibrary
             End Get
             Set(ByVal v As Short)
                 If v < 0 OrElse v >= TabCount Then Exit Property
+                mPorCodigo = True
                 SelectedIndex = v
+                mPorCodigo = False
                 If mAnterior <> SelectedIndex Then Mudou() ' the TabControl gives no event before its window exists
             End Set
         End Property
@@ -58,7 +61,7 @@ Namespace VBLibrary
         ''' <summary>The user cannot pick a disabled page (the code still can, through Tab).</summary>
         Protected Overrides Sub OnSelecting(ByVal e As TabControlCancelEventArgs)
             MyBase.OnSelecting(e)
-            If e.Action = TabControlAction.Selecting AndAlso Desabilitadas.Contains(e.TabPageIndex) AndAlso (Focused OrElse MouseButtons <> MouseButtons.None) Then e.Cancel = True
+            If e.Action = TabControlAction.Selecting AndAlso Desabilitadas.Contains(e.TabPageIndex) AndAlso Not mPorCodigo AndAlso (Focused OrElse MouseButtons <> MouseButtons.None) Then e.Cancel = True
         End Sub
 
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)

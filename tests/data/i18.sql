@@ -55,7 +55,7 @@ INSERT INTO BNF_PLANO_VALOR (bpvCodEmpresa, bpvCodBeneficio, bpvCodPlano, bpvTip
   ('001', '18AM', 'ENF', '2', 1, 90, 0, 0, 50, 6),
   ('001', '18VA', 'CAR', '1', 1, 450, 0, 0, 100, 0);
 
--- 1802 already has 18AM/ENF; 1803's wife... no: 1803's son has 18AM/ENF.
+-- 1802 already has 18AM/ENF, and so has 1803's son.
 INSERT INTO BNF_OPCAO_PESSOA (bopCodPessoa, bopNroDependente, bopCodBeneficio, bopCodPlano, bopNroFaixa, bopTipoBeneficiario,
   bopEnquadramento, bopDataInclusaoBenef) VALUES
   (1802, 0, '18AM', 'ENF', 1, '1', 1, NULL), (1803, 1, '18AM', 'ENF', 1, '2', 1, NULL);
