@@ -220,7 +220,7 @@ Public Class I17OpcaoIndividualTests
     Private Shared Sub ClicaNo(ByVal p As f77BenefProgramacao, ByVal chave As String)
         Dim ed As f77BenefProgramacaoEdita = Abre(Of f77BenefProgramacaoEdita)(Sub() p.TVProg.ClicaNo(p.TVProg.Nodes(chave)))
         Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(1))
-        Espera(Function() Aberta(Of f77BenefProgramacaoEdita)() Is Nothing)
+        Espera(Function() Aberta(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoExcluir))
     End Sub
 
     ''' <summary>J40: the collaborator's schedule: the son's inclusion and the holder's change of band (chosen in the
@@ -266,7 +266,48 @@ Public Class I17OpcaoIndividualTests
                      "B202503OP20250300217AMENF", "B202503OP20250300217AMENF1"}.Select(Function(k) p.TVProg.Nodes(k).Text))))
         ClicaNo(p, "D2025030")
         Ui(Sub() p.CRTBAR1.CR_ClicaBotao(5))
-        Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 0", Programadas())
+        Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
         Assert.Equal("Competência inválida. | O benefício, plano e faixa propostos são iguais aos atuais. | Confirma a exclusão?", UltimasMensagens())
+    End Sub
+
+    Private Shared Function Relatorio() As String
+        Return IO.File.ReadAllText(CRRelMgr80.CRGerenciadorRelatorios.UltimoArquivo)
+    End Function
+
+    ''' <summary>J41: "Beneficiários por Benefício" of the company for 17AM on 01/09/2024 rebuilds BENEF_COLAB (bands
+    ''' fixed on the option or found by age) and hands the report its selection; the history report of the selected
+    ''' collaborator gets the period and benefit. Dates the code checks get its messages.</summary>
+    <Fact>
+    Public Sub Imprime_BeneficiariosEHistorico()
+        Seleciona("1701")
+        Ui(Sub() Tela.CRTBAR1.CR_ClicaBotao(9))
+        Dim imp As f77BenefOpcaoIndivImp = Ui(Function() Aberta(Of f77BenefOpcaoIndivImp)())
+        Ui(Sub()
+               imp.CRTBAR1.CR_ClicaBotao(9)
+               imp.lstBenef.Selected(1) = True
+               imp.txeDtVerif.Text = "01/09/2024"
+               imp.CRTBAR1.CR_ClicaBotao(9)
+           End Sub)
+        Assert.Equal("1 1701 0 41 2 1 Rita Souza Campos, 2 1701 1 44 2 1 Paulo Campos, 2 1702 1 16 1 1 Lia Reis Lima",
+                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bncColDep, bncCodPessoa, bncNroDepend, bncIdade, bncFaixa, bncSit, bncNomeBeneficiario) ORDER BY bncColDep, bncCodPessoa SEPARATOR ', ') AS V FROM BENEF_COLAB WHERE bncCodEmpresa = '001' AND bncCodBeneficio = '17AM'"))
+        Dim r As String = Relatorio()
+        Assert.Contains("rbclbe.rpt", r)
+        Assert.Contains("Fórmula de seleção: {BENEF_COLAB.bncCodEmpresa} = '001' AND {LOTACAO.lotCodEmpresa} in ['', '001']", r)
+        Assert.Contains("Fórmula 1: DtCompet= '01/09/2024'", r)
+        Ui(Sub()
+               imp.opRel(2).Value = True
+               imp.opEmissao(2).Value = True
+               imp.txeDataInicio.Text = "01/04/2024"
+               imp.txeDataFinal.Text = "31/03/2024"
+               imp.CRTBAR1.CR_ClicaBotao(9)
+               imp.txeDataInicio.Text = "01/01/2024"
+               imp.CRTBAR1.CR_ClicaBotao(9)
+           End Sub)
+        r = Relatorio()
+        Assert.Contains("rbhsbn.rpt", r)
+        Assert.Contains("Fórmula de seleção: {MATRICULA_EXTERNA.mteCodEmpresa} = '001' and {MATRICULA_EXTERNA.mteCandidato} = 0 AND " &
+                        "{BNF_HIST_INDIV.bhiDataOcorrencia} in Date(2024,1,1)  to  Date(2024,3,31) AND {MATRICULA_EXTERNA.mteCodPessoa} = 1701 AND " &
+                        "({BNF_HIST_INDIV.bhiCodBeneficio} = '17AM')" & Environment.NewLine, r)
+        Assert.Equal("Data inválida ou não informada. | A data final é anterior à data inicial.", UltimasMensagens())
     End Sub
 End Class

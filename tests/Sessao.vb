@@ -74,7 +74,10 @@ Public Module Sessao
 
     ''' <summary>The program as Sub Main leaves it after the licence check: MDIBenef loaded and its loop running.</summary>
     Public Sub Inicia()
-        If pronto.IsSet Then Return
+        If pronto.IsSet Then
+            FechaTelas()
+            Return
+        End If
         PreparaTeste()
         Recarrega()
         Dim t As New Thread(AddressOf Principal)
@@ -82,6 +85,16 @@ Public Module Sessao
         t.IsBackground = True
         t.Start()
         If Not pronto.Wait(120000) Then Throw New TimeoutException("MDIBenef did not open: " & UltimasMensagens())
+    End Sub
+
+    ''' <summary>Unloads every screen but the MDI form, so that each test starts from the MDI form alone.</summary>
+    Public Sub FechaTelas()
+        Ui(Sub()
+               For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x IsNot MDIBenef).Reverse().ToList()
+                   If TypeOf f Is VBLibrary.VB6Form Then VBLibrary.VB6Methods.Unload6(f) Else f.Close()
+               Next
+           End Sub)
+        UltimasMensagens()
     End Sub
 
     Private Sub Principal()
@@ -92,6 +105,7 @@ Public Module Sessao
         HSIS.VERSAO = App6.Major & "." & App6.Minor
         If Not (CR_f77BuscaConfiguracao() AndAlso CR_f77AbreConexao(0, False, 0, False, "", "") AndAlso
                 CR_f77Login(False, False, "") AndAlso CR_f77BootUp()) Then Return
+        AddHandler Application.ThreadException, Sub(o, e) Responde("Exceção: " & e.Exception.Message, MsgBoxStyle.OkOnly, "")
         AddHandler Application.Idle, AddressOf Aberto
         VBLibrary.VB6Methods.Load6(Telas.MDIBenef)
     End Sub
@@ -109,13 +123,26 @@ Public Module Sessao
         End Get
     End Property
 
-    ''' <summary>Runs f on the UI thread and returns its result (the screens are the UI thread's default instances).</summary>
+    ''' <summary>Runs f on the UI thread and returns its result (the screens are the UI thread's default instances).
+    ''' A call the UI thread doesn't finish in 90 s (a window left open waiting) fails, and the modal windows are closed.</summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(mdi.Invoke(f), T)
+        Dim r As IAsyncResult = mdi.BeginInvoke(f)
+        If Not r.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(90)) Then
+            mdi.BeginInvoke(New Action(Sub()
+                                           For Each j As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                               j.Close()
+                                           Next
+                                       End Sub))
+            Throw New TimeoutException("the UI thread did not finish: " & UltimasMensagens())
+        End If
+        Return CType(mdi.EndInvoke(r), T)
     End Function
 
     Public Sub Ui(ByVal a As Action)
-        mdi.Invoke(a)
+        Ui(Function()
+               a()
+               Return True
+           End Function)
     End Sub
 
     ''' <summary>Starts a on the UI thread without waiting (for what opens a modal window).</summary>
