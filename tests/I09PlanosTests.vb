@@ -312,7 +312,7 @@ Public Class I09PlanosTests
                f.cmdReajuste.PerformClick()
            End Sub)
         Assert.Equal("Reajuste Realizado com sucesso!", UltimasMensagens())
-Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE))" &
+        Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE))" &
                                                        " AS x FROM BNF_PLANO_VALOR_TEMP"))
         Respostas.Enqueue(MsgBoxResult.No)
         Ui(Sub()

@@ -28,13 +28,17 @@ Public Class I10HistPlanosTests
         UltimasMensagens()
     End Sub
 
+    ''' <summary>Closes the screens left open, discarding pending edits ("No" to the exit question).</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
                For Each f As Form In Application.OpenForms.OfType(Of VBLibrary.VB6Form)().Where(Function(x) TypeOf x IsNot MDIBenef).Reverse().ToList()
+                   Respostas.Enqueue(MsgBoxResult.No)
                    VBLibrary.VB6Methods.Unload6(f)
+                   Respostas.Clear()
                Next
            End Sub)
+        UltimasMensagens()
     End Sub
 
     Private Shared ReadOnly Property Guia As f77BenefCadGuiaNovo
@@ -283,7 +287,8 @@ Public Class I10HistPlanosTests
         Assert.Equal("10B|Básico antigo I10|VL|0", Planos(202403))
     End Sub
 
-    ''' <summary>The band screen: a type is required, ages in order (0 = no limit), the company share 0-100.</summary>
+    ''' <summary>The band screen: a type is required, ages in order (0 = no limit), the company share 0-100, numbers
+    ''' where numbers go; leaving with unsaved changes asks first.</summary>
     <Fact>
     Public Sub Regra_Edicao_CriticasDaFaixa()
         AbreEdicao("2024/03")
@@ -310,6 +315,10 @@ Public Class I10HistPlanosTests
                                                      f.txValor.Text = "abc"
                                                  End Sub))
         Assert.Equal("1", Ui(Function() f.txNroFaixa.Text))
+        Respostas.Enqueue(MsgBoxResult.No)
+        Botao(Function() f.CRTBAR1, crBotaoSair)
+        Espera(Function() Aberta(Of f77BenefPlanoHistFaixaEdita)() Is Nothing)
+        Assert.Equal("A tela tem uma operação em andamento. Deseja concluí-la pela barra de ferramentas?", UltimasMensagens())
         Assert.Equal("10B/1/1=100 (0-18, 50%, 1); 10B/1/2=150 (19-0, 40%, 2)", Faixas(202403))
     End Sub
 End Class

@@ -98,26 +98,29 @@ Public Class I17OpcaoIndividualTests
     ''' <summary>Clicks the beneficiary's row and "Benefícios Contratados" (modal).</summary>
     Private Shared Function AbreContratados(ByVal linha As Integer) As f77BenefOpcaoIndivEdita
         Ui(Sub() Tela.grDepend.ClicaCelula(linha, 0))
-        UiInicia(Sub() Tela.cmdListaBenefs.PerformClick())
-        Espera(Function() If(Aberta(Of f77BenefOpcaoIndivEdita)()?.Visible, False))
-        Return Ui(Function() Aberta(Of f77BenefOpcaoIndivEdita)())
+        Return Abre(Of f77BenefOpcaoIndivEdita)(Sub() Tela.cmdListaBenefs.PerformClick())
+    End Function
+
+    ''' <summary>The shown form of that type (one being closed may still be listed), on the UI thread.</summary>
+    Private Shared Function Visivel(Of F As Form)() As F
+        Return Application.OpenForms.OfType(Of F)().FirstOrDefault(Function(x) x.Visible)
     End Function
 
     ''' <summary>Runs what asks for the history date and answers it.</summary>
     Private Shared Sub ComHistorico(ByVal acao As Action, ByVal data As String)
         UiInicia(acao)
-        Espera(Function() If(Aberta(Of f76BenefGeraHistorico)()?.Visible, False))
+        Espera(Function() Visivel(Of f76BenefGeraHistorico)() IsNot Nothing)
         Ui(Sub()
-               With Aberta(Of f76BenefGeraHistorico)()
+               With Visivel(Of f76BenefGeraHistorico)()
                    .txeDtOcorr.Text = data
                    .cmdOK.PerformClick()
                End With
            End Sub)
-        Espera(Function() Aberta(Of f76BenefGeraHistorico)() Is Nothing)
+        Espera(Function() Visivel(Of f76BenefGeraHistorico)() Is Nothing)
     End Sub
 
     Private Shared Function Opcoes(ByVal pessoa As Integer) As String
-        Return CStr(Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bopNroDependente, bopCodBeneficio, bopCodPlano, bopNroFaixa, bopTipoBeneficiario, bopEnquadramento) ORDER BY bopNroDependente, bopCodBeneficio SEPARATOR ', ') AS V FROM BNF_OPCAO_PESSOA WHERE bopCodPessoa = " & pessoa))
+        Return CStr(Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bopNroDependente, bopCodBeneficio, bopCodPlano, bopNroFaixa, bopTipoBeneficiario, bopEnquadramento) ORDER BY bopNroDependente, bopCodBeneficio, bopCodPlano SEPARATOR ', ') AS V FROM BNF_OPCAO_PESSOA WHERE bopCodPessoa = " & pessoa))
     End Function
 
     Private Shared Function Historico(ByVal pessoa As Integer, ByVal desde As String) As String
@@ -157,8 +160,8 @@ Public Class I17OpcaoIndividualTests
     ''' <summary>Opens a modal screen with what acao does and returns it once shown.</summary>
     Private Shared Function Abre(Of F As Form)(ByVal acao As Action) As F
         UiInicia(acao)
-        Espera(Function() If(Aberta(Of F)()?.Visible, False))
-        Return Ui(Function() Aberta(Of F)())
+        Espera(Function() Visivel(Of F)() IsNot Nothing)
+        Return Ui(Function() Visivel(Of F)())
     End Function
 
     ''' <summary>J39: the holder's history: an occurrence is included (the empty date gets the code's message), one
@@ -183,7 +186,7 @@ Public Class I17OpcaoIndividualTests
                ed.CRTBAR1.CR_ClicaBotao(6)
                ed.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        Espera(Function() Aberta(Of f77BenefHistIndivEdita)() Is Nothing)
+        Espera(Function() Visivel(Of f77BenefHistIndivEdita)() Is Nothing)
         ed = Abre(Of f77BenefHistIndivEdita)(Sub()
                                                  h.grHist.ClicaCelula(1, 0)
                                                  h.CRTBAR1.CR_ClicaBotao(4)
@@ -193,13 +196,13 @@ Public Class I17OpcaoIndividualTests
                ed.CRTBAR1.CR_ClicaBotao(6)
                ed.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        Espera(Function() Aberta(Of f77BenefHistIndivEdita)() Is Nothing)
+        Espera(Function() Visivel(Of f77BenefHistIndivEdita)() Is Nothing)
         Ui(Sub()
                h.grHist.ClicaCelula(2, 0)
                h.CRTBAR1.CR_ClicaBotao(5)
                h.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        Espera(Function() Aberta(Of f77BenefHistorico)() Is Nothing)
+        Espera(Function() Visivel(Of f77BenefHistorico)() Is Nothing)
         Assert.Equal("0 2024-01-10 0 17AM ENF 1 10 Faixa 1-Valor: 150,00000, 1 2024-01-10 0 17AM ENF 0 5 Automática, " &
                      "0 2024-09-20 1 17AM APT 1 30 Faixa 1-Valor: 300,00000", Historico(1701, "2024-01-01"))
         Assert.Equal("Troca de plano 100", Valor("SELECT CONCAT_WS(' ', bhiObservacao, bhiNroPontos) AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = 1701 AND bhiCodPlano = 'APT'"))
@@ -220,7 +223,7 @@ Public Class I17OpcaoIndividualTests
     Private Shared Sub ClicaNo(ByVal p As f77BenefProgramacao, ByVal chave As String)
         Dim ed As f77BenefProgramacaoEdita = Abre(Of f77BenefProgramacaoEdita)(Sub() p.TVProg.ClicaNo(p.TVProg.Nodes(chave)))
         Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(1))
-        Espera(Function() Aberta(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoExcluir))
+        Espera(Function() Visivel(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoExcluir))
     End Sub
 
     ''' <summary>J40: the collaborator's schedule: the son's inclusion and the holder's change of band (chosen in the
@@ -249,7 +252,7 @@ Public Class I17OpcaoIndividualTests
         Dim l As f77BenefListaContratados = Abre(Of f77BenefListaContratados)(Sub() ed.cmdLista.PerformClick())
         Assert.Equal("17AM|Assistência Médica 17|ENF|Enfermaria 17|2|250,00|Não", Ui(Function() Linha(l.grBnfDep, 1)))
         Ui(Sub() l.grBnfDep.ClicaCelula(1, 0, True))
-        Espera(Function() Aberta(Of f77BenefListaContratados)() Is Nothing AndAlso ed.cbFaixa.ListCount = 2)
+        Espera(Function() Visivel(Of f77BenefListaContratados)() Is Nothing AndAlso ed.cbFaixa.ListCount = 2)
         Ui(Sub()
                ed.cbFaixa.ListIndex = 1
                ed.CRTBAR1.CR_ClicaBotao(6)
@@ -258,7 +261,7 @@ Public Class I17OpcaoIndividualTests
                ed.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
         ' the tree is read again (24 nodes) once the edit screen is closed
-        Espera(Function() Aberta(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.TVProg.Nodes.Count = 24)
+        Espera(Function() Visivel(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.TVProg.Nodes.Count = 24)
         Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, " &
                      "202503 0 0 17AM ENF 2 17AM ENF 1 10 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
         Assert.Equal("Vigência: 2025/03|1 - Colaborador|Altera |Benefício: 17AM-Assistência Médica 17|Plano: ENF - Enfermaria 17|" &
@@ -309,5 +312,128 @@ Public Class I17OpcaoIndividualTests
                         "{BNF_HIST_INDIV.bhiDataOcorrencia} in Date(2024,1,1)  to  Date(2024,3,31) AND {MATRICULA_EXTERNA.mteCodPessoa} = 1701 AND " &
                         "({BNF_HIST_INDIV.bhiCodBeneficio} = '17AM')" & Environment.NewLine, r)
         Assert.Equal("Data inválida ou não informada. | A data final é anterior à data inicial.", UltimasMensagens())
+    End Sub
+
+    ''' <summary>J41 for a branch and a lotação: only their people go to BENEF_COLAB (every benefit when none is
+    ''' picked); the lotação must be chosen when asked for.</summary>
+    <Fact>
+    Public Sub Imprime_PorFilialELotacao()
+        Ui(Sub() Tela.CRTBAR1.CR_ClicaBotao(9))
+        Dim imp As f77BenefOpcaoIndivImp = Ui(Function() Aberta(Of f77BenefOpcaoIndivImp)())
+        Ui(Sub()
+               imp.opRel(1).Value = True
+               imp.opEmissao(1).Value = True
+               imp.cbFilial.ListIndex = 1
+               imp.chkLotacao.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked
+               imp.txeDtVerif.Text = "01/09/2024"
+               imp.CRTBAR1.CR_ClicaBotao(9)
+               Escolhe("02") : imp.cmdPlst(0).PerformClick()
+               imp.chkQbrLotBenCl.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked
+               imp.CRTBAR1.CR_ClicaBotao(9)
+           End Sub)
+        Assert.Equal("1 1702 0 17VA 49 1 1, 2 1702 1 17AM 16 1 1",
+                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bncColDep, bncCodPessoa, bncNroDepend, bncCodBeneficio, bncIdade, bncFaixa, bncSit) ORDER BY bncColDep, bncCodPessoa SEPARATOR ', ') AS V FROM BENEF_COLAB WHERE bncCodEmpresa = '001'"))
+        Dim r As String = Relatorio()
+        Assert.Contains("rbbecl.rpt", r)
+        Assert.Contains("Fórmula 2: QbrLot= 1", r)
+        Assert.Equal("Lotação não informada.", UltimasMensagens())
+    End Sub
+
+    ''' <summary>A dismissed person: the selector asks whether to go on (No clears it, Yes shows the beneficiaries)
+    ''' and the schedule is refused.</summary>
+    <Fact>
+    Public Sub Demitido_PerguntaERecusaProgramacao()
+        Respostas.Enqueue(MsgBoxResult.No)
+        Seleciona("1703")
+        Assert.Equal("0", Ui(Function() Tela.grDepend.get_TextMatrix(1, 1) & Tela.CRMATR1.CR_oCodPessoa))
+        Seleciona("1703")
+        Ui(Sub() Tela.cmdProgramacao.PerformClick())
+        Assert.Equal("Sara Dias Moura", Ui(Function() Tela.grDepend.get_TextMatrix(1, 1)))
+        Assert.Empty(Ui(Function() Application.OpenForms.OfType(Of f77BenefProgramacao)().ToList()))
+        Assert.Equal("A pessoa está demitida. Deseja continuar? | A pessoa está demitida. Deseja continuar? | Colaborador Demitido!", UltimasMensagens())
+    End Sub
+
+    ''' <summary>A schedule already executed is not deleted.</summary>
+    <Fact>
+    Public Sub Programacao_ExecutadaNaoEExcluida()
+        Seleciona("1701")
+        Dim p As f77BenefProgramacao = Abre(Of f77BenefProgramacao)(Sub() Tela.cmdProgramacao.PerformClick())
+        ClicaNo(p, "D2024062")
+        Ui(Sub() p.CRTBAR1.CR_ClicaBotao(5))
+        Assert.Equal(2, CInt(Valor("SELECT COUNT(*) AS V FROM BNF_BENEF_ALTPROG WHERE apbCodPessoa = 1701")))
+        Assert.Equal("Confirma a exclusão? | Alteração programada já executada: não pode ser excluída.", UltimasMensagens())
+    End Sub
+
+    ''' <summary>Option "benefits by position" refuses a benefit not linked to the person's position; with history
+    ''' off the inclusion asks no date and writes no history. An inclusion without a plan gets the code's message.</summary>
+    <Fact>
+    Public Sub Contratados_OpcoesCargoEHistorico()
+        Opcoes(True, True, False)
+        Seleciona("1701")
+        Dim e As f77BenefOpcaoIndivEdita = AbreContratados(1)
+        Ui(Sub()
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("17AM") : e.cmdPlst(0).PerformClick()
+               e.CRTBAR1.CR_ClicaBotao(6)
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("17VA") : e.cmdPlst(0).PerformClick()
+               Escolhe("CAR") : e.cmdPlst(1).PerformClick()
+               e.CRTBAR1.CR_ClicaBotao(6)
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("17AM") : e.cmdPlst(0).PerformClick()
+               Escolhe("APT") : e.cmdPlst(1).PerformClick()
+               e.CRTBAR1.CR_ClicaBotao(6)
+           End Sub)
+        Assert.Equal("0 17AM APT 1 1 0, 0 17AM ENF 2 1 1, 1 17AM ENF 2 2 0", Opcoes(1701))
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = 1701 AND bhiCodPlano = 'APT'")))
+        Assert.Equal("Plano não informado. | O benefício não está vinculado ao cargo da pessoa.", UltimasMensagens())
+    End Sub
+
+    ''' <summary>Customer CST0001 (benefit 015): the holder's identification is made from the contract and the next
+    ''' number of CST_BNF_CONTROLE, the daughter's from the holder's with the first free degree; both are kept in
+    ''' CST_BNF_PESSOA_DOC; a typed identification of another contract is refused; removing the daughter's benefit
+    ''' keeps her document with the exclusion date.</summary>
+    <Fact>
+    Public Sub Contratados_CST0001GeraIdentificacaoEDocumento()
+        Ui(Sub() HSIS.CustomID = "CST0001")
+        Seleciona("1702")
+        Dim e As f77BenefOpcaoIndivEdita = AbreContratados(1)
+        Ui(Sub()
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("015") : e.cmdPlst(0).PerformClick()
+               Escolhe("U15") : e.cmdPlst(1).PerformClick()
+               e.mskDtInclusao.Text = "01/10/2024"
+           End Sub)
+        Assert.Equal("015432100004200", Ui(Function() e.txIdentificacao.Text))
+        ComHistorico(Sub() e.CRTBAR1.CR_ClicaBotao(6), "01/10/2024")
+        Ui(Sub() e.CRTBAR1.CR_ClicaBotao(1))
+        Espera(Function() Visivel(Of f77BenefOpcaoIndivEdita)() Is Nothing)
+        e = AbreContratados(2)
+        Ui(Sub()
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("015") : e.cmdPlst(0).PerformClick()
+               Escolhe("U15") : e.cmdPlst(1).PerformClick()
+               e.mskDtInclusao.Text = "01/10/2024"
+           End Sub)
+        Dim gerada As String = Ui(Function() e.txIdentificacao.Text)
+        Ui(Sub()
+               e.txIdentificacao.Text = "015999900004220"
+               e.CRTBAR1.CR_ClicaBotao(6)
+               e.CRTBAR1.CR_ClicaBotao(3)
+               Escolhe("015") : e.cmdPlst(0).PerformClick()
+               Escolhe("U15") : e.cmdPlst(1).PerformClick()
+               e.mskDtInclusao.Text = "01/10/2024"
+           End Sub)
+        ComHistorico(Sub() e.CRTBAR1.CR_ClicaBotao(6), "01/10/2024")
+        ComHistorico(Sub()
+                         e.grBnfDep.ClicaCelula(1, 0)
+                         e.CRTBAR1.CR_ClicaBotao(5)
+                     End Sub, "31/12/2024")
+        Assert.Equal("015432100004220", gerada)
+        Assert.Equal("0 U15 4321 000042 015432100004200 2024-10-01 -, 1 U15 4321 000042 015432100004220 2024-10-01 2024-12-31",
+                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bpdNroDependente, bpdCodPlano, bpdNroContrato, bpdSeqIdentificacao, bpdIdentificacao, bpdDataInclusao, IFNULL(bpdDataExclusao, '-')) ORDER BY bpdNroDependente SEPARATOR ', ') AS V FROM CST_BNF_PESSOA_DOC WHERE bpdCodPessoa = 1702 AND bpdCodBeneficio = '015'"))
+        Assert.Equal("0 015 U15 1 1 0, 0 17VA CAR 1 1 1, 1 17AM ENF 0 2 0", Opcoes(1702))
+        Assert.Equal(42, CInt(Valor("SELECT bncNroControle AS V FROM CST_BNF_CONTROLE")))
+        Assert.Equal("Nro. Contrato incompativel com Empresa/Tipo Contrato! | Confirma a exclusão?", UltimasMensagens())
     End Sub
 End Class
