@@ -117,9 +117,9 @@ Erro:
     Public Function CR_fGetMatrOuPessoa(ByVal pCodEmpresa As String, ByVal pNroFilial As Double, ByVal pCodAgrup As String, ByVal pOpcao As Integer, ByVal pMatricula As Double, ByVal pOpcao2 As Integer, ByVal pOpcao3 As Integer) As Integer
         Dim rs As ADODB.Recordset, n As Integer, lCod As Integer
         On Error GoTo Erro
-        rs = CR77Lib.CR_fConsulta("SELECT mteCodPessoa FROM MATRICULA_EXTERNA LEFT JOIN PESSOA_FUNC ON pfuCodPessoa = mteCodPessoa" &
+        rs = CR77Lib.CR_fConsulta("SELECT mteCodPessoa FROM MATRICULA_EXTERNA" &
             " WHERE mteCodEmpresa = ? AND mteNroMatrExterno = ? AND (? = 0 OR mteNroFilial = ?)" &
-            " AND (? = '' OR pfuTipoContrato IN (SELECT tpeCodTipo FROM TIPO_PESSOA WHERE tpeCodAgrupMatr = ?))",
+            " AND (? = '' OR mteTipoPessoa IN (SELECT tpeCodTipo FROM TIPO_PESSOA WHERE tpeCodAgrupMatr = ?))",
             pCodEmpresa & "", pMatricula, pNroFilial, pNroFilial, pCodAgrup & "", pCodAgrup & "")
         Do While Not rs.EOF
             n = n + 1

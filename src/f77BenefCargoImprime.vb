@@ -40,8 +40,7 @@ Inherits VB6Form
 
   Report1.SelectionFormula = Codigo
   Report1.SetFormula("NomEmpr= '" & CR77LibLogin.HSIS.NomeEmpresa & "'")
-  ' opRel lists opRel_001 first, so opRel(0) is "Benefícios por Cargo", not the checked-by-default
-  ' "Cargos por Benefícios".
+  ' opRel(0) is opRel_000, the checked-by-default "Cargos por Benefícios".
   If opRel(0).Value = True Then
     Report1.ReportFileName = CR_f76MontaNomeExterno("rbcrbn")
   Else

@@ -378,8 +378,8 @@ TrataErro:
             If Indice = 1 Then
                 sLotac = PL1.Retorno1
                 txNomeLotacao.Text = PL1.Retorno2
-                optOpc(2).Enabled = True
-                optOpc(2).Value = True
+                optOpc(3).Enabled = True
+                optOpc(3).Value = True
             End If
         End If
         Me.MousePointer = 0

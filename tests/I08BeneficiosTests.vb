@@ -40,8 +40,12 @@ Public Class I08BeneficiosTests
 
     ''' <summary>The benefit nodes of the tree, as shown.</summary>
     Private Shared Function Beneficios() As String
-        Return Ui(Function() String.Join("; ", Enumerable.Range(1, Guia.TVBenef.Nodes.Count).Select(Function(i) Guia.TVBenef.Nodes(i)) _
-                                                   .Where(Function(n) n.Key.StartsWith("B")).Select(Function(n) n.Text)))
+        Return Ui(Function() Arvore())
+    End Function
+
+    Private Shared Function Arvore() As String
+        Return String.Join("; ", Enumerable.Range(1, Guia.TVBenef.Nodes.Count).Select(Function(i) Guia.TVBenef.Nodes(i)) _
+                                     .Where(Function(n) n.Key.StartsWith("B")).Select(Function(n) n.Text))
     End Function
 
     Private Shared Sub Seleciona(ByVal codBenef As String)
@@ -115,7 +119,7 @@ Public Class I08BeneficiosTests
                            " bnfPontosPorFaixa, bnfHabilitado, bnfAssistMedica) AS V FROM BENEFICIO WHERE bnfCodBeneficio = '08CR'"))
         Assert.False(Ui(Function() Aberta(Of f77BenefEdita)().txCodBenef.Enabled))
         Sai()
-        Espera(Function() Beneficios().Contains("08CR-Auxílio Creche I08    (Habilitado)"))
+        Espera(Function() Arvore().Contains("08CR-Auxílio Creche I08    (Habilitado)"))
 
         ' the node's benefit opens loaded; it is disabled and made a health benefit with its table code
         Seleciona("08OD")
@@ -140,7 +144,7 @@ Public Class I08BeneficiosTests
                      Valor("SELECT CONCAT_WS('|', bnfDenominacao, bnfCodPrestador, bnfReserva, bnfNroPontos, bnfPontosPorFaixa, bnfHabilitado," &
                            " bnfAssistMedica) AS V FROM BENEFICIO WHERE bnfCodEmpresa = '001' AND bnfCodBeneficio = '08OD'"))
         Sai()
-        Espera(Function() Not Beneficios().Contains("08OD"))
+        Espera(Function() Not Arvore().Contains("08OD"))
         Assert.Equal("", UltimasMensagens())
     End Sub
 

@@ -33,8 +33,13 @@ Public Class I18ProgrGlobalTests
 
     ''' <summary>The pick-list button indice chooses the row whose first column is codigo.</summary>
     Private Shared Sub Escolhe(ByVal indice As Integer, ByVal codigo As String)
+        Ui(Sub() NaTelaEscolhe(indice, codigo))
+    End Sub
+
+    ''' <summary>The same, from code already running on the UI thread.</summary>
+    Private Shared Sub NaTelaEscolhe(ByVal indice As Integer, ByVal codigo As String)
         CRPLst80.PL.EscolhaAutomatica = Function(pl, linhas) linhas.FindIndex(Function(l) l(0) = codigo)
-        Ui(Sub() Tela.cmdPList(indice).PerformClick())
+        Tela.cmdPList(indice).PerformClick()
     End Sub
 
     ''' <summary>The item of the combo (or list) that starts with texto.</summary>
@@ -183,12 +188,12 @@ Public Class I18ProgrGlobalTests
         Assert.Equal("1802 1801", seleciona(Sub() Tela.chkTpPessoa.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked))
         Assert.Equal("1805", seleciona(Sub()
                                            Tela.cmdInicialFiltros.PerformClick()
-                                           Escolhe(3, "2208")
+                                           NaTelaEscolhe(3, "2208")
                                        End Sub))
         Assert.Equal("2208/Contribuinte individual", Ui(Function() Tela.txCodGPS.Text & "/" & Tela.lblGPS.Caption))
         Assert.Equal("1803 1805", seleciona(Sub()
                                                 Tela.cmdInicialFiltros.PerformClick()
-                                                Escolhe(0, "TMP")
+                                                NaTelaEscolhe(0, "TMP")
                                             End Sub))
         Assert.Equal("1002 1805", seleciona(Sub()
                                                 Tela.cmdInicialFiltros.PerformClick()

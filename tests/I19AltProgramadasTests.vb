@@ -200,20 +200,19 @@ Public Class I19AltProgramadasTests
                With Telas.f77BenefProgrImprime
                    CType(.CRFILIAL1.Controls(0), ComboBox).SelectedIndex = 1
                    .cmdPlst(1).PerformClick()
+                   .opBenefGeral(1).Value = True
                    .cmdPlst(0).PerformClick()
                    .opAltProc(2).Value = True
                    .chkNpag.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked
                End With
            End Sub)
-        Dim relatorio As String = imprime()
-        IO.File.WriteAllText("/tmp/i19rel.txt", relatorio)
+        Dim relatorio As String = imprime().Replace(vbCr, "")
         Assert.Equal("", UltimasMensagens())
-        Assert.Contains("Relatório: " , relatorio)
-        Assert.Contains("rbprbn", relatorio)
+        Assert.Contains("rbprbn.rpt" & vbLf, relatorio)
         Assert.Contains("Fórmula de seleção: {MATRICULA_EXTERNA.mteCodEmpresa} = '001' AND {MATRICULA_EXTERNA.mteNroFilial} = 2 AND {PESSOA_FUNC.pfuCodLotacao} = '02' AND " &
                         " {BNF_BENEF_ALTPROG.apbCompetVigencia} >= 202504 AND {BNF_BENEF_ALTPROG.apbCompetVigencia} <= 202512 AND " &
-                        " {MATRICULA_EXTERNA.mteUltSituacao} <> '3' AND  {BNF_BENEF_ALTPROG.apbCodBeneficio} = '19AM'" & vbCrLf, relatorio)
-        Assert.Contains("Fórmula 1: TpRes= 3" & vbCrLf & "Fórmula 2: Periodo= 'Período: 2025/04 a 2025/12'" & vbCrLf & "Fórmula 3: NPag= 1", relatorio)
+                        " {MATRICULA_EXTERNA.mteUltSituacao} <> '3' AND  {BNF_BENEF_ALTPROG.apbCodBeneficio} = '19AM'" & vbLf, relatorio)
+        Assert.Contains("Fórmula 1: TpRes= 3" & vbLf & "Fórmula 2: Periodo= 'Período: 2025/04 a 2025/12'" & vbLf & "Fórmula 3: NPag= 1", relatorio)
         ' the selected person
         Ui(Sub() Telas.f77BenefProgrImprime.optOpc(4).Value = True)
         Assert.Contains("{MATRICULA_EXTERNA.mteCodEmpresa} = '001' AND {MATRICULA_EXTERNA.mteCodPessoa} = 1901 AND ", imprime())

@@ -126,6 +126,7 @@ Public Module Sessao
     ''' <summary>Runs f on the UI thread and returns its result (the screens are the UI thread's default instances).
     ''' A call the UI thread doesn't finish in 90 s (a window left open waiting) fails, and the modal windows are closed.</summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        If Not mdi.InvokeRequired Then Return f()
         Dim r As IAsyncResult = mdi.BeginInvoke(f)
         If Not r.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(90)) Then
             mdi.BeginInvoke(New Action(Sub()
