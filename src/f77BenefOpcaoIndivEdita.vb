@@ -48,6 +48,7 @@ Friend Class f77BenefOpcaoIndivEdita
     Public Event Selecao(ByVal bEfetiva As Boolean)
     Private fModoSelecao As Boolean
     Private fModoExibe As Boolean
+    Private fSalvou As Boolean
     ''' <summary>
     ''' Shows the form modelessly. In selection mode it first resolves names for the codes
     ''' already in the fields, and returns without showing the form if the benefit code is
@@ -745,6 +746,7 @@ Sai_sExclui:
             ' lfModoEdicao is passed as is: 1 after INCLUI, 0 after a grid click.
             .Salva(lfModoEdicao)
             If .Retorno = 0 Then
+                fSalvou = True
                 ' The document row is written only after the choice itself saved with Retorno
                 ' 0, and only for the CST0001 health benefits.
                 If CR77LibLogin.HSIS.CustomID = "CST0001" Then
@@ -1226,10 +1228,16 @@ Erro_sMostraGridBenef:
                 CRTBAR1.CR_ClicaBotao(7)
                 CRTBAR1.CR_SetBotao(CRToolBar80.crEnumTBBotoes.crBotaoExcluir, CRToolBar80.crEnumTBBotaoStatus.crBotaoDesabilitado)
             Case "SALVA"
+                ' In selection mode the caller hears once, after the save, whether it went through;
+                ' the Cancela clicks of the save itself don't tell it.
+                Dim lfModoSelecao As Boolean = fModoSelecao
+                fSalvou = False
+                fModoSelecao = False
                 Call sSalva()
                 CRTBAR1.CR_ClicaBotao(7)
+                fModoSelecao = lfModoSelecao
                 If fModoSelecao Then
-                    RaiseEvent Selecao(True)
+                    RaiseEvent Selecao(fSalvou)
                 End If
             Case "CANCELA"
                 lfLoading = True

@@ -220,6 +220,8 @@ Partial Friend Class f77CadSolicBenef
         P_opcDescrTpBenef = CR77Lib.oModObj.CR_fGetDescrCarac("TIPBENEF", VB6SpecialMethods.ByVal6(oSolic.TipoBeneficiario))
         P_opcTipoBeneficiario = oSolic.TipoBeneficiario
 
+        ' Unload disposes the editor: the next request gets a new one.
+        If of77Benef.IsDisposed Then of77Benef = New AdmBen.f77BenefOpcaoIndivEdita
         VB6Methods.Load6(of77Benef)
         With of77Benef
             ' The editor is filled and shown only when the person lookup returned a name.

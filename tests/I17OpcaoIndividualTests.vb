@@ -101,7 +101,8 @@ Public Class I17OpcaoIndividualTests
         Return Abre(Of f77BenefOpcaoIndivEdita)(Sub() Tela.cmdListaBenefs.PerformClick())
     End Function
 
-    ''' <summary>The shown form of that type (one being closed may still be listed), on the UI thread.</summary>
+    ''' <summary>The shown form of that type (one being closed may still be listed), on the UI thread. A modal one
+    ''' is disposed once its Show returns.</summary>
     Private Shared Function Visivel(Of F As Form)() As F
         Return Application.OpenForms.OfType(Of F)().FirstOrDefault(Function(x) x.Visible)
     End Function
@@ -110,13 +111,12 @@ Public Class I17OpcaoIndividualTests
     Private Shared Sub ComHistorico(ByVal acao As Action, ByVal data As String)
         UiInicia(acao)
         Espera(Function() Visivel(Of f76BenefGeraHistorico)() IsNot Nothing)
+        Dim h As f76BenefGeraHistorico = Ui(Function() Visivel(Of f76BenefGeraHistorico)())
         Ui(Sub()
-               With Visivel(Of f76BenefGeraHistorico)()
-                   .txeDtOcorr.Text = data
-                   .cmdOK.PerformClick()
-               End With
+               h.txeDtOcorr.Text = data
+               h.cmdOK.PerformClick()
            End Sub)
-        Espera(Function() Visivel(Of f76BenefGeraHistorico)() Is Nothing)
+        Espera(Function() h.IsDisposed)
     End Sub
 
     Private Shared Function Opcoes(ByVal pessoa As Integer) As String
@@ -186,7 +186,7 @@ Public Class I17OpcaoIndividualTests
                ed.CRTBAR1.CR_ClicaBotao(6)
                ed.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        Espera(Function() Visivel(Of f77BenefHistIndivEdita)() Is Nothing)
+        Espera(Function() ed.IsDisposed)
         ed = Abre(Of f77BenefHistIndivEdita)(Sub()
                                                  h.grHist.ClicaCelula(1, 0)
                                                  h.CRTBAR1.CR_ClicaBotao(4)
@@ -196,13 +196,13 @@ Public Class I17OpcaoIndividualTests
                ed.CRTBAR1.CR_ClicaBotao(6)
                ed.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        Espera(Function() Visivel(Of f77BenefHistIndivEdita)() Is Nothing)
+        Espera(Function() ed.IsDisposed)
         Ui(Sub()
                h.grHist.ClicaCelula(2, 0)
                h.CRTBAR1.CR_ClicaBotao(5)
                h.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        Espera(Function() Visivel(Of f77BenefHistorico)() Is Nothing)
+        Espera(Function() h.IsDisposed)
         Assert.Equal("0 2024-01-10 0 17AM ENF 1 10 Faixa 1-Valor: 150,00000, 1 2024-01-10 0 17AM ENF 0 5 Automática, " &
                      "0 2024-09-20 1 17AM APT 1 30 Faixa 1-Valor: 300,00000", Historico(1701, "2024-01-01"))
         Assert.Equal("Troca de plano 100", Valor("SELECT CONCAT_WS(' ', bhiObservacao, bhiNroPontos) AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = 1701 AND bhiCodPlano = 'APT'"))
@@ -223,12 +223,12 @@ Public Class I17OpcaoIndividualTests
     Private Shared Sub ClicaNo(ByVal p As f77BenefProgramacao, ByVal chave As String)
         Dim ed As f77BenefProgramacaoEdita = Abre(Of f77BenefProgramacaoEdita)(Sub() p.TVProg.ClicaNo(p.TVProg.Nodes(chave)))
         Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(1))
-        Espera(Function() Visivel(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoExcluir))
+        Espera(Function() ed.IsDisposed AndAlso p.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoExcluir))
     End Sub
 
-    ''' <summary>J40: the collaborator's schedule: the son's inclusion and the holder's change of band (chosen in the
-    ''' list of contracted benefits) are scheduled for 2025/03, then the holder's is removed. An invalid competence
-    ''' and a proposal equal to the current benefit get the code's messages.</summary>
+    ''' <summary>J40: the collaborator's schedule: the son's inclusion, the holder's change of band and the wife's
+    ''' removal (both chosen in the list of contracted benefits) are scheduled for 2025/03, then the holder's is
+    ''' deleted. An invalid competence and a proposal equal to the current benefit get the code's messages.</summary>
     <Fact>
     Public Sub Programacao_IncluiEExcluiAlteracoes()
         Seleciona("1701")
@@ -252,24 +252,34 @@ Public Class I17OpcaoIndividualTests
         Dim l As f77BenefListaContratados = Abre(Of f77BenefListaContratados)(Sub() ed.cmdLista.PerformClick())
         Assert.Equal("17AM|Assistência Médica 17|ENF|Enfermaria 17|2|250,00|Não", Ui(Function() Linha(l.grBnfDep, 1)))
         Ui(Sub() l.grBnfDep.ClicaCelula(1, 0, True))
-        Espera(Function() Visivel(Of f77BenefListaContratados)() Is Nothing AndAlso ed.cbFaixa.ListCount = 2)
+        Espera(Function() l.IsDisposed AndAlso ed.cbFaixa.ListCount = 2)
         Ui(Sub()
                ed.cbFaixa.ListIndex = 1
                ed.CRTBAR1.CR_ClicaBotao(6)
                ed.cbFaixa.ListIndex = 0
                ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.cbBeneficiario.ListIndex = 1
+               ed.optOperacao(2).Value = True
+           End Sub)
+        ' the wife's benefit (automatic placement) is removed: the points of her band go with it
+        l = Abre(Of f77BenefListaContratados)(Sub() ed.cmdLista.PerformClick())
+        Ui(Sub() l.grBnfDep.ClicaCelula(1, 0, True))
+        Espera(Function() l.IsDisposed AndAlso ed.chkEnqOrig.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked)
+        Ui(Sub()
+               ed.CRTBAR1.CR_ClicaBotao(6)
                ed.CRTBAR1.CR_ClicaBotao(1)
            End Sub)
-        ' the tree is read again (24 nodes) once the edit screen is closed
-        Espera(Function() Visivel(Of f77BenefProgramacaoEdita)() Is Nothing AndAlso p.TVProg.Nodes.Count = 24)
+        ' the tree is read again (29 nodes) once the edit screen is closed
+        Espera(Function() ed.IsDisposed AndAlso p.TVProg.Nodes.Count = 29)
         Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, " &
-                     "202503 0 0 17AM ENF 2 17AM ENF 1 10 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
+                     "202503 0 0 17AM ENF 2 17AM ENF 1 10 0 0 1, 202503 1 0 17AM ENF 2   0 5 2 0 0, 202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
         Assert.Equal("Vigência: 2025/03|1 - Colaborador|Altera |Benefício: 17AM-Assistência Médica 17|Plano: ENF - Enfermaria 17|" &
                      "Faixa: Faixa: 1-Valor: 150,00000", Ui(Function() String.Join("|", {"VIG202503", "D2025030", "OP202503002", "B202503OP20250300217AM",
                      "B202503OP20250300217AMENF", "B202503OP20250300217AMENF1"}.Select(Function(k) p.TVProg.Nodes(k).Text))))
         ClicaNo(p, "D2025030")
         Ui(Sub() p.CRTBAR1.CR_ClicaBotao(5))
-        Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, 202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
+        Assert.Equal("202406 2 1 17AM ENF 1   0 4 1 1 1, 202502 1 0 17AM ENF 2 17AM APT 1 8 0 0 1, 202503 1 0 17AM ENF 2   0 5 2 0 0, " &
+                     "202503 2 1 17AM APT 1   0 8 1 0 1", Programadas())
         Assert.Equal("Competência inválida. | O benefício, plano e faixa propostos são iguais aos atuais. | Confirma a exclusão?", UltimasMensagens())
     End Sub
 
@@ -353,15 +363,32 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("A pessoa está demitida. Deseja continuar? | A pessoa está demitida. Deseja continuar? | Colaborador Demitido!", UltimasMensagens())
     End Sub
 
-    ''' <summary>A schedule already executed is not deleted.</summary>
+    ''' <summary>The schedule refuses a benefit and plan the chosen beneficiary already holds (the wife's ENF, not
+    ''' the son's, whatever row the main screen has), and does not delete a schedule already executed.</summary>
     <Fact>
-    Public Sub Programacao_ExecutadaNaoEExcluida()
+    Public Sub Programacao_Recusas()
         Seleciona("1701")
+        Ui(Sub() Tela.grDepend.ClicaCelula(1, 0))
         Dim p As f77BenefProgramacao = Abre(Of f77BenefProgramacao)(Sub() Tela.cmdProgramacao.PerformClick())
+        Dim ed As f77BenefProgramacaoEdita = Abre(Of f77BenefProgramacaoEdita)(Sub() p.CRTBAR1.CR_ClicaBotao(3))
+        Dim planos As String = Ui(Function()
+                                      Dim r As String = ""
+                                      For Each i As Short In {1, 2}
+                                          ed.cbBeneficiario.ListIndex = i
+                                          ed.optOperacao(1).Value = True
+                                          Escolhe("17AM") : ed.cmdPlst(0).PerformClick()
+                                          Escolhe("ENF") : ed.cmdPlst(1).PerformClick()
+                                          r &= i & ":" & ed.txCodPlano.Text & ed.cbFaixa.ListCount & " "
+                                      Next
+                                      ed.CRTBAR1.CR_ClicaBotao(1)
+                                      Return r
+                                  End Function)
+        Assert.Equal("1:0 2:ENF2 ", planos)
+        Espera(Function() ed.IsDisposed)
         ClicaNo(p, "D2024062")
         Ui(Sub() p.CRTBAR1.CR_ClicaBotao(5))
         Assert.Equal(2, CInt(Valor("SELECT COUNT(*) AS V FROM BNF_BENEF_ALTPROG WHERE apbCodPessoa = 1701")))
-        Assert.Equal("Confirma a exclusão? | Alteração programada já executada: não pode ser excluída.", UltimasMensagens())
+        Assert.Equal("A pessoa já possui este benefício e plano. | Confirma a exclusão? | Alteração programada já executada: não pode ser excluída.", UltimasMensagens())
     End Sub
 
     ''' <summary>Option "benefits by position" refuses a benefit not linked to the person's position; with history
@@ -407,7 +434,7 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("015432100004200", Ui(Function() e.txIdentificacao.Text))
         ComHistorico(Sub() e.CRTBAR1.CR_ClicaBotao(6), "01/10/2024")
         Ui(Sub() e.CRTBAR1.CR_ClicaBotao(1))
-        Espera(Function() Visivel(Of f77BenefOpcaoIndivEdita)() Is Nothing)
+        Espera(Function() e.IsDisposed)
         e = AbreContratados(2)
         Ui(Sub()
                e.CRTBAR1.CR_ClicaBotao(3)

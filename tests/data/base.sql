@@ -28,11 +28,11 @@ INSERT INTO CES_CARGO (CodEmpresa, CodCargo, Denominacao, Habilitado) VALUES
   ('002', 'VND01', 'Vendedor', 0);
 
 -- People: 1001-1003 in company 001, 1004 in 002. Situation '3' = terminated.
-INSERT INTO MATRICULA_EXTERNA (mteCodPessoa, mteCodEmpresa, mteNroFilial, mteNroMatrExterno, mteNomeExtenso, mteUltSituacao, mteCandidato, mteTipoPessoa) VALUES
-  (1001, '001', 1, 101, 'Ana Paula Ferreira', '1', 0, 'CLT'),
-  (1002, '001', 2, 102, 'Bruno Costa Lima', '1', 0, 'CLT'),
-  (1003, '001', 1, 103, 'Carla Mendes Rocha', '3', 0, 'CLT'),
-  (1004, '002', 1, 201, 'Diego Alves Souza', '1', 0, 'CLT');
+INSERT INTO MATRICULA_EXTERNA (mteCodPessoa, mteCodEmpresa, mteNroFilial, mteNroMatrExterno, mteNomeExtenso, mteUltSituacao, mteCandidato) VALUES
+  (1001, '001', 1, 101, 'Ana Paula Ferreira', '1', 0),
+  (1002, '001', 2, 102, 'Bruno Costa Lima', '1', 0),
+  (1003, '001', 1, 103, 'Carla Mendes Rocha', '3', 0),
+  (1004, '002', 1, 201, 'Diego Alves Souza', '1', 0);
 INSERT INTO PESSOA_PESS VALUES (1001), (1002), (1003), (1004);
 INSERT INTO PESSOA_FISICA (pfiCodPessoa, pfiDataNascim) VALUES (1001, '1985-03-12'), (1002, '1979-11-02'), (1003, '1990-07-25'), (1004, '1995-01-30');
 INSERT INTO PESSOA_FUNC (pfuCodPessoa, pfuCodLotacao, pfuTipoContrato, pfuDtInicioContrato) VALUES
