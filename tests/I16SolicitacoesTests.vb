@@ -47,6 +47,14 @@ Public Class I16SolicitacoesTests
            End Sub)
     End Sub
 
+    Private Shared Sub Empresa(ByVal codigo As String)
+        Ui(Sub()
+               With Telas.MDIBenef.cbEmpresa
+                   .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith(codigo))
+               End With
+           End Sub)
+    End Sub
+
     Private Shared Function Solicitacoes() As String
         Return Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', NroSolicitacao, Status, TipoBeneficiario) ORDER BY NroSolicitacao SEPARATOR ', ') AS V FROM SOLICITACAO_BENEF WHERE CodEmpresa = '001'") & ""
     End Function
@@ -58,7 +66,6 @@ Public Class I16SolicitacoesTests
     ''' <summary>The grid row of the request, then Efetiva: the option editor it opens, prefilled.</summary>
     Private Shared Function Efetiva(ByVal linha As Integer) As f77BenefOpcaoIndivEdita
         Return Ui(Function()
-                      Console.WriteLine("DBG tela " & Tela.GetHashCode() & " ed " & Tela.of77Benef.GetHashCode() & " disp " & Tela.of77Benef.IsDisposed & " loaded " & Tela.of77Benef.IsLoaded6)
                       Tela.grGrid.ClicaCelula(linha, 0)
                       Tela.cmdEfetiva.PerformClick()
                       Return Application.OpenForms.OfType(Of f77BenefOpcaoIndivEdita)().First(Function(f) f.Visible)
@@ -86,7 +93,8 @@ Public Class I16SolicitacoesTests
     <Fact>
     Public Sub Lista_AbertasEFiltradasPorSituacaoEPeriodo()
         Assert.Equal("1601|05/03/2024|1601-Lúcia Prado Nunes|Aberta|0 - Titular|16AM - Assistência Médica 16|RH|||1601" & vbLf &
-                     "1602|20/03/2024|1601-Lúcia Prado Nunes|Aberta|1 - Rui Nunes|16AM - Assistência Médica 16|Portal|||1602", Grade())
+                     "1602|20/03/2024|1601-Lúcia Prado Nunes|Aberta|1 - Rui Nunes|16AM - Assistência Médica 16|Portal|||1602" & vbLf &
+                     "1606|25/03/2024|1602-Caio Ramos Teles|Aberta|0 - Titular|16AM - Assistência Médica 16|Portal|||1606", Grade())
         Busca(3, "01/02/2024", "10/03/2024")
         Assert.Equal("1601,1603", String.Join(",", Grade().Split(ChrW(10)).Select(Function(l) l.Split("|"c)(0))))
         Busca(1, "", "")
@@ -104,41 +112,43 @@ Public Class I16SolicitacoesTests
         Busca(3, "31/03/2024", "01/03/2024")
         Assert.Equal("A data final é anterior à data inicial.", UltimasMensagens())
         ' the list is the one shown before
-        Assert.Equal(2, Grade().Split(ChrW(10)).Length)
+        Assert.Equal(3, Grade().Split(ChrW(10)).Length)
     End Sub
 
     ''' <summary>J35: Efetiva on the holder's request, then (editor closed) on her husband's: each option is saved and
-    ''' its request marked approved; with no open request left, choosing the company warns of none.</summary>
+    ''' its request marked approved.</summary>
     <Fact>
     Public Sub Efetiva_GravaAOpcaoEAprovaASolicitacao()
         Dim ed As f77BenefOpcaoIndivEdita = Efetiva(1)
         Assert.Equal("16000000000101 16AM ENF Enfermaria 16 Titular", Ui(Function() ed.txCodPrest.Text & " " & ed.txCodBenef.Text & " " & ed.txCodPlano.Text & " " & ed.lblPlano.Caption & " " & ed.stBar.Panels(3).Text))
         Seleciona(ed, "10/04/2024")
-        Assert.Equal("1601 1 1, 1602 0 , 1603 1 1, 1604 2 1", Solicitacoes())
+        Assert.Equal("1601 1 1, 1602 0 , 1603 1 1, 1604 2 1, 1606 0 1", Solicitacoes())
         Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(1))
         ed = Efetiva(2)
         Seleciona(ed, "11/04/2024")
-        Assert.Equal("1601 1 1, 1602 1 2, 1603 1 1, 1604 2 1", Solicitacoes())
+        Assert.Equal("1601 1 1, 1602 1 2, 1603 1 1, 1604 2 1, 1606 0 1", Solicitacoes())
         Assert.Equal("1601 0 16AM ENF 1 1, 1601 1 16AM ENF 1 2", Opcoes())
+        ' Sair between the two: the editor tells it closed without a selection
         Assert.Equal("Não efetivou a solicitação!", UltimasMensagens())
+    End Sub
+
+    ''' <summary>A save the editor refuses (the plan of the request does not exist) leaves the request open: it is
+    ''' still pending when the company is chosen again.</summary>
+    <Fact>
+    Public Sub Efetiva_GravacaoRecusadaNaoAprova()
+        Dim ed As f77BenefOpcaoIndivEdita = Efetiva(3)
+        Assert.Equal("Plano não encontrado!", UltimasMensagens())
+        Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(6))
+        Assert.Equal("Plano não informado. | Não efetivou a solicitação!", UltimasMensagens())
+        Assert.Equal("1601 0 1, 1602 0 , 1603 1 1, 1604 2 1, 1606 0 1", Solicitacoes())
+        Assert.Equal("", Opcoes())
         Ui(Sub()
                VBLibrary.VB6Methods.Unload6(ed)
                VBLibrary.VB6Methods.Unload6(Tela)
-               With Telas.MDIBenef.cbEmpresa
-                   .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("002"))
-                   .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
            End Sub)
-        Assert.Equal("Existem solicitações de benefícios!", UltimasMensagens())
-    End Sub
-
-    ''' <summary>A save the editor refuses (the husband before the holder has the plan) leaves the request open.</summary>
-    <Fact>
-    Public Sub Efetiva_SaveRecusadoNaoAprova()
-        Dim ed As f77BenefOpcaoIndivEdita = Efetiva(2)
-        Ui(Sub() ed.CRTBAR1.CR_ClicaBotao(6))
-        Assert.Equal("Titular ainda não foi configurado para este Benefício/Plano | Não efetivou a solicitação!", UltimasMensagens())
-        Assert.Equal("1601 0 1, 1602 0 , 1603 1 1, 1604 2 1", Solicitacoes())
-        Assert.Equal("", Opcoes())
+        Empresa("002")
+        UltimasMensagens()
+        Empresa("001")
+        Assert.Equal("Existem solicitações de benefícios!" & vbCrLf, UltimasMensagens())
     End Sub
 End Class

@@ -24,6 +24,10 @@ Public Class I17OpcaoIndividualTests
                For Each f As Form In Application.OpenForms.OfType(Of VBLibrary.VB6Form)().Where(Function(x) TypeOf x IsNot MDIBenef).ToList()
                    VBLibrary.VB6Methods.Unload6(f)
                Next
+               ' the module's default options again
+               HSIS.BDConexao.Execute("DELETE FROM SIS_OPCAO_MODULO WHERE opmNroModulo = 2")
+               oOpcMgr.CR_Inicializa()
+               B_sCarregaOpcoes()
            End Sub)
     End Sub
 

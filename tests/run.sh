@@ -12,5 +12,5 @@ if [ -n "$need" ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
 bash db/mariadb.sh start
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=C.UTF-8
 xvfb-run -a dotnet test tests/AdmBen.Tests.vbproj "$@"

@@ -1,6 +1,6 @@
--- Test data for the CR77Lib tables (db/schema-cr77.sql): characteristics, person types and an
+-- Test data for the CR77Lib tables (db/schema.sql): characteristics, person types and an
 -- operator user with limited rights on company 001 (the ADMIN user of the schema has every right).
--- Load after db/schema-cr77.sql (reloading is safe).
+-- Load after db/schema.sql (reloading is safe).
 DELETE FROM CARACTERISTICA; DELETE FROM TIPO_PESSOA; DELETE FROM SIS_USUARIO WHERE usuCodUsuario = 'OPERADOR';
 DELETE FROM SIS_USUARIO_MODULO WHERE umoCodUsuario = 'OPERADOR'; DELETE FROM SIS_USUARIO_RECURSO WHERE ureCodUsuario = 'OPERADOR';
 DELETE FROM SIS_USUARIO_EMPRESA WHERE uemCodUsuario = 'OPERADOR';

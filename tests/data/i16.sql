@@ -34,8 +34,8 @@ INSERT INTO BNF_PLANO_VALOR (bpvCodEmpresa, bpvCodBeneficio, bpvCodPlano, bpvTip
 INSERT INTO BNF_BENEFICIO_CARGO (bcrCodEmpBenef, bcrCodBeneficio, bcrCodEmpCargo, bcrCodCargo) VALUES
   ('001', '16AM', '001', 'ANL01'), ('001', '16AM', '001', 'OPR01');
 
--- Requests of company 001: two open ones of March 2024 (1601 from HR, her husband from the portal), one approved
--- in February (approver 1602), one refused in April (plan 'XX' does not exist); and an open one of company 002.
+-- Requests of company 001: three open ones of March 2024 (1601 from HR, her husband and 1602 from the portal; plan
+-- 'XX' does not exist), one approved in February (approver 1602), one refused in April; an open one of company 002.
 INSERT INTO SOLICITACAO_BENEF (CodEmpresa, NroSolicitacao, DataInclusao, CodPessoa, NroDependente, CodBeneficio, CodPLano,
   NroFaixa, Enquadramento, TipoBeneficiario, Justificativa1, Justificativa2, Justificativa3, Justificativa4,
   OrigemSolicitacao, CodSolicitante, CodAprovador, DataAprovacao, Status) VALUES
@@ -43,4 +43,5 @@ INSERT INTO SOLICITACAO_BENEF (CodEmpresa, NroSolicitacao, DataInclusao, CodPess
   ('001', 1602, '2024-03-20', 1601, 1, '16AM', 'ENF', 1, 0, '', 'Cônjuge', '', '', '', 1, 1601, 0, NULL, 0),
   ('001', 1603, '2024-02-10', 1602, 0, '16AM', 'ENF', 1, 0, '1', '', '', '', '', 0, 1602, 1602, '2024-02-12', 1),
   ('001', 1604, '2024-04-01', 1602, 0, '16AM', 'XX', 1, 0, '1', '', '', '', '', 1, 1602, 1601, '2024-04-03', 2),
+  ('001', 1606, '2024-03-25', 1602, 0, '16AM', 'XX', 1, 0, '1', '', '', '', '', 1, 1602, 0, NULL, 0),
   ('002', 1605, '2024-03-07', 1004, 0, '16AM', 'ENF', 1, 0, '1', '', '', '', '', 0, 1004, 0, NULL, 0);
