@@ -570,6 +570,8 @@ Final:
             vlrFaixa = 0
         End If
         cont = 0
+        ' No person counted yet in this run (the last one of a previous run must not be skipped).
+        lCodPessoaAnt = 0
         vlr1 = 0.0
         vlr2 = 0.0
         vlr3 = 0.0

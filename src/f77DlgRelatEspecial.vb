@@ -1,10 +1,11 @@
 Imports VBLibrary.VBRUN
 
 ''' <summary>
-''' Relatórios › Especiais (MDIBenef.mnuRelOpc_Click(2)): lists the module's reports and sends the
-''' chosen one to the report manager for the current company, with the selection formula on the
-''' company of its main tables and the company name formula that the module's report screens
-''' also pass.
+''' Relatórios › Especiais (MDIBenef.mnuRelOpc_Click(2)): lists the module's reports that need no more
+''' than the company and sends the chosen one to the report manager with the selection and company name
+''' formula its own screen passes for all items. The reports whose screens fill a work table or pass
+''' periods and options (rbrsfn/rbrsfo, rbclbe, rbbecl, rbhsbn, rbprbn, rrffbn) are printed from those
+''' screens only.
 ''' </summary>
 Friend Class f77DlgRelatEspecial
     Inherits VBLibrary.VB6Form
@@ -91,11 +92,6 @@ ErrorHandler:
         sAdiciona("rbbncr", "Cargos por Benefícios", sBenef & " AND {BNF_BENEFICIO_CARGO.bcrCodEmpCargo} = '" & CR77Lib.P_EmpCargo & "'")
         sAdiciona("rbcrbn", "Benefícios por Cargo", sBenef & " AND {BNF_BENEFICIO_CARGO.bcrCodEmpCargo} = '" & CR77Lib.P_EmpCargo & "'")
         sAdiciona("rbtbfx", "Tabelas de Faixas de Valores", "{BNF_TABELA_HEADER.bthCodEmpresa} in [" & sEmp & ", '000']")
-        sAdiciona("rbclbe", "Beneficiários por Benefício", "{BENEF_COLAB.bncCodEmpresa} = " & sEmp)
-        sAdiciona("rbbecl", "Benefício por Beneficiários", "{BENEF_COLAB.bncCodEmpresa} = " & sEmp)
-        sAdiciona("rbhsbn", "Histórico de Benefícios", "{MATRICULA_EXTERNA.mteCodEmpresa} = " & sEmp)
-        sAdiciona("rbprbn", "Alterações Programadas", "{MATRICULA_EXTERNA.mteCodEmpresa} = " & sEmp)
-        sAdiciona("rbrsfn", "Resumo Financeiro", "{BNF_BENEFICIO_RESUMO.crrCodEmpresa} = " & sEmp)
         lstRelat.ListIndex = 0
     End Sub
 End Class
