@@ -18,6 +18,7 @@ Public Class I05InicioTests
 
     ''' <summary>The start chain's login, objects and company list for another user.</summary>
     Friend Shared Sub Entra(ByVal usuario As String)
+        Ui(Sub() HSIS.CodEmpresa = "") ' a new login starts with no company, as the program does
         Assert.True(Ui(Function() CR_f77Login(False, False, usuario) AndAlso CR_f77BootUp() AndAlso CR_f76CarregaEmpresasUsuario()))
     End Sub
 
