@@ -211,7 +211,7 @@ Public Class I07MDITests
                        .Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                    End With
                End Sub)
-            Espera(Function() Janela("Opções") Is Nothing)
+            Espera(Function() Janela("Opções") Is Nothing AndAlso B_Opcoes.BenefPorCargo) ' saved and reloaded once CR_Exibe returns
             Assert.Equal("0=1 2=1", CStr(Valor("SELECT GROUP_CONCAT(CONCAT(opmNroOpcao, '=', opmValor) ORDER BY opmNroOpcao SEPARATOR ' ') AS V FROM SIS_OPCAO_MODULO WHERE opmNroModulo = 2")))
             Assert.Equal(New Boolean() {True, True, False}, Ui(Function() New Boolean() {B_Opcoes.BenefPorCargo, B_Opcoes.EditaPontos, B_Opcoes.GeraHistorico}))
         Finally

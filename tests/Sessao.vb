@@ -94,6 +94,11 @@ Public Module Sessao
                    If TypeOf f Is VBLibrary.VB6Form Then VBLibrary.VB6Methods.Unload6(f) Else f.Close()
                Next
            End Sub)
+        ' the session's user, and its company started for the objects in use (a test may have logged in again)
+        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then I05InicioTests.Entra("ADMIN")
+        Ui(Sub()
+               If HSIS.CodEmpresa <> "" AndAlso oModObj.CR_CodEmpresa <> HSIS.CodEmpresa Then I05InicioTests.Seleciona(HSIS.CodEmpresa)
+           End Sub)
         UltimasMensagens()
     End Sub
 
