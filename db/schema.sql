@@ -177,7 +177,8 @@ CREATE OR REPLACE TABLE EMPRESA (
   empCodEmpresa VARCHAR(20) NOT NULL, empRazaoSocial VARCHAR(100),
   PRIMARY KEY (empCodEmpresa));
 
--- Companies that own the shared tables of a company (blank = the company itself).
+-- Companies that own the shared tables of a company: each company has its row with every owner written out,
+-- its own code where it owns the table (the decomposition's SQL compares the owner columns directly).
 CREATE OR REPLACE TABLE EMPRESA_DESCRITOR (
   dcrCodEmpresa VARCHAR(20) NOT NULL, dcrCodEmpBenef VARCHAR(20), dcrCodEmpCargo VARCHAR(20),
   dcrCodEmpLotac VARCHAR(20), dcrCodEmpPrest VARCHAR(20), dcrCodEmpRubrica VARCHAR(20), dcrCodEmpTpFolha VARCHAR(20),
@@ -237,6 +238,7 @@ CREATE OR REPLACE TABLE RUBRICA (
   rubHabilitada SMALLINT,
   PRIMARY KEY (rubCodigoRubrica));
 
+-- Payroll sheet codes are numeric, four digits (the screens show them as 0#.0# and read them back from that text).
 CREATE OR REPLACE TABLE TIPOFOLHA (
   tflCodEmpresa VARCHAR(20) NOT NULL, tflCodFolha VARCHAR(20) NOT NULL, tflDenominRotina VARCHAR(100), tflTipoFolha SMALLINT,
   PRIMARY KEY (tflCodEmpresa, tflCodFolha));

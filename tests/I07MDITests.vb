@@ -51,7 +51,7 @@ Public Class I07MDITests
     End Sub
 
     ''' <summary>J4: locking is refused while a screen is open; locked, the menus are off and the status says so;
-    ''' unlocking (internal login of the user) turns them on again.</summary>
+    ''' unlocking asks the user (internal login): Cancel keeps it locked, OK turns the menus on again.</summary>
     <Fact>
     Public Sub Bloqueio_RecusadoComTelaAbertaEDesbloqueio()
         Try
@@ -70,14 +70,18 @@ Public Class I07MDITests
                                    End Function)
             Assert.Equal(New Object() {True, "BLOQUEADO", "&Desbloqueia Módulo...", False, False, False}, r)
             Assert.Equal("Feche todas as telas para bloquear o Módulo!", UltimasMensagens())
+            Respostas.Enqueue(MsgBoxResult.Cancel)
             r = Ui(Function()
                        With Telas.MDIBenef
                            .mnuArqOpc(3).PerformClick()
-                           Return New Object() {.stBar.Panels(3).Text, .mnuArqOpc(3).Caption, .mnuCadastros.Enabled,
+                           Dim cancelado As String = .stBar.Panels(3).Text
+                           .mnuArqOpc(3).PerformClick()
+                           Return New Object() {cancelado, .stBar.Panels(3).Text, .mnuArqOpc(3).Caption, .mnuCadastros.Enabled,
                                .mnuArqOpc(0).Enabled And .mnuArqOpc(2).Enabled And .mnuArqOpc(4).Enabled}
                        End With
                    End Function)
-            Assert.Equal(New Object() {"ATIVO", "&Bloqueia Módulo...", True, True}, r)
+            Assert.Equal(New Object() {"BLOQUEADO", "ATIVO", "&Bloqueia Módulo...", True, True}, r)
+            Assert.Equal(Pergunta("ADMIN") & " | " & Pergunta("ADMIN"), UltimasMensagens())
         Finally
             Ui(Sub() If Telas.MDIBenef.mnuArqOpc(3).Tag = "B" Then Telas.MDIBenef.mnuArqOpc(3).PerformClick())
         End Try
@@ -103,12 +107,17 @@ Public Class I07MDITests
         End Try
     End Sub
 
+    Private Shared Function Pergunta(ByVal usuario As String) As String
+        Return "Módulo bloqueado. Desbloquear para o usuário " & usuario & "?"
+    End Function
+
     ''' <summary>J7: USR07 works under restricted hours, with no idle limit. The start chain's timer leaves the
     ''' module alone outside his period and locks it when the period begins (audit row, menus and Sair off); a
-    ''' generation is running, so the login waits for input: the user moves the mouse and the internal login
-    ''' unlocks it.</summary>
+    ''' generation is running, so the login waits for input. The user moves the mouse: the prompt stays open across
+    ''' ticks, asked once, the module locked; Cancel keeps it locked and it asks again; OK unlocks it once.</summary>
     <Fact>
     Public Sub BloqueioAutomatico_HorarioRestritoEDesbloqueioNaEntrada()
+        Dim pedidos As Integer, resposta As MsgBoxResult = 0
         Try
             I05InicioTests.Entra("USR07")
             Ui(Sub()
@@ -117,14 +126,24 @@ Public Class I07MDITests
                    CR_f77Inicializa(False, "", HSIS.NroModulo)
                End Sub)
             Assert.True(Ui(Function() Telas.MDIBenef.Timer1.Enabled))
+            VBLibrary.VB6Methods.MsgBoxHook = Function(texto, estilo, titulo)
+                                                  If texto = Pergunta("USR07") Then pedidos += 1
+                                                  Do While resposta = 0 ' the prompt stays open; the timer ticks
+                                                      Application.DoEvents()
+                                                      Thread.Sleep(20)
+                                                  Loop
+                                                  Dim resp As MsgBoxResult = resposta
+                                                  resposta = 0
+                                                  Return resp
+                                              End Function
             Thread.Sleep(2500)
             Assert.Equal("ATIVO", Ui(Function() Telas.MDIBenef.stBar.Panels(3).Text))
             Executa("INSERT INTO SIS_RESTRICAO_HORARIO VALUES ('USR07', 0, '00:00', '24:00')")
             Espera(Function() Telas.MDIBenef.stBar.Panels(3).Text = "BLOQUEADO")
             Thread.Sleep(1500)
-            Dim r As Object() = Ui(Function() New Object() {Telas.MDIBenef.stBar.Panels(3).Text, Telas.MDIBenef.mnuCadastros.Enabled,
+            Dim r As Object() = Ui(Function() New Object() {pedidos, Telas.MDIBenef.mnuCadastros.Enabled,
                                                            Telas.MDIBenef.mnuArqOpc(6).Enabled, Telas.MDIBenef.mnuArqOpc(3).Enabled})
-            Assert.Equal(New Object() {"BLOQUEADO", False, False, False}, r)
+            Assert.Equal(New Object() {0, False, False, False}, r)
             Assert.Equal(1L, Trilha("USR07", "Módulo bloqueado por entrada em horário restrito"))
 
             Executa("DELETE FROM SIS_RESTRICAO_HORARIO WHERE rhoCodUsuario = 'USR07'")
@@ -132,10 +151,22 @@ Public Class I07MDITests
                    Cursor.Position = Telas.MDIBenef.PointToScreen(New Drawing.Point(150, 150))
                    Cursor.Position = Telas.MDIBenef.PointToScreen(New Drawing.Point(170, 160))
                End Sub)
+            Espera(Function() pedidos = 1)
+            Ui(Sub() I_ProcGeracaoAtivo = 0)
+            Thread.Sleep(2500)
+            Assert.Equal("1 BLOQUEADO", Ui(Function() pedidos & " " & Telas.MDIBenef.stBar.Panels(3).Text))
+            resposta = MsgBoxResult.Cancel
+            Espera(Function() pedidos = 2)
+            Assert.Equal("BLOQUEADO", Ui(Function() Telas.MDIBenef.stBar.Panels(3).Text))
+            resposta = MsgBoxResult.Ok
             Espera(Function() Telas.MDIBenef.stBar.Panels(3).Text = "ATIVO")
-            Assert.True(Ui(Function() Telas.MDIBenef.mnuArqOpc(6).Enabled And Telas.MDIBenef.mnuCadastros.Enabled))
+            Thread.Sleep(1500)
+            Assert.True(Ui(Function() pedidos = 2 And Telas.MDIBenef.mnuArqOpc(6).Enabled And Telas.MDIBenef.mnuCadastros.Enabled))
             Assert.Equal(1L, Trilha("USR07", "Módulo desbloqueado"))
+            Assert.Equal(1L, Trilha("USR07", "Módulo bloqueado por entrada em horário restrito"))
         Finally
+            resposta = MsgBoxResult.Ok
+            Sessao.PreparaTeste()
             Executa("DELETE FROM SIS_RESTRICAO_HORARIO WHERE rhoCodUsuario = 'USR07'")
             Ui(Sub() I_ProcGeracaoAtivo = 0)
             Espera(Function() Not I_ModBloqInatRestAcesso)

@@ -122,7 +122,8 @@ Public Class I19AltProgramadasTests
         Assert.Equal(Inicio, Opcoes())
     End Sub
 
-    ''' <summary>J45: EXCLUI deletes every scheduled change of the selected person once confirmed (a "No" keeps them).</summary>
+    ''' <summary>J45: EXCLUI deletes every scheduled change of the selected person once confirmed (a "No" keeps them);
+    ''' the selector is reset and the tree emptied.</summary>
     <Fact>
     Public Sub Exclui_ProgramacaoDaPessoa()
         Competencia("202503")
@@ -133,7 +134,7 @@ Public Class I19AltProgramadasTests
         Ui(Sub() Tela.CRTBAR1.CR_ClicaBotao(5))
         Assert.Equal("Confirma a exclusão? | Confirma a exclusão?", UltimasMensagens())
         Assert.Equal("1903 0 202401 1 1, 1901 0 202503 1 0, 1901 1 202503 0 0", Programadas())
-        Assert.Equal("0", Ui(Function() CStr(Tela.CRMATR1.CR_oCodPessoa)))
+        Assert.Equal("0 0", Ui(Function() Tela.CRMATR1.CR_oCodPessoa & " " & Tela.TVAlter.Nodes.Count))
         Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) AS V FROM SIS_TRILHA_AUDITORIA WHERE traTexto = 'Program. Benef./Exclui/Matr.: 1902'")))
     End Sub
 

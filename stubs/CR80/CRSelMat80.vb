@@ -111,8 +111,14 @@ Namespace CRSelMat80
             End Set
         End Property
 
-        ''' <summary>Clears the entry and the person, raising nothing.</summary>
+        ''' <summary>Clears the entry and the person, as if the user cleared it: Resposta(False) when a person was held.</summary>
         Public Sub CR_Reset()
+            Dim havia As Boolean = CR_oCodPessoa <> 0
+            Limpa()
+            If havia Then RaiseEvent Resposta(False)
+        End Sub
+
+        Private Sub Limpa()
             txt.Text = "" : lblNome.Text = "" : mBuscado = ""
             CR_oCodPessoa = 0 : CR_oMatricula = 0 : CR_oNomePessoa = "" : CR_oCodAgrupMatr = "" : CR_oNroFilial = 0
             CR_oUltimaSituacao = "" : CR_oTpPessoaCodigo = "" : CR_oTpPessoaFisica = 0 : CR_oTpPessoaCadastro = 0
@@ -130,9 +136,7 @@ Namespace CRSelMat80
             RaiseEvent ValidaAntes(cancela)
             If cancela Then Exit Sub
             If pMatricula = "" Then
-                Dim havia As Boolean = CR_oCodPessoa <> 0
                 CR_Reset()
-                If havia Then RaiseEvent Resposta(False)
             ElseIf Not IsNumeric(pMatricula) Then
                 RaiseEvent Erro(45, "Matrícula inválida: " & pMatricula, "Seleção de Matrícula", 1)
             Else
@@ -168,7 +172,7 @@ Namespace CRSelMat80
                 Dim rs As ADODB.Recordset = CRLib80.CRBD.Executa(CR_DBConexao, sql, valores.ToArray)
                 If rs.EOF Then
                     rs.Close()
-                    CR_Reset()
+                    Limpa()
                     txt.Text = pTexto : mBuscado = pTexto
                     RaiseEvent Erro(45, "Matrícula não encontrada: " & pTexto, "Seleção de Matrícula", 1)
                     If havia Then RaiseEvent Resposta(False)

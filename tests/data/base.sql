@@ -12,7 +12,7 @@ INSERT INTO EMPRESA (empCodEmpresa, empRazaoSocial) VALUES
   ('001', 'Metalúrgica Horizonte Ltda'), ('002', 'Comercial Serra Azul S.A.');
 
 -- Company 002 uses company 001's benefits, providers and pay items.
-INSERT INTO EMPRESA_DESCRITOR VALUES ('001', '', '', '', '', '', ''), ('002', '001', '', '', '001', '001', '');
+INSERT INTO EMPRESA_DESCRITOR VALUES ('001', '001', '001', '001', '001', '001', '001'), ('002', '001', '002', '002', '001', '001', '002');
 
 INSERT INTO FILIAL (filCodEmpresa, filNroFilial, filNomeFilial, filHabilitado) VALUES
   ('001', 1, 'Matriz São Paulo', 0), ('001', 2, 'Filial Campinas', NULL), ('002', 1, 'Matriz Belo Horizonte', 0);
@@ -51,7 +51,7 @@ INSERT INTO RUBRICA (rubCodigoRubrica, rubDenominacao, rubTipo, rubComposicao, r
   (1, 'Salário', 'P', 'S', 0), (501, 'Assistência Médica', 'D', 'N', 0),
   (502, 'Assistência Odontológica', 'D', 'N', 0), (503, 'Vale Refeição', 'D', 'N', NULL);
 
-INSERT INTO TIPOFOLHA (tflCodEmpresa, tflCodFolha, tflDenominRotina) VALUES ('001', 'MEN', 'Folha Mensal'), ('001', '13S', 'Décimo Terceiro'), ('002', 'MEN', 'Folha Mensal');
+INSERT INTO TIPOFOLHA (tflCodEmpresa, tflCodFolha, tflDenominRotina) VALUES ('001', '0100', 'Folha Mensal'), ('001', '0130', 'Décimo Terceiro'), ('002', '0100', 'Folha Mensal');
 
 INSERT INTO PRESTADOR_BENEFICIO VALUES
   ('001', '12345678000190', 'Saúde Total Operadora', 0), ('001', '98765432000110', 'Odonto Mais', NULL),
@@ -59,13 +59,13 @@ INSERT INTO PRESTADOR_BENEFICIO VALUES
 
 -- Payroll of 2024/01 for 1001 and 1002.
 INSERT INTO FICHAFINANC_HEADER VALUES
-  (1001, '001', 1, '0101', 'MEN', 'MEN', 202401, '2024-01-01', '2024-01-31', 1, '2024-02-05', '1', 5200.00),
-  (1002, '001', 2, '02', 'MEN', 'MEN', 202401, '2024-01-01', '2024-01-31', 1, '2024-02-05', '1', 3100.00);
+  (1001, '001', 1, '0101', '0100', '0100', 202401, '2024-01-01', '2024-01-31', 1, '2024-02-05', '1', 5200.00),
+  (1002, '001', 2, '02', '0100', '0100', 202401, '2024-01-01', '2024-01-31', 1, '2024-02-05', '1', 3100.00);
 INSERT INTO FICHAFINANC_DETALHE VALUES
-  (1001, 'MEN', 'MEN', 202401, '2024-01-01', 1, 1, 5200.00),
-  (1001, 'MEN', 'MEN', 202401, '2024-01-01', 1, 501, 350.00),
-  (1002, 'MEN', 'MEN', 202401, '2024-01-01', 1, 1, 3100.00),
-  (1002, 'MEN', 'MEN', 202401, '2024-01-01', 1, 501, 180.00);
+  (1001, '0100', '0100', 202401, '2024-01-01', 1, 1, 5200.00),
+  (1001, '0100', '0100', 202401, '2024-01-01', 1, 501, 350.00),
+  (1002, '0100', '0100', 202401, '2024-01-01', 1, 1, 3100.00),
+  (1002, '0100', '0100', 202401, '2024-01-01', 1, 501, 180.00);
 INSERT INTO RGL_HISTORICO_SALARIAL VALUES (1001, '2023-05-01', 5200.00), (1002, '2023-05-01', 3100.00);
 
 INSERT INTO GRUPO VALUES (1, 'Benefícios');
