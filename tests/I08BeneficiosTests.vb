@@ -15,9 +15,7 @@ Public Class I08BeneficiosTests
         Sessao.Recarrega("i08.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "002" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("002"))
-               End With
+               EscolheEmpresa("002")
                Telas.MDIBenef.mnuCadOpc(0).PerformClick()
            End Sub)
         UltimasMensagens()
@@ -51,18 +49,6 @@ Public Class I08BeneficiosTests
     Private Shared Sub Seleciona(ByVal codBenef As String)
         Ui(Sub() Guia.TVBenef.ClicaNo(Guia.TVBenef.Nodes("B" & codBenef)))
     End Sub
-
-    ''' <summary>A toolbar button as the user clicks it: only when it is enabled (a modal window it opens does not block).</summary>
-    Private Shared Sub Botao(ByVal barra As Func(Of CRToolBar80.CRTBAR), ByVal b As CRToolBar80.crEnumTBBotoes)
-        Assert.True(Ui(Function() barra().CR_BotaoAtivo(b)), "botão " & b.ToString & " desabilitado")
-        UiInicia(Sub() barra().CR_ClicaBotao(b))
-        Ui(Sub() Application.DoEvents())
-    End Sub
-
-    ''' <summary>The column x of the rows of sql, sorted, joined by "; ".</summary>
-    Private Shared Function Linhas(ByVal sql As String) As String
-        Return Valor("SELECT GROUP_CONCAT(x ORDER BY x SEPARATOR '; ') AS V FROM (" & sql & ") t") & ""
-    End Function
 
     Private Shared Function Relatorio() As String
         Return IO.File.ReadAllText(CRRelMgr80.CRGerenciadorRelatorios.UltimoArquivo)

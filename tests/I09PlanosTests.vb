@@ -15,9 +15,7 @@ Public Class I09PlanosTests
         Sessao.Recarrega("i09.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "002" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("002"))
-               End With
+               EscolheEmpresa("002")
                Telas.MDIBenef.mnuCadOpc(0).PerformClick()
                With Telas.f77BenefCadGuiaNovo
                    .TVBenef.ClicaNo(.TVBenef.Nodes("B09AM"))
@@ -42,28 +40,9 @@ Public Class I09PlanosTests
         End Get
     End Property
 
-    ''' <summary>A toolbar button as the user clicks it: only when it is enabled (a modal window it opens does not block).</summary>
-    Private Shared Sub Botao(ByVal barra As Func(Of CRToolBar80.CRTBAR), ByVal b As CRToolBar80.crEnumTBBotoes)
-        Assert.True(Ui(Function() barra().CR_BotaoAtivo(b)), "botão " & b.ToString & " desabilitado")
-        UiInicia(Sub() barra().CR_ClicaBotao(b))
-        Ui(Sub() Application.DoEvents())
-    End Sub
-
-    ''' <summary>Clicks a button that opens form F modally and waits for it.</summary>
-    Private Shared Function AbreModal(Of F As Form)(ByVal clique As Action) As F
-        UiInicia(clique)
-        Espera(Function() Aberta(Of F)() IsNot Nothing)
-        Return Ui(Function() Aberta(Of F)())
-    End Function
-
     Private Shared Sub EsperaFechar(Of F As Form)()
         Espera(Function() Aberta(Of F)() Is Nothing)
     End Sub
-
-    ''' <summary>The column x of the rows of sql, sorted, joined by "; ".</summary>
-    Private Shared Function Linhas(ByVal sql As String) As String
-        Return Valor("SELECT GROUP_CONCAT(x ORDER BY x SEPARATOR '; ') AS V FROM (" & sql & ") t") & ""
-    End Function
 
     ''' <summary>plan/type/band=value (age from-to, company %, points) of the bands in the table.</summary>
     Private Shared Function Faixas(Optional ByVal tabela As String = "BNF_PLANO_VALOR") As String

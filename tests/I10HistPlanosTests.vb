@@ -16,9 +16,7 @@ Public Class I10HistPlanosTests
         Sessao.Recarrega("i10.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
                Telas.MDIBenef.mnuCadOpc(0).PerformClick()
                With Telas.f77BenefCadGuiaNovo
                    .TVBenef.ClicaNo(.TVBenef.Nodes("B10AM"))
@@ -53,26 +51,10 @@ Public Class I10HistPlanosTests
         End Get
     End Property
 
-    Private Shared Sub Botao(ByVal barra As Func(Of CRToolBar80.CRTBAR), ByVal b As CRToolBar80.crEnumTBBotoes)
-        Assert.True(Ui(Function() barra().CR_BotaoAtivo(b)), "botão " & b.ToString & " desabilitado")
-        UiInicia(Sub() barra().CR_ClicaBotao(b))
-        Ui(Sub() Application.DoEvents())
-    End Sub
-
-    Private Shared Function AbreModal(Of F As Form)(ByVal clique As Action) As F
-        UiInicia(clique)
-        Espera(Function() Aberta(Of F)() IsNot Nothing)
-        Return Ui(Function() Aberta(Of F)())
-    End Function
-
     Private Shared Sub FechaPlano()
         Botao(Function() Aberta(Of f77BenefPlanoHistEdita)().CRTBAR1, crBotaoSair)
         Espera(Function() Aberta(Of f77BenefPlanoHistEdita)() Is Nothing)
     End Sub
-
-    Private Shared Function Linhas(ByVal sql As String) As String
-        Return Valor("SELECT GROUP_CONCAT(x ORDER BY x SEPARATOR '; ') AS V FROM (" & sql & ") t") & ""
-    End Function
 
     ''' <summary>The historic plans of a competence: code|name|unit|year-month flag.</summary>
     Private Shared Function Planos(ByVal compet As Integer) As String

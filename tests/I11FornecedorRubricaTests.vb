@@ -65,10 +65,6 @@ Public Class I11FornecedorRubricaTests
         Ui(Sub() barra.CR_ClicaBotao(b))
     End Sub
 
-    Private Shared Function Linhas(ByVal sql As String) As String
-        Return Valor("SELECT GROUP_CONCAT(x ORDER BY x SEPARATOR '; ') AS V FROM (" & sql & ") t") & ""
-    End Function
-
     Private Shared Function Fornecedores() As String
         Return Linhas("SELECT CONCAT(DataCompet, '=', CodFornecedor) AS x FROM BNF_BENEFICIO_FORNECEDOR WHERE CodEmpresa = '001' AND CodBeneficio = '11AM'")
     End Function

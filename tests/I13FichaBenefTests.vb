@@ -11,9 +11,7 @@ Public Class I13FichaBenefTests
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
                Telas.MDIBenef.mnuCadOpc(0).PerformClick()
                With Telas.f77BenefCadGuiaNovo
                    .TVBenef.ClicaNo(.TVBenef.Nodes("B1301"))

@@ -14,9 +14,7 @@ Public Class I15TabFaixasTests
         mCustomInicio = Ui(Function() HSIS.CustomID)
         mMenuInicio = Ui(Function() Telas.MDIBenef.mnuCadOpc(2).Visible)
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
                ' the customization of the settings file, and the item MDIForm_Load shows for it
                HSIS.CustomID = "CST0027"
                Telas.MDIBenef.mnuCadOpc(2).Visible = True

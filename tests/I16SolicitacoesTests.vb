@@ -7,9 +7,7 @@ Public Class I16SolicitacoesTests
         Sessao.Inicia()
         Sessao.Recarrega("i16.sql")
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
                Telas.MDIBenef.mnuCadOpc(4).PerformClick()
            End Sub)
         UltimasMensagens()

@@ -9,9 +9,7 @@ Public Class I18ProgrGlobalTests
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
                Telas.MDIBenef.mnuIndOpc(2).PerformClick()
            End Sub)
     End Sub

@@ -10,9 +10,7 @@ Public Class I19AltProgramadasTests
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Opcoes(True)
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
                Telas.MDIBenef.mnuIndOpc(3).PerformClick()
            End Sub)
     End Sub

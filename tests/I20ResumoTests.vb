@@ -11,9 +11,7 @@ Public Class I20ResumoTests
         CRPLst80.PL.EscolhaAutomatica = Nothing
         mCustomInicio = Ui(Function() HSIS.CustomID)
         Ui(Sub()
-               With Telas.MDIBenef.cbEmpresa
-                   If HSIS.CodEmpresa <> "001" Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith("001"))
-               End With
+               EscolheEmpresa("001")
            End Sub)
         UltimasMensagens()
     End Sub

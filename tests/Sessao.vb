@@ -178,4 +178,30 @@ Public Module Sessao
                       Return rs.Fields("V").Value
                   End Function)
     End Function
+
+    ''' <summary>Picks the company in the MDI selector unless the session has it already: use inside Ui.</summary>
+    Public Sub EscolheEmpresa(ByVal codigo As String)
+        With Telas.MDIBenef.cbEmpresa
+            If HSIS.CodEmpresa <> codigo Then .ListIndex = Enumerable.Range(0, .ListCount).First(Function(i) .List(i).StartsWith(codigo))
+        End With
+    End Sub
+
+    ''' <summary>A toolbar button as the user clicks it: only when it is enabled (a modal window it opens does not block).</summary>
+    Public Sub Botao(ByVal barra As Func(Of CRToolBar80.CRTBAR), ByVal b As CRToolBar80.crEnumTBBotoes)
+        Assert.True(Ui(Function() barra().CR_BotaoAtivo(b)), "botão " & b.ToString & " desabilitado")
+        UiInicia(Sub() barra().CR_ClicaBotao(b))
+        Ui(Sub() Application.DoEvents())
+    End Sub
+
+    ''' <summary>Clicks a button that opens form F modally and waits for it.</summary>
+    Public Function AbreModal(Of F As Form)(ByVal clique As Action) As F
+        UiInicia(clique)
+        Espera(Function() Aberta(Of F)() IsNot Nothing)
+        Return Ui(Function() Aberta(Of F)())
+    End Function
+
+    ''' <summary>The column x of the rows of sql, sorted, joined by "; ".</summary>
+    Public Function Linhas(ByVal sql As String) As String
+        Return Valor("SELECT GROUP_CONCAT(x ORDER BY x SEPARATOR '; ') AS V FROM (" & sql & ") t") & ""
+    End Function
 End Module
