@@ -217,7 +217,7 @@ Module B_BEN
 				Case "BNFPLANO"
 					B_Priv.PlanBenef = B_Rec(lIdxRec).Privilegio
 				Case "TABFXBENEF"
-					If usrCadBenef Then
+					If CR_f76ChecaUsrPriv(B_Rec(0).Privilegio, crCrUpDeOK, 1) Then
 						B_Priv.TabFxBen = B_Rec(lIdxRec).Privilegio
 						If Not CR_f76ChecaUsrPriv(B_Priv.TabFxBen, crCrUpDeOK, 1) Then
 							FMDI.mnuCadOpc(2).Enabled = False
