@@ -14,7 +14,7 @@ Module Pathing
         ' Buffer length in characters, passed by reference.
         Dim size As Integer = sb.Capacity
 
-        If originalPath(1) = ":"c Then
+        If originalPath.Length >= 2 AndAlso originalPath(1) = ":"c Then
             Dim c As Char = originalPath(0)
             If (c >= "a"c AndAlso c <= "z"c) OrElse _
                 (c >= "A"c AndAlso c <= "Z"c) Then
