@@ -288,6 +288,9 @@ All_Error:
                 grFaixa.Rows = grFaixa.Height / 230
 
                 cmdEditPlano.Enabled = False
+                cmdIncFaixa.Enabled = False
+                cmdAjuAnual.Enabled = False
+                cmdExcFaixa.Enabled = False
 
                 stBar.Panels(3).Text = ""
 
@@ -522,6 +525,7 @@ All_Error:
 			P_plnDenom = Mid(Node.Text, InStr(Node.Text, "-") + 1)
 			stBar.Panels(3).Text = "Faixas do Plano: " & Node.Text
 			sCarregaFaixas()
+			cmdExcFaixa.Enabled = False
             cmdAjuAnual.Enabled = True
 			cmdExcPlano.Enabled = True
 			cmdEditPlano.Enabled = True

@@ -134,6 +134,7 @@ Public Class I09PlanosTests
         Assert.Equal("APT; ENF", Linhas("SELECT bnpCodPlano AS x FROM BNF_BENEFICIO_PLANO"))
         Assert.Equal("APT; ENF", Linhas("SELECT DISTINCT bpvCodPlano AS x FROM BNF_PLANO_VALOR"))
         Assert.Equal("APT-Apartamento I09; ENF-Enfermaria I09", Ui(Function() Nos(Planos.TWPlanos)))
+        Assert.Equal("False False False", Ui(Function() $"{Planos.cmdIncFaixa.Enabled} {Planos.cmdAjuAnual.Enabled} {Planos.cmdExcFaixa.Enabled}"))
     End Sub
 
     <Fact>
@@ -186,6 +187,11 @@ Public Class I09PlanosTests
         Assert.Equal("APT/1/1=400 (0-0, 50%, 0); APT/2/1=250 (0-0, 20%, 0); ENF/1/1=200 (0-29, 50%, 2); ENF/1/3=1480.5 (59-0, 35.5%, 4); " &
                      "ENF/2/1=130 (0-24, 0%, 1); ODO/1/1=80 (0-0, 100%, 0)", Faixas())
         Assert.DoesNotContain("1/2|", Ui(Function() Grade(Planos.grFaixa)))
+
+        ' a band clicked in one plan cannot be deleted from the next plan selected
+        Ui(Sub() Planos.grFaixa.ClicaCelula(Enumerable.Range(1, Planos.grFaixa.Rows - 1).First(Function(i) Planos.grFaixa.get_TextMatrix(i, 0) = "1/1"), 0))
+        SelecionaPlano("ODO")
+        Assert.False(Ui(Function() Planos.cmdExcFaixa.Enabled))
     End Sub
 
     ''' <summary>The band screen's checks, in order; a band an individual option uses cannot be deleted.</summary>
