@@ -55,7 +55,12 @@ Friend Class f76Resumo
 		Next iCnt
 		If (cbFonte.ListIndex = -1) Then
 			cbFonte.AddItem("Courier New", -1)
-			cbFonte.ListIndex = 0
+			For iCnt = 0 To VisualBasic6_Support.Printer6.FontCount + 1
+				If cbFonte.List(iCnt) = "Courier New" Then
+					cbFonte.ListIndex = iCnt
+					Exit For
+				End If
+			Next iCnt
 		End If
 
 		txMsg.Text = ""
@@ -66,12 +71,15 @@ Friend Class f76Resumo
 			' "BGL00007.LOG"; DiretorioTemp must end with a path separator.
 			sArq = CR77LibLogin.HSIS.DiretorioTemp & "BGL" & VBLibrary.VB6Methods.Format6(CR77LibLogin.HSIS.NroEstacao, "0000#", 0, 0) & ".LOG"
 			fStHdl = CShort(VBLibrary.VB6FileMethods.FreeFile6(0))
+			Err.Clear()
 			VBLibrary.VB6FileMethods.FileOpen6(fStHdl, sArq, OpenMode.Input, OpenAccess.Default, OpenShare.Default, -1)
-			Do Until VBLibrary.VB6FileMethods.EOF6(fStHdl)
-				sLin = VBLibrary.VB6FileMethods.FileLineInput6(fStHdl)
-				txMsg.AppendText(sLin & vbCrLf)
-			Loop
-			VBLibrary.VB6FileMethods.FileClose6(fStHdl)
+			If Err.Number = 0 Then
+				Do Until VBLibrary.VB6FileMethods.EOF6(fStHdl)
+					sLin = VBLibrary.VB6FileMethods.FileLineInput6(fStHdl)
+					txMsg.AppendText(sLin & vbCrLf)
+				Loop
+				VBLibrary.VB6FileMethods.FileClose6(fStHdl)
+			End If
 		End If
 
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
