@@ -244,8 +244,8 @@ Partial Class f77BenefAltProgramadas
                             End If
                         End If
 
-                        If oAltPrg.CodBeneficio = lsCodBnf And _
-                            oAltPrg.CodPlano = lsCodPln Then
+                        If oAltPrg.CodBenefProp = lsCodBnf And _
+                            oAltPrg.CodPlanoProp = lsCodPln Then
 
                             sExcluiHistorico(lCodPes, lDtAltProg, 1, lNroDep, _
                                              oAltPrg.CodBenefProp, _
@@ -294,7 +294,7 @@ Av_Proxima_Desfaz:
                 shPct = lContReg * pctProc
                 If shPct > 100 Then shPct = 100
 
-                CR_fSetProgresso("Processamento das Alterações", 0, "Alterando...", "", shPct)
+                CR_fSetProgresso("Reversão das Alterações", 0, "Alterando...", "", shPct)
                 lContReg = lContReg + 1
 
                 ' Retorno becomes nonzero at the end of the set, which ends the loop.
@@ -506,6 +506,10 @@ Erro_CmdDesfaz:
                                                      sOpr, 0, 0)
                     nodY.Expanded = True
                     nodY.Image = 13
+                    oOpcInd.GetNome(P_EmpBenef, .CodBenefProp, "", 0)
+                    lsBenef = oOpcInd.NomeBeneficio
+                    oOpcInd.GetNome(P_EmpBenef, .CodBenefProp, .CodPlanoProp, 1)
+                    lsPlano = oOpcInd.NomePlano
                     lstNodChaveBe = "BNF" & CStr(.NroDependente) & lstNodChaveOpP & .CodBenefProp
                     nodY = TVAlter.Nodes.Add(lstNodChaveOpP, MSComctlLib.TreeRelationshipConstants.tvwChild, _
                                              lstNodChaveBe, _
@@ -689,8 +693,8 @@ Erro_sCarrega:
                             lsErro = "Erro na inclusão de Benefício Proposto!"
                             GoTo Erro_Proc1_aux
                         Else
-                            If oAltPrg.CodBeneficio = lsCodBnf And _
-                                oAltPrg.CodPlano = lsCodPln Then
+                            If oAltPrg.CodBenefProp = lsCodBnf And _
+                                oAltPrg.CodPlanoProp = lsCodPln Then
 
                                 fGravaHistorico(lCodPes, lDtAltProg, 1, lNroDep, _
                                                 oAltPrg.CodBenefProp, oAltPrg.CodPlanoProp, _

@@ -51,7 +51,7 @@ Public Class I19AltProgramadasTests
 
     Private Shared Function Historico() As String
         Return "" & Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bhiCodPessoa, bhiNroBeneficiario, bhiDataOcorrencia, bhiTipoOcorrencia, bhiCodBeneficio, bhiCodPlano," &
-                          " bhiNroFaixa, bhiNroPontos, bhiNroPtsUsados, bhiDenomPlano, bhiNroFaixaEsp) ORDER BY bhiCodPessoa, bhiNroBeneficiario SEPARATOR ', ') AS V" &
+                          " bhiNroFaixa, bhiNroPontos, bhiNroPtsUsados, bhiDenomPlano, bhiNroFaixaEsp) ORDER BY bhiCodPessoa, bhiNroBeneficiario, bhiCodPlano SEPARATOR ', ') AS V" &
                           " FROM BNF_HIST_INDIV WHERE bhiCodPessoa BETWEEN 1901 AND 1903")
     End Function
 
@@ -63,7 +63,7 @@ Public Class I19AltProgramadasTests
 
     Private Const Inicio As String = "1901 1 19AM ENF 1 2, 1902 0 19AM ENF 2 1"
 
-    ''' <summary>J43: 2025/03 for everyone: 1901 gets 19VA, his wife moves to APT, 1902 leaves 19AM; the history (date
+    ''' <summary>J43: 2025/03 for everyone: 1901 gets 19VA, his wife moves to APT (history: leaves ENF, joins APT), 1902 leaves 19AM; the history (date
     ''' 01/03/2025, band caption, the person's points) is written, and only 2025/03 is marked executed.</summary>
     <Fact>
     Public Sub Processa_TodosDaCompetencia()
@@ -73,7 +73,8 @@ Public Class I19AltProgramadasTests
         Assert.Equal("Confirma a exclusão?", UltimasMensagens())
         Assert.Equal("1901 0 19VA CAR 1 1, 1901 1 19AM APT 1 2", Opcoes())
         Assert.Equal("1901 0 2025-03-01 0 19VA CAR Faixa: 1-Valor: 450,00000 100 20 Cartão 19 1, " &
-                     "1901 1 2025-03-01 1 19AM APT Faixa: 1-Valor: 140,00000 100 8 Apartamento 19 1, " &
+                     "1901 1 2025-03-01 0 19AM APT Faixa: 1-Valor: 140,00000 100 8 Apartamento 19 1, " &
+                     "1901 1 2025-03-01 2 19AM ENF Faixa: 1-Valor: 95,00000 100 0 Enfermaria 19 1, " &
                      "1902 0 2025-03-01 2 19AM ENF Faixa: 2-Valor: 290,00000 60 0 Enfermaria 19 2", Historico())
         Assert.Equal("1903 0 202401 1 1, 1902 0 202402 1 1, 1901 0 202503 1 1, 1901 1 202503 0 1, 1902 0 202503 2 1, 1902 0 202504 1 0", Programadas())
         Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) AS V FROM SIS_TRILHA_AUDITORIA WHERE traTexto = 'Processamento/Todos'")))
