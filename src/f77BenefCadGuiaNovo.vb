@@ -441,8 +441,8 @@ L1:
             VB6Methods.DoEvents6()
         Next llPosicao
 
-        oProgresso.CR_Termina()
 L0:
+        oProgresso.CR_Termina()
         Exit Sub
 
 L1:
@@ -476,7 +476,7 @@ L1:
                 Exit Sub
 
             Case "INCLUI"
-                If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, crPTIncluir, 0) Then Exit Sub
+                If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, crPTIncluir, 0) Then Exit Select
                 B_BEN.P_ModoOperacao = 1
                 Me.MousePointer = vbHourglass
                 f77BenefEdita.Show(vbModal, Nothing)
@@ -540,7 +540,7 @@ L1:
                 Call Me.CRTBAR1.CR_SetBarra("1220201")
 
             Case "IMPRIME"
-                If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, crPTImprimir, 0) Then Exit Sub
+                If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, crPTImprimir, 0) Then Exit Select
 
                 f77BenefImprime.Show(vbModeless, Nothing)
                 VB6Methods.DoEvents6()
