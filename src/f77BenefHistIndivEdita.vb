@@ -104,31 +104,31 @@ Friend Class f77BenefHistIndivEdita
 SALVA: 
 		If Not CR_f76ChecaUsrPriv(B_BEN.B_Priv.OpcIndiv, CRSegMgr80.crEnumPrivilegios.crEscrita, 0) Then
 			'Não altera!
-			Exit Sub
+			GoTo L3
 		End If
 		
 		If Not VBLibrary.VB6Methods.IsDate6(txeDtOcorr.Text) Then
 			oErr.CR_Msg(22, 16, "Crítica")
 			Call txeDtOcorr.SetFocus()
-			Exit Sub
+			GoTo L3
 		End If
 		
 		If Trim(txCodBenef.Text) = "" Then
 			oErr.CR_Msg(475, 16, "Crítica")
 			Call Me.cmdPlst(0).SetFocus()
-			Exit Sub
+			GoTo L3
 		End If
 		
 		If Trim(txCodPlano.Text) = "" Then
 			oErr.CR_Msg(476, 16, "Crítica")
 			Call Me.cmdPlst(1).SetFocus()
-			Exit Sub
+			GoTo L3
 		End If
 		
 		If Trim(txFaixa.Text) = "" Then
 			oErr.CR_Msg(24, 16, "Crítica")
 			Call Me.txFaixa.SetFocus()
-			Exit Sub
+			GoTo L3
 		End If
 		
 		If Trim(txPontos.Text) = "" Then
@@ -139,7 +139,7 @@ SALVA:
 		If Not VBLibrary.VB6Methods.IsNumeric6(txPontos.Text) Then
 			oErr.CR_Msg(168, 16, "Crítica")
 			Call txPontos.SetFocus()
-			Exit Sub
+			GoTo L3
 		End If
 		
 		If Trim(txPtsUsados.Text) = "" Then
@@ -148,7 +148,7 @@ SALVA:
 		If Not VBLibrary.VB6Methods.IsNumeric6(txPtsUsados.Text) Then
 			oErr.CR_Msg(168, 16, "Crítica")
 			Call txPtsUsados.SetFocus()
-			Exit Sub
+			GoTo L3
 		End If
 		
 		' This date is optional and is validated only when something has been typed.
@@ -156,7 +156,7 @@ SALVA:
 			If Not VBLibrary.VB6Methods.IsDate6(mskDataInclusaoBenefico.FormattedText) Then
 				oErr.CR_Msg(22, 16, "Crítica")
 				Call mskDataInclusaoBenefico.SetFocus()
-				Exit Sub
+				GoTo L3
 			End If
 		End If
 		
@@ -291,7 +291,7 @@ L4:
 					txDenomPlano.Text = .DenomPlano
 					txFaixa.Text = .NroFaixa
 					txPontos.Text = CStr(.NroPontos)
-					txPtsUsados.Text = CStr(.NroPontosUsados)
+					txPtsUsados.Text = CStr(If(B_BEN.P_bhiTipoOcorr = 2, -CInt(.NroPontosUsados), CInt(.NroPontosUsados)))
 					txObserv.Text = .Observacao
 					
 					Call sBuscaFaixa()
@@ -374,6 +374,7 @@ L0:
 		With oErr
 			Call .CR_TrataErros(Err.Number, Err.Description)
 		End With
+		lfLoading = False
 		
 	End Sub
 	

@@ -212,6 +212,29 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("Data inválida ou não informada. | Confirma a exclusão?", UltimasMensagens())
     End Sub
 
+    ''' <summary>An exclusion keeps its points used negative when it is edited and saved again.</summary>
+    <Fact>
+    Public Sub Historico_ExclusaoEditadaMantemOSinal()
+        Ui(Sub() HSIS.BDConexao.Execute("INSERT INTO BNF_HIST_INDIV (bhiCodPessoa, bhiNroBeneficiario, bhiDataOcorrencia, bhiTipoOcorrencia, bhiCodBeneficio," &
+            " bhiCodPlano, bhiNroFaixa, bhiNroPontos, bhiObservacao, bhiNroPtsUsados, bhiDenomBenef, bhiDenomPlano, bhiNroFaixaEsp, bhiTipoBeneficiario," &
+            " bhiEnquadramento) VALUES (1702, 0, '2024-06-01', 2, '17VA', 'CAR', 'Faixa 1-Valor: 400,00000', 50, '', -20, 'Vale Alimentação 17', 'Cartão 17', 1, '1', 1)"))
+        Seleciona("1702")
+        Ui(Sub() Tela.grDepend.ClicaCelula(1, 0))
+        Dim h As f77BenefHistorico = Abre(Of f77BenefHistorico)(Sub() Tela.cmdHistorico.PerformClick())
+        Dim ed As f77BenefHistIndivEdita = Abre(Of f77BenefHistIndivEdita)(Sub()
+                                                                               h.grHist.ClicaCelula(1, 0)
+                                                                               h.CRTBAR1.CR_ClicaBotao(4)
+                                                                           End Sub)
+        Assert.Equal("20", Ui(Function() ed.txPtsUsados.Text))
+        Ui(Sub()
+               ed.txObserv.Text = "Saiu"
+               ed.CRTBAR1.CR_ClicaBotao(6)
+               ed.CRTBAR1.CR_ClicaBotao(1)
+           End Sub)
+        Espera(Function() ed.IsDisposed)
+        Assert.Equal("Saiu -20", Valor("SELECT CONCAT_WS(' ', bhiObservacao, bhiNroPtsUsados) AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = 1702 AND bhiTipoOcorrencia = 2"))
+    End Sub
+
     Private Shared Function Arvore(ByVal p As f77BenefProgramacao) As String
         Return Ui(Function() String.Join("|", Enumerable.Range(1, p.TVProg.Nodes.Count).Select(Function(i) p.TVProg.Nodes(i).Text)))
     End Function
