@@ -111,9 +111,10 @@ Saida:
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 
-' Errors are dropped without a message. The grid keeps whatever rows were loaded before the
+' Errors are shown in a message. The grid keeps whatever rows were loaded before the
 ' failure.
 TrataErro:
+        oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
         Resume Saida
     End Sub
 
@@ -127,7 +128,7 @@ TrataErro:
                 Exit Sub
             Case "INCLUI"
                 If Not CR_f76ChecaUsrPriv(B_Priv.OpcIndiv, CRSegMgr80.crEnumPrivilegios.prvInclusao, 0) Then
-                    Exit Sub
+                    GoTo Saida
                 End If
                 P_ModoOperacao = 1
 
@@ -149,10 +150,10 @@ TrataErro:
             Case "EXCLUI"
                 'botao excluir
                 If Not CR_f76ChecaUsrPriv(B_Priv.OpcIndiv, CRSegMgr80.crEnumPrivilegios.prvExclusao, 0) Then
-                    Exit Sub
+                    GoTo Saida
                 End If
                 ' 6 is the Yes result of a message box. Any other answer cancels the deletion.
-                If oErr.CR_Msg(12, 292, "Confirmação") <> 6 Then Exit Sub
+                If oErr.CR_Msg(12, 292, "Confirmação") <> 6 Then GoTo Saida
 
                 MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
                 ' The keys come from the row last clicked in the grid, not from the current grid
