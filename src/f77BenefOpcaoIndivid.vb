@@ -265,14 +265,14 @@ Err_sMostraGrid:
 				If VB6Methods.IsNumeric6(txNroPtsCad.Text) = False Then
 					CR77Lib.oErr.CR_Msg(670, 16, "Crítica")
 					txNroPtsCad.SetFocus()
-					Exit Sub
+					GoTo Erro_CRTBAR1_Button_Resume
 				Else
 					' Values above the Short range make CShort throw, and the error handler
 					' reports it.
 					If CShort(txNroPtsCad.Text) < 0 Then
 						CR77Lib.oErr.CR_Msg(670, 16, "Crítica")
 						txNroPtsCad.SetFocus()
-						Exit Sub
+						GoTo Erro_CRTBAR1_Button_Resume
 					End If
 				End If
 				
@@ -297,7 +297,7 @@ Err_sMostraGrid:
 				
 				' Printing requires the execute privilege. The print form is shown modeless (0).
 				If CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.ExecuPrv, 0) = False Then
-					Exit Sub
+					GoTo Erro_CRTBAR1_Button_Resume
 				End If
 				
 				MousePointer = VBRUN.MousePointerConstants.vbHourglass 
