@@ -97,7 +97,7 @@ Same_Err:
 
         ' Val returns 0 for empty or non-numeric text, so a blank, zero or unreadable percentage
         ' is rejected here.
-        If Trim$(txPercentual.Text) = "" Or Val(Trim$(txPercentual.Text)) = 0 Then
+        If Trim$(txPercentual.Text) = "" Or Val(Replace(Trim$(txPercentual.Text), ",", ".")) = 0 Then
             oErr.CR_Msg(24, MsgBoxStyle.Critical, "Crítica")
             txPercentual.SetFocus()
             Exit Sub
@@ -112,7 +112,7 @@ Same_Err:
         ' The additional amount is checked only when the plan uses one. Form_Load sets that
         ' visibility.
         If txValorAdicional.Visible Then
-            If Trim$(txValorAdicional.Text) = "" Or Val(Trim$(txValorAdicional.Text)) = 0 Then
+            If Trim$(txValorAdicional.Text) = "" Or Val(Replace(Trim$(txValorAdicional.Text), ",", ".")) = 0 Then
                 oErr.CR_Msg(24, MsgBoxStyle.Critical, "Crítica")
                 txValorAdicional.SetFocus()
                 Exit Sub

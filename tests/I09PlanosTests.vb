@@ -307,5 +307,16 @@ Public Class I09PlanosTests
         Assert.Equal("Já existe um reajuste para este plano, deseja substituir o reajuste atual?", UltimasMensagens())
         Assert.Equal("APT/1/1=445; APT/2/1=280", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE))" &
                                                        " AS x FROM BNF_PLANO_VALOR_TEMP"))
+
+        ' decimals below one, written with a comma
+        Respostas.Enqueue(MsgBoxResult.Yes)
+        Ui(Sub()
+               f.txPercentual.Text = "0,5"
+               f.txValorAdicional.Text = "0,5"
+               f.cmdReajuste.PerformClick()
+           End Sub)
+        Assert.Equal("Já existe um reajuste para este plano, deseja substituir o reajuste atual? | Reajuste Realizado com sucesso!", UltimasMensagens())
+        Assert.Equal("APT/1/1=402.5; APT/2/1=251.75", Linhas("SELECT CONCAT(bpvCodPlano, '/', bpvTipoBeneficiario, '/', bpvNroFaixa, '=', CAST(bpvValor AS DOUBLE))" &
+                                                            " AS x FROM BNF_PLANO_VALOR_TEMP"))
     End Sub
 End Class
