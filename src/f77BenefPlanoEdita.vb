@@ -41,7 +41,7 @@ Friend Class f77BenefPlanoEdita
 
     '-----------------------------------------------------------------------------------
     Private Sub chkValorAdicional_Click() Handles chkValorAdicional.Click
-        CRTBAR1.CR_SetBarra("00011")
+        If Not lfLoading Then CRTBAR1.CR_SetBarra("00011")
     End Sub
 
 
