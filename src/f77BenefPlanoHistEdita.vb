@@ -58,18 +58,18 @@ Friend Class f77BenefPlanoHistEdita
                 If Trim(txCodPlano.Text) = "" Then
                     oErr.CR_Msg(476, vbInformation, "Crítica")
                     txCodPlano.SetFocus()
-                    Exit Sub
+                    GoTo Sai
                 End If
                 If Trim(txDenom.Text) = "" Then
                     oErr.CR_Msg(14, vbInformation, "Crítica")
                     txDenom.SetFocus()
-                    Exit Sub
+                    GoTo Sai
                 End If
 
                 If Trim(txUnidade.Text) = "" Then
                     oErr.CR_Msg(24, vbInformation, "Crítica")
                     cmdPlst.SetFocus()
-                    Exit Sub
+                    GoTo Sai
                 End If
                 
                 With oPlano
