@@ -309,7 +309,7 @@ Trata_Erro:
                 .TipoBeneficiario = txTpBenef.Text
                 .NroFaixa = CShort(txNroFaixa.Text)
                 ' If this lookup fails (Retorno not 0), the value fields keep their designer
-                ' text, and saving would then store whatever is in them.
+                ' text and are disabled, so Save is never enabled for them.
                 .MontaSet(2)
                 If .Retorno = 0 Then
                     ' Five decimals with thousands grouping, the same format txValor_LostFocus
@@ -319,6 +319,12 @@ Trata_Erro:
                     txIdadeLimite.Text = .IdadeLimite
                     txPercEmp.Text = VBLibrary.VB6Methods.Format6(.PercEmpresa, "##0.00000", 0, 0)
                     txNroPontos.Text = .NroPontos
+                Else
+                    txValor.Enabled = False
+                    txIdadeInicial.Enabled = False
+                    txIdadeLimite.Enabled = False
+                    txPercEmp.Enabled = False
+                    txNroPontos.Enabled = False
                 End If
             End With
         Else
