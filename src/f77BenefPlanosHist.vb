@@ -246,6 +246,7 @@ TrataErro:
                     grFaixa.Rows = grFaixa.Height / 230
 
                     cmdEditPlano.Enabled = False
+                    cmdIncFaixa.Enabled = False
                     stBar.Panels(3).Text = ""
 
                     Call sCarregaPlanos()
@@ -490,6 +491,7 @@ TrataErro:
             cmdExcPlano.Enabled = True
             cmdEditPlano.Enabled = True
             cmdIncFaixa.Enabled = True
+            cmdExcFaixa.Enabled = False
 
         End If
 
