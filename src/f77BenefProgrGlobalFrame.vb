@@ -427,6 +427,9 @@ TrataErro:
     End Sub
 
     Private Sub Form_Load() Handles MyBase.Load
+        ' This counter is raised once per open form and lowered in Form_Unload. The two must stay
+        ' paired.
+        I_ProcGeracaoAtivo = I_ProcGeracaoAtivo + 1
         Call CR77Lib.setaHelpContextID(Me)
 
         On Error GoTo TrataErro
@@ -497,11 +500,6 @@ TrataErro:
         cbCond.AddItem("Menor ou igual a")
         cbCond.AddItem("Diferente de")
         cbCond.ListIndex = 0
-
-
-        ' This counter is raised once per open form and lowered in Form_Unload. The two must stay
-        ' paired.
-        I_ProcGeracaoAtivo = I_ProcGeracaoAtivo + 1
 
         'Passa parametros default para a estrutura . Se o sistema estiver usando o codigo
         'customizado de cada empresa, os criterios exclusivos já estao setados
