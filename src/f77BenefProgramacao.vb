@@ -40,7 +40,7 @@ Friend Class f77BenefProgramacao
                 Exit Sub
             Case "INCLUI"
                 If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivInclui, 0) Then
-                    Exit Sub
+                    GoTo TrataSai
                 End If
 
                 ' Show(1) is modal, so the flag below is read only after the edit form closes.
@@ -53,7 +53,7 @@ Friend Class f77BenefProgramacao
                 End If
             Case "EXCLUI"
                 If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclui, 0) Then
-                    Exit Sub
+                    GoTo TrataSai
                 End If
 
                 ' 6 is the standard Yes answer of a message box.
@@ -350,7 +350,7 @@ trata_erro:
             iPosFim = InStr(iPosIni + 1, CStr(Node.Tag), "@")
             B_Beneficio.CodPlano = Mid(CStr(Node.Tag), iPosIni + 1, iPosFim - (iPosIni + 1))
 
-            B_Beneficio.NroFaixa = CShort(Strings.Right(CStr(Node.Tag), 1))
+            B_Beneficio.NroFaixa = CShort(Mid(CStr(Node.Tag), iPosFim + 1))
 
             CRTBAR1.CR_SetBarra("10101")
         End If

@@ -416,6 +416,19 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("A pessoa já possui este benefício e plano. | Confirma a exclusão? | Alteração programada já executada: não pode ser excluída.", UltimasMensagens())
     End Sub
 
+    ''' <summary>A node's delete acts on its own band, also one of two digits.</summary>
+    <Fact>
+    Public Sub Programacao_ExcluiFaixaDeDoisDigitos()
+        Ui(Sub() HSIS.BDConexao.Execute("INSERT INTO BNF_BENEF_ALTPROG (apbCodPessoa, apbNroDependente, apbTipoRegistro, apbCodBeneficio, apbCodPlano," &
+            " apbNroFaixa, apbCodBenefProp, apbCodPlanoProp, apbNroFaixaProp, apbNroPtsUsados, apbCompetVigencia, apbOperacao, apbExecutado," &
+            " apbEnquadramento) VALUES (1702, 0, 0, '17VA', 'CAR', 12, '', '', 0, 0, 202503, 2, 0, 1)"))
+        Seleciona("1702")
+        Dim p As f77BenefProgramacao = Abre(Of f77BenefProgramacao)(Sub() Tela.cmdProgramacao.PerformClick())
+        ClicaNo(p, "D2025030")
+        Ui(Sub() p.CRTBAR1.CR_ClicaBotao(5))
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) AS V FROM BNF_BENEF_ALTPROG WHERE apbCodPessoa = 1702")))
+    End Sub
+
     ''' <summary>Option "benefits by position" refuses a benefit not linked to the person's position; with history
     ''' off the inclusion asks no date and writes no history. An inclusion without a plan gets the code's message.</summary>
     <Fact>
