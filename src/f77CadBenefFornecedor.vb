@@ -92,7 +92,7 @@ Friend Class f77CadBenefFornecedor
             .Text = "Fornecedor"
             .Col = 2
             ' The third column takes the width left over by the other two.
-            .set_ColWidth(2, CInt(.Width - 1700))
+            .set_ColWidth(2, CInt(.Width - 2100))
             .Text = "Denominação"
 
         End With
@@ -366,6 +366,8 @@ Trata_Erro:
 
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
         Me.fLoading = True
+        Me.txDataCompet.Mask = ""
+        Me.txDataCompet.Text = ""
         Me.txDataCompet.Mask = "####\/##"
         txCodFornecedor.Text = ""
         lblFornecedor.Caption = ""
