@@ -304,6 +304,8 @@ erro_Renamed:
 		On Error GoTo erro_Renamed
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 		fLoading = True
+		txDataCompet.Mask = ""
+		txDataCompet.Text = ""
 		txDataCompet.Mask = "####\/##"
 		txCodigoRubrica.Text = ""
 		lblRubrica.Caption = ""
