@@ -366,7 +366,7 @@ TrataErro:
         ' toolbar to the save state.
         fLoading = True
         With oCadSolic
-            Call .Carrega(CR77LibLogin.HSIS.CodEmpresa, CInt(""))
+            Call .Carrega(CR77LibLogin.HSIS.CodEmpresa, CInt(oSolic.NroSolicitacao))
             If Not (.SolicBENEFs Is Nothing) Then
                 oSolic = .Item(1)
 
