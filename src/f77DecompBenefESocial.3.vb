@@ -519,7 +519,7 @@ TratamentoHIST_INDIV:
                 End If
             Next
             If NaoAchou = False Then
-                x = x + 1
+                x = VB6ArrayMethods.UBound6(B_BEN.VtBnfr, 1) + 1
                 ReDim Preserve B_BEN.VtBnfr(x)                              'Redimensiona a tabela a ser lançado o beneficiario
             End If
 
@@ -609,6 +609,9 @@ FollowTabela:
                 z = oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Calcula Benefícios", 0)
                 GoTo Sair
             End If
+            If Not (rsBenef Is Nothing) Then
+                rsBenef.Close()
+            End If
             rsBenef = HSIS.BDConexao.Execute(.CR_SQLGerado, , 0)
         End With
 
@@ -623,6 +626,8 @@ FollowTabela:
                 B_BEN.VtBnfr(x).bopEnquadramento = 0
                 GoTo CaseTipoDeFixas
             End If
+            B_BEN.VtBnfr(x).bopNroFaixa = NroFaixa
+            B_BEN.VtBnfr(x).bopEnquadramento = Enquadramento
 
         End If
 ' Stands in for a subroutine return. The value pushed before each GoTo picks where to jump back: 2
