@@ -28,7 +28,9 @@ Partial Friend Class f77DecompBenefESocial
             Sql = Sql & " ORDER BY tbfDtInicVigencia DESC, tbfNroFaixa ASC"
             dsetfx = CR77LibLogin.HSIS.BDConexao.Execute(Sql, , 0)
             If Not dsetfx.EOF Then
+                Dim dtVig As Object = dsetfx.Fields("tbfDtInicVigencia").Value
                 Do While Not dsetfx.EOF
+                    If dsetfx.Fields("tbfDtInicVigencia").Value <> dtVig Then Exit Do
                     VLim = CR77Lib.oLib.CR_fFormataValor((dsetfx.Fields("tbfValorLimiteSup").Value))
                     If iTempoAdm <= VLim Then
                         FMult = CR77Lib.oLib.CR_fFormataValor(dsetfx.Fields("tbfFatorMultiplic").Value)
@@ -37,9 +39,11 @@ Partial Friend Class f77DecompBenefESocial
                     End If
                     dsetfx.MoveNext()
                 Loop
+                dsetfx.Close()
                 Exit Do
             Else
-                If EmpTabFx <> CR77LibLogin.HSIS.CodEmpresa Then
+                dsetfx.Close()
+                If EmpTabFx = "000" Then
                     res = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Calcula Benefícios IdadeTabela: " & sCodTabela & TpBnfc, 0)
                     BuscaPercentualTempAdm = 1
                     Exit Function
@@ -110,7 +114,11 @@ Partial Friend Class f77DecompBenefESocial
                         ' The employer share uses the tenure factors: 200 * 1 / 2 gives 100.00
                         ' employer and 100.00 employee. Format6 rounds to two decimals before the
                         ' string is converted back to Double.
-                        pEmp = VB6Methods.Format6(((ValorBenf * FMult) / FDiv), "#,##0.00", 0, 0)
+                        If FDiv <> 0 Then
+                            pEmp = VB6Methods.Format6(((ValorBenf * FMult) / FDiv), "#,##0.00", 0, 0)
+                        Else
+                            pEmp = 0
+                        End If
                         pCol = VB6Methods.Format6((ValorBenf - pEmp), "#,##0.00", 0, 0)
                     Else
                         ' PercEmp is a percentage, so 200 at 20 gives 40.00 employer and 160.00
@@ -180,7 +188,11 @@ Partial Friend Class f77DecompBenefESocial
                             Tratadatas = 1
                             Exit Function
                         End If
-                        pEmp = VB6Methods.Format6(((ValorBenf * FMult) / FDiv), "#,##0.00", 0, 0)
+                        If FDiv <> 0 Then
+                            pEmp = VB6Methods.Format6(((ValorBenf * FMult) / FDiv), "#,##0.00", 0, 0)
+                        Else
+                            pEmp = 0
+                        End If
                         pCol = VB6Methods.Format6((ValorBenf - pEmp), "#,##0.00", 0, 0)
                     Else
                         pEmp = VB6Methods.Format6((ValorBenf * (B_BEN.BFX_E(i).PercEmp / 100)), "#,##0.00", 0, 0)
@@ -243,6 +255,7 @@ Partial Friend Class f77DecompBenefESocial
             Else
                 SalHist = 0
             End If
+            dsetRb.Close()
         Else
             '||||||||||||||||||||Verificando se o Salário já foi Reajustado?||||||||||||||||||||||||
             Sql = "SELECT ValorSalario "
