@@ -254,6 +254,10 @@ Rotina_Erro:
 		End If
 		
 Saida: 
+		If Not Rst Is Nothing Then
+			Rst.Close()
+		End If
+		Rst = Nothing
 	End Function
 	
 	Private Sub pCarregaListFilial()
@@ -279,6 +283,8 @@ Saida:
 			lstDados(0).ItemData(lstDados(0).NewIndex) = rhSqlUN.Fields("filNroFilial").Value
 			rhSqlUN.MoveNext()
 		Loop 
+		rhSqlUN.Close()
+		rhSqlUN = Nothing
 		
 	End Sub
 	
