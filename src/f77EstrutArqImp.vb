@@ -76,9 +76,9 @@ Partial Friend Class f77EstrutArqImp
 					Exit Sub
 				End If
 				
-               	' Rejects non-numeric text and a literal "0". A value above 32767 makes CShort
+               	' Rejects non-numeric text and values not above zero. A value above 32767 makes CShort
                	' below throw, which is handled at L1.
-               	If (Not VB6Methods.IsNumeric6(txAgrupamento.Text)) Or Trim(txAgrupamento.Text) = "0" Then
+               	If (Not VB6Methods.IsNumeric6(txAgrupamento.Text)) OrElse Val(txAgrupamento.Text) <= 0 Then
 					VB6Methods.MsgBox6("O número da posição do campo no arquivo deve ser númerico e maior que zero!", MsgBoxStyle.Critical, "Crítica")
 					txAgrupamento.SetFocus()
 					Exit Sub
