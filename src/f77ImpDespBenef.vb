@@ -118,6 +118,8 @@ L10:
 
             End While
 
+            d.Close()
+
             ' The button is disabled first and re-enabled only when at least one batch was found,
             ' with the first one selected.
             cmdProcessa.Enabled = False
@@ -169,6 +171,8 @@ L20:
                 VBLibrary.VB6Methods.DoEvents6()
 
             End While
+
+            d.Close()
 
             cmdProcessa.Enabled = False
 
@@ -230,6 +234,7 @@ L1:
             VBLibrary.VB6Methods.MsgBox6("Selecione o tipo de exclusão de lote a ser utilizado!", MsgBoxStyle.Critical, "Aviso")
             Exit Sub
         End If
+        If cbIdMov.ListIndex < 0 Then Exit Sub
 
         ' Only monthly-fee deletion asks for confirmation, since it also removes linked
         ' reimbursements and co-participations.
@@ -365,11 +370,15 @@ L1:
 
                 End If
 
+                dsetF.Close()
+
                 dset.MoveNext()
 
                 VBLibrary.VB6Methods.DoEvents6()
 
             End While
+
+            dset.Close()
 
             ' Removes only this batch's reimbursement rows; detail rows and other batches stay.
             vSql = "DELETE FROM FICHAFINANC_DETALHE_BENEF_CORE"
@@ -455,11 +464,15 @@ L1:
 
                 End If
 
+                dsetF.Close()
+
                 dset.MoveNext()
 
                 VBLibrary.VB6Methods.DoEvents6()
 
             End While
+
+            dset.Close()
 
             vSql = "DELETE FROM FICHAFINANC_DETALHE_BENEF_CORE"
             vSql = vSql & " WHERE "
