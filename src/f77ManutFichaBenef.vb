@@ -110,12 +110,14 @@ Friend Class f77ManutFichaBenef
 
             dseVarredura.MoveNext()
         Loop
+        dseVarredura.Close()
 
         Exit Sub
 
 ERRO_VerificaCPFDependentes:
 
         CaracPoint = CR77Lib.oErr.CR_TrataErros(Err.Number, Err.Description, 0, "Método: VerificaCPFDependentes")
+        If Not dseVarredura Is Nothing AndAlso dseVarredura.State = 1 Then dseVarredura.Close()
 
 
     End Sub
@@ -308,6 +310,7 @@ ERRO_ExcluiParticipacoesZeradas:
 	Private Sub CRMATR1_ValidaAntes(ByRef Cancela As Boolean) Handles CRMATR1.ValidaAntes
 
 		If Val(txeAnoRef.Text) < 1900 Or Val(txeAnoRef.Text) > 9999 Then
+			Cancela = True
 			CR77Lib.oErr.CR_Msg(24, 64, "Crítica")
 			txeAnoRef.SetFocus()
 			Exit Sub
@@ -886,7 +889,7 @@ Trata_Erro:
                 MskIniVig.Text = .get_TextMatrix(grGrid.RowSel, 5)
                 MskFimVig.Text = .get_TextMatrix(grGrid.RowSel, 6)
                 TxRubrica.Text = .get_TextMatrix(grGrid.RowSel, 10)
-                TxRubricaNome.Text = CR77Lib.oModObj.CR_fGetRubNome("000", CShort(.get_TextMatrix(grGrid.RowSel, 10)))
+                TxRubricaNome.Text = CR77Lib.oModObj.CR_fGetRubNome(CR77Lib.P_EmpRubrica, CShort(.get_TextMatrix(grGrid.RowSel, 10)))
                 TxValor.Text = .get_TextMatrix(grGrid.RowSel, 11)
                 MskDtPagto.Text = .get_TextMatrix(grGrid.RowSel, 9)
                 TxFornecedor.Text = .get_TextMatrix(grGrid.RowSel, 15)
