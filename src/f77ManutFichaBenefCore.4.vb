@@ -199,7 +199,7 @@ Partial Class f77ManutFichaBenefCore
                 .Mask = cgcmask
                 .SetFocus()
             End With
-        ElseIf optESTpInsc(2).Value = True Then
+        ElseIf optESTpInsc(1).Value = True Then
             With MskNrInsc
                 .Mask = CPFmask
                 .SetFocus()
@@ -218,7 +218,7 @@ Partial Class f77ManutFichaBenefCore
                 .Mask = cgcmask
                 .SetFocus()
             End With
-        ElseIf optESTpInscCo(2).Value = True Then
+        ElseIf optESTpInscCo(1).Value = True Then
             With MskNrInscCo
                 .Mask = CPFmask
                 .SetFocus()
