@@ -240,8 +240,8 @@ Erro_Padrao:
             .set_TextMatrix(intLin, 2, "Data") 'Nome Campo
             .set_TextMatrix(intLin, 3, "Data") 'Tipo Campo
             .set_TextMatrix(intLin, 4, "10") 'Tamanho
-            .set_TextMatrix(intLin, 5, "Formato DD/MM/AAAA")    'Observação
             .set_TextMatrix(intLin, 5, "")    'Observação
+            .set_TextMatrix(intLin, 5, "Formato DD/MM/AAAA")    'Observação
 
             intLin = 7
             .set_TextMatrix(intLin, 0, intLin)
@@ -1562,6 +1562,8 @@ Erro_Padrao:
                                         End If
                                         oResumo.CR_GravaTexto("Dependente não encontrado!")
                                         bErrosCod = True
+                                    Else
+                                        iNumDep = rsImporta.Fields("depNroDepend").Value
                                     End If
                                 End If
 
