@@ -1153,6 +1153,11 @@ L2:
                         ' receive a number.
                         .C011 = "0"
                     End If
+                    If (opTipoImportacao(1).Value) And (Not VBLibrary.VB6Methods.IsNumeric6(Trim(.C011))) Then
+                        bErroGeral = True
+                        oResumo.CR_GravaTexto("Erro: Valor do ano anterior informado inválido! Linha Processada: " & iLinha)
+                        GoTo L9
+                    End If
                 Else
                     bErroImporta = True
                     bErroGeral = True
@@ -1234,6 +1239,7 @@ L2:
                     sSql = sSql & " AND depNomeDepend = '" & Replace(Trim(oReg.C004), "'", "''") & "'"
                 End If
 
+                If Not (rsAux Is Nothing) AndAlso rsAux.State = 1 Then rsAux.Close()
                 rsAux = CR77LibLogin.HSIS.BDConexao.Execute(sSql, , 0)
 
                 If (Not rsAux.EOF) Then
@@ -1279,6 +1285,7 @@ L2:
             ' rsPri stays on this row for the rest of the line. The insert, update and
             ' sGeraTotEvBenef below all take their key fields from it, so it must not be
             ' reassigned before they run.
+            If Not (rsPri Is Nothing) AndAlso rsPri.State = 1 Then rsPri.Close()
             rsPri = CR77LibLogin.HSIS.BDConexao.Execute(sSql, , 0)
 
             If (rsPri.EOF) Then
@@ -1300,6 +1307,7 @@ L2:
                 sSql = sSql & " AND finCaracFolha = " & vtCaracFolha(1)
                 sSql = sSql & " AND finCodigoRubrica = " & TxRubrica.Text
 
+                If Not (rsAux Is Nothing) AndAlso rsAux.State = 1 Then rsAux.Close()
                 rsAux = CR77LibLogin.HSIS.BDConexao.Execute(sSql, , 0)
 
                 ' No benefit row yet for this key. Mode 0 stores the file value in
@@ -1503,11 +1511,11 @@ L10:
         ' The audit entry and clean-up run after a normal end, after a structure or competence
         ' stop, and after an error that is not retried.
         CR77Lib.oAudit.CR_Registra("Importação Movimento Planos de Saúde " & oCmDialog.FileTitle)
-        If Not (rsPri Is Nothing) Then
+        If Not (rsPri Is Nothing) AndAlso rsPri.State = 1 Then
             rsPri.Close()
         End If
         rsPri = Nothing
-        If Not (rsAux Is Nothing) Then
+        If Not (rsAux Is Nothing) AndAlso rsAux.State = 1 Then
             rsAux.Close()
         End If
         rsAux = Nothing

@@ -142,7 +142,8 @@ Public Class I14ImportacaoTests
         Prepara(1, "reembolso.csv",
                 "Helena Prado;14014014001;15/03/1980;Helena Prado;14014014001;15/03/1980;200,00;10/05/2014;12345678000199;Clínica Sol;30,00",
                 "Helena Prado;14014014001;15/03/1980;Helena Prado;14014014001;15/03/1980;100,00;11/05/2014;98765432100;Dr. Paulo Lima;",
-                "Igor Nunes;14024024002;01/01/1990;Igor Nunes;14024024002;01/01/1990;55,00;10/05/2014;;Sem Documento;")
+                "Igor Nunes;14024024002;01/01/1990;Igor Nunes;14024024002;01/01/1990;55,00;10/05/2014;;Sem Documento;",
+                "Igor Nunes;14024024002;01/01/1990;Igor Nunes;14024024002;01/01/1990;55,00;10/05/2014;12345678000199;Clínica Sol;abc")
         Ui(Sub() Tela.cmdImporta(1).PerformClick())
         Assert.Equal("1401 0 1 1 12345678000199 Clínica Sol 200.00 30.00|1401 0 2 2 98765432100 Dr. Paulo Lima 100.00 0.00",
                      Linhas("FICHAFINANC_DETALHE_BENEF_CORE", "finCodPessoa, finNroDependente, finNroSeq, finTpInscrPrest, finNrInscrPrest, finNomePrest, finVlrReembAnoAtu, finVlrReembAnoAnt",
@@ -151,6 +152,7 @@ Public Class I14ImportacaoTests
         Assert.Equal("1401 0 0.00 300.00 30.00 0.00",
                      Linhas("FICHAFINANC_DETALHE_BENEF", "finCodPessoa, finNroDependente, finValorMonetario, finVlrReembAnoAtu, finVlrReembAnoAnt, finVlrCoParticipacao", "finDataCompet = 201405"))
         Assert.Contains("Erro: CPF/CNPJ do Prestador do Serviço não informado! Linha Processada: 3", Log())
+        Assert.Contains("Erro: Valor do ano anterior informado inválido! Linha Processada: 4", Log())
     End Sub
 
     <Fact>
