@@ -113,8 +113,8 @@ Friend Class f77ManutFichaBenefImprime
         sSelecao = sSelecao & " and {RUBRICA.rubCodEmpresa} in ['" & CR77Lib.P_EmpRubrica & "', '']"
         ' This covers the whole reference year. For example, 2023 gives Date(2023,01,01) through
         ' Date(2023,12,31).
-        sSelecao = sSelecao & " and ({FICHAFINANC_HEADER.fihDataPagto} >= Date(" & TxAno.Text & ",01,01)"
-        sSelecao = sSelecao & " and {FICHAFINANC_HEADER.fihDataPagto} <= Date(" & TxAno.Text & ",12,31))"
+        sSelecao = sSelecao & " and ({FICHAFINANC_HEADER.fihDataPagto} >= Date(" & CInt(Val(TxAno.Text)) & ",01,01)"
+        sSelecao = sSelecao & " and {FICHAFINANC_HEADER.fihDataPagto} <= Date(" & CInt(Val(TxAno.Text)) & ",12,31))"
         ' Rows with a null cargo company are kept, so employees without a cargo still appear.
         sSelecao = sSelecao & " AND (IsNull({CES_CARGO.CodEmpresa}) OR {CES_CARGO.CodEmpresa} in ['" & CR77Lib.P_EmpCargo & "', ''])"
         sSelecao = sSelecao & " AND {LOTACAO.lotCodEmpresa} in ['" & CR77Lib.P_EmpLotac & "', '']"
@@ -144,7 +144,7 @@ Friend Class f77ManutFichaBenefImprime
 
         Report1.SelectionFormula = sSelecao
         Report1.SetFormula("NomEmpr= '" & CR77LibLogin.HSIS.NomeEmpresa & "'", 0)
-        Report1.SetFormula("DtCompetAux= '" & TxAno.Text & "'", 1)
+        Report1.SetFormula("DtCompetAux= '" & CInt(Val(TxAno.Text)) & "'", 1)
 
         ' The per-employee page break wins over the per-department one. The slot values are 2 for
         ' employee, 1 for department and 0 for none.
