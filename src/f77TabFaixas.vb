@@ -288,7 +288,7 @@ Erro_handler:
             With oTbFx
                 .CodEmpresa = F_sEmpTabela
                 .CodTabela = F_sCodTab
-                .DtInicVigencia = txeDtIni.Text
+                .DtInicVigencia = AT_dDtIniVig
 
                 .ExcluiTabela(F_fExclTab)
                 If .Retorno = 0 Then
@@ -306,9 +306,8 @@ Erro_handler:
 Erro_handler:
         liRetorno = VB.Err.Number
         oErr.CR_TrataErros(VB.Err.Number, ErrorToString(), 0, "Exclusão da Tabela")
-        ' Execution continues after the failing statement, so the pointer is still reset at the
-        ' end.
-        Resume Next
+        ' The routine ends here after the error is reported, and the pointer is reset.
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
     End Sub
 #End Region
 

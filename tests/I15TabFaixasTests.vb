@@ -141,6 +141,8 @@ Public Class I15TabFaixasTests
         Assert.Equal("01/01/2024", Ui(Function() Tela.txeDtIni.Text))
         ExcluiTabela(-1)
         Assert.Equal("3", Faixas("btfCodTabela = 'I15IRRF' AND btfDtInicVigencia = '2024-01-01'"))
+        ' the occurrence looked up is deleted, not the date typed since
+        Ui(Sub() Tela.txeDtIni.Text = "01/01/2025")
         ExcluiTabela(0)
         Assert.Equal("0", Faixas("btfCodTabela = 'I15IRRF' AND btfDtInicVigencia = '2024-01-01'"))
         Assert.Equal("2", Faixas("btfCodTabela = 'I15IRRF' AND btfDtInicVigencia = '2025-01-01'"))
