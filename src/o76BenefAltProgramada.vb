@@ -261,6 +261,10 @@ Err_Botao:
 
 		' This recordset is the same one MontaSet and MontaSet76 use. A person search and a read
 		' of scheduled rows cannot be iterated at the same time.
+		If Not mvarDset Is Nothing Then
+			mvarDset.Close()
+			mvarDset = Nothing
+		End If
 		mvarDset = mvarCn.Execute(vSQL, , 0)
 
 		' Person searches report through RetPessoa: 0 means a row was loaded, 1 means none or end
@@ -300,6 +304,10 @@ Err_Botao:
 			vSQL = vSQL & " AND depCodPessoa=" & pCodPessoa
 		End If
 
+		If Not mvarDset Is Nothing Then
+			mvarDset.Close()
+			mvarDset = Nothing
+		End If
 		mvarDset = mvarCn.Execute(vSQL, , 0)
 
 		If mvarDset.EOF Then
@@ -434,6 +442,9 @@ Err_JaExistePrograma:
 			End If
 		End If
 Sai_JaExecutado:
+		If Not vDset Is Nothing Then
+			vDset.Close()
+		End If
 		vDset = Nothing
 		Exit Function
 Err_JaExecutado:
@@ -675,10 +686,13 @@ Erro_MontaSet:
 
 		mvarCn.Execute(vSQL)
 
+		mvarRetorno = 0
+
 		Exit Sub
 
 Erro_MarcaExecutado:
 		Call CR77Lib.oErr.CR_TrataErros(Err.Number, Err.Description, 0, "Método: MarcaExecutado")
+		mvarRetorno = 2
 
 	End Sub
 
@@ -943,7 +957,7 @@ Erro_MoveDados:
 		End If
 
 		If IsDBNull(mvarDset.Fields("apbCompetVigencia").Value) Then
-			mapbCompetVigencia = ""
+			mapbCompetVigencia = 0
 		Else
 			mapbCompetVigencia = mvarDset.Fields("apbCompetVigencia").Value
 		End If
