@@ -405,14 +405,14 @@ GetNome_Err:
 				bInsere = 1
 			Else
 				mvarRetorno = 45 ' registro não existe
-				Exit Sub
+				GoTo Salva_CleanUp
 			End If
 		Else
 			If pModo <> 1 Then
 				bInsere = 0
 			Else
 				mvarRetorno = 15 ' registro já cadastrado!
-				Exit Sub
+				GoTo Salva_CleanUp
 			End If
 		End If
 		
