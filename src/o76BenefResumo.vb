@@ -422,11 +422,12 @@ Erro:
 		End If
 
 		mBuscaChave = True
-		BuscaChave = True
+		BuscaChave = mChaveExiste
 
 ' This is reached on success, on translation failure and through Resume after an error, so the
 ' local recordset is released on each of those paths.
 BuscaChave_Fim: 
+		If Not mDResult Is Nothing Then mDResult.Close()
 		'UPGRADE_NOTE: Object mDResult may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 		mDResult = Nothing
 		Exit Function
@@ -510,6 +511,7 @@ DeadLock:
 			Else
 
 				CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: " & "Salva", False)
+				mRetorno = 2
 				Exit Sub
 
 			End If
