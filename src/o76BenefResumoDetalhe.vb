@@ -421,9 +421,10 @@ ErrorHandler:
 			mChaveExiste = True
 			BuscaChave = True
 		End If
+		rs.Close()
 
 		mBuscaChave = True
-		BuscaChave = True
+		BuscaChave = mChaveExiste
 
 SaidaFuncao:
 		rs = Nothing
@@ -447,7 +448,7 @@ ErrorHandler:
 		Dim mSQLCmd As String = ""
 		Dim mResp As Short
 
-		Dim I As Short = 1
+		Dim I As Short = pModo
 ResumeSalva:
 		If I = 1 Then
 			mSQLCmd = "INSERT INTO BNF_BENEFICIO_RESUMO_DETALHE("
@@ -484,6 +485,13 @@ ResumeSalva:
 			'#Cod#>
 		Else
 			mSQLCmd = "UPDATE BNF_BENEFICIO_RESUMO_DETALHE SET "
+			mSQLCmd = mSQLCmd & " crrDenomGrupamento =$[" & mcrrDenomGrupamento & "],"
+			mSQLCmd = mSQLCmd & " crrValor1 = #" & CStr(mcrrValor1) & ","
+			mSQLCmd = mSQLCmd & " crrValor2 = #" & CStr(mcrrValor2) & ","
+			mSQLCmd = mSQLCmd & " crrValor3 = #" & CStr(mcrrValor3) & ","
+			mSQLCmd = mSQLCmd & " crrValor4 = #" & CStr(mcrrValor4) & ","
+			mSQLCmd = mSQLCmd & " crrValor5 = #" & CStr(mcrrValor5) & ","
+			mSQLCmd = mSQLCmd & " crrTaxa = #" & CStr(mcrrTaxa)
 
 			mSQLCmd = mSQLCmd & " WHERE "
 
@@ -495,13 +503,6 @@ ResumeSalva:
 			mSQLCmd = mSQLCmd & " AND crrCodCargo =$[" & mcrrCodCargo & "]"
 			mSQLCmd = mSQLCmd & " AND crrCodPessoa = %" & CStr(mcrrCodPessoa)
 			mSQLCmd = mSQLCmd & " AND crrCodLinha = %" & CStr(mcrrCodLinha)
-			mSQLCmd = mSQLCmd & " AND crrDenomGrupamento =$[" & mcrrDenomGrupamento & "]"
-			mSQLCmd = mSQLCmd & " AND crrValor1 = #" & CStr(mcrrValor1)
-			mSQLCmd = mSQLCmd & " AND crrValor2 = #" & CStr(mcrrValor2)
-			mSQLCmd = mSQLCmd & " AND crrValor3 = #" & CStr(mcrrValor3)
-			mSQLCmd = mSQLCmd & " AND crrValor4 = #" & CStr(mcrrValor4)
-			mSQLCmd = mSQLCmd & " AND crrValor5 = #" & CStr(mcrrValor5)
-			mSQLCmd = mSQLCmd & " AND crrTaxa = #" & CStr(mcrrTaxa)
 			'#Cod#>
 		End If
 
@@ -511,6 +512,7 @@ ResumeSalva:
 			mCnx.Execute(sql.CR_SQLGerado)
 		Else
 			mResp = CR77Lib.oErr.CR_ExibeErros(1019, sql.CR_MsgErro & vbNewLine & sql.CR_SQLGerado, 16, "Método: Salva", 0)
+			mRetorno = 2
 			Exit Sub
 		End If
 		sql = Nothing
