@@ -237,8 +237,9 @@ Erro_MontaSet:
 			mvarDset.Close()
 		End If
         vSQL = "SELECT * FROM BENEFICIO,PRESTADOR_BENEFICIO "
-        vSQL = "SELECT * FROM BENEFICIO "
-        vSQL = vSQL & " WHERE bnfCodEmpresa = '" & fSQLTexto(mbnfCodEmpresa) & "'"
+        vSQL = vSQL & " WHERE bnfCodPrestador=prsCodPrestador"
+        vSQL = vSQL & " AND prsCodEmpresa = '" & fSQLTexto(mbnfCodEmpPrest) & "'"
+        vSQL = vSQL & " AND bnfCodEmpresa = '" & fSQLTexto(mbnfCodEmpresa) & "'"
 		' A blank or all-space CodPrestador lists the benefits of every supplier.
 		If Trim(mbnfCodPrestador) <> "" Then
             vSQL = vSQL & " AND bnfCodPrestador = '" & fSQLTexto(mbnfCodPrestador) & "'"
@@ -282,6 +283,9 @@ Erro_BuscaFornecedores:
 			End If
 		End If
 Sai_GetNroPontos: 
+		If Not oRs Is Nothing Then
+			oRs.Close()
+		End If
 		oRs = Nothing
 		Exit Function
 Erro_GetNroPontos: 
