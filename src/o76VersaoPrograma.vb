@@ -115,6 +115,7 @@ Friend Class o76VersaoPrograma
             mvarRetorno = 2
             Exit Sub
         Else
+            If Not IsNothing(mvarDset) AndAlso mvarDset.State = 1 Then mvarDset.Close()
             'UPGRADE_NOTE: Object mvarDset may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
             mvarDset = Nothing
 
@@ -159,6 +160,7 @@ MontaSet_Err:
 
         sSQL = sSQL & " WHERE vpgNomePrograma ='" & fTextoSQL(Left(mvpgNomePrograma, 8)) & "'"
 
+Salva_Busca:
         rec = mvarCn.Execute(sSQL)
 
         If rec.EOF Then
@@ -223,6 +225,8 @@ Salva_Err:
         ' The write is attempted again only when the error handler returns 4. Any other answer
         ' ends with Retorno 2.
         If CR77Lib.oErr.CR_TrataErros(Err.Number, Err.Description, 0, "Método: Salva" & " Programa: " & mvpgNomePrograma) = 4 Then
+
+            If IsNothing(rec) Then Resume Salva_Busca
 
             Resume Salva_Grava
 
