@@ -245,6 +245,7 @@ MontaSet_Err:
                 ' while the list fills.
                 VBLibrary.VB6Methods.DoEvents6()
             Loop
+            mvarRetorno = 0
             Exit Sub
         End If
 
@@ -298,12 +299,12 @@ MontaSetCompet_Err:
                 Inclusao = True
             Else
                 mvarRetorno = 45
-                Exit Sub
+                GoTo Salva_Exit
             End If
         Else
             If pModo = 1 Then
                 mvarRetorno = 15
-                Exit Sub
+                GoTo Salva_Exit
             Else
                 Inclusao = False
 
