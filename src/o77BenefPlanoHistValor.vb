@@ -438,12 +438,12 @@ LerErro:
 				pExecuteInsert = 1
 			Else
 				mvarRetorno = 45
-				Exit Sub
+				GoTo FechaArquivo
 			End If
 		Else
 			If pModo = 1 Then
 				mvarRetorno = 15
-				Exit Sub
+				GoTo FechaArquivo
 			Else
 				pExecuteInsert = 0
 			End If
@@ -496,7 +496,7 @@ LerErro:
 		' and sets 2 instead.
 		mvarRetorno = 0
 		
-' Reached also after an error. The early Exit Sub for Retorno 15 or 45 skips this step.
+' Reached also after an error, and directly for Retorno 15 or 45.
 FechaArquivo: 
 		
 		If Not (ObjRs Is Nothing) Then
