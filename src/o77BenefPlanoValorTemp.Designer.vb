@@ -369,6 +369,7 @@ Err_GetNome:
     Public Sub Salva(ByVal pModo As Short)
         Dim Sql As String
         Dim ExisteReg As Short
+        Dim rs As ADODB.Recordset
 
         On Error GoTo Err_SalvaDestinoAverbacoes
 
@@ -380,19 +381,19 @@ Err_GetNome:
         Sql = Sql & " AND bpvTipoBeneficiario ='" & SqlTexto(mbpvTipoBeneficiario) & "'"
         Sql = Sql & " AND bpvNroFaixa = " & mbpvNroFaixa
 
-        mvarDset = mvarCn.Execute(Sql)
+        rs = mvarCn.Execute(Sql)
 
-        If mvarDset.EOF Then
+        If rs.EOF Then
             If pModo = 1 Then
                 ExisteReg = 1
             Else
                 mvarRetorno = 45
-                Exit Sub
+                GoTo TrataSaida
             End If
         Else
             If pModo = 1 Then
                 mvarRetorno = 15
-                Exit Sub
+                GoTo TrataSaida
             Else
                 ExisteReg = 0
             End If
@@ -454,10 +455,10 @@ Err_GetNome:
         mvarCn.Execute(Sql, , -1)
         mvarRetorno = 0
 TrataSaida:
-        If Not mvarDset Is Nothing Then
-            mvarDset.Close()
+        If Not rs Is Nothing Then
+            rs.Close()
         End If
-        mvarDset = Nothing
+        rs = Nothing
 
         Exit Sub
 Err_SalvaDestinoAverbacoes:
