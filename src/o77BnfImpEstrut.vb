@@ -167,6 +167,7 @@ Friend Class o77BnfImpEstrut
 
     ' The previous recordset is dropped, so a listing in progress cannot be continued after this
     ' call.
+    If Not (mDset Is Nothing) AndAlso mDset.State = 1 Then mDset.Close()
     mDset = Nothing
     mDset = New ADODB.Recordset
     'Monta Query de seleção - Banco de Dados:ADMBEN
@@ -259,6 +260,7 @@ trata_erro:
     mBuscaChave = True
 
 sai_funcao:
+    If Not (mDset Is Nothing) AndAlso mDset.State = 1 Then mDset.Close()
     mDset = Nothing
 
     Exit Function
@@ -331,6 +333,7 @@ trata_erro:
     With CR77Lib.oSQL
       If Not (.CR_Traduz(mstrQy, False)) Then
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, MSGBOX_ICON_STOP, "Método: Salva", False)
+        mRetorno = 2
         Exit Sub
       End If
       mCnx.Execute(.CR_SQLGerado, , ADODB.ExecuteOptionEnum.adExecuteNoRecords)
@@ -486,6 +489,7 @@ trata_erro:
   Private Sub Class_Terminate_VB6()
     ' Only drops the references; the connection is not closed here.
     On Error Resume Next
+    If Not (mDset Is Nothing) AndAlso mDset.State = 1 Then mDset.Close()
     mDset = Nothing
     mCnx = Nothing
   End Sub
