@@ -237,6 +237,7 @@ Friend Class o77CadBenefRubrica
         Else
             BuscaChave = True
         End If
+        rs.Close()
         rs = Nothing
 
     End Function
