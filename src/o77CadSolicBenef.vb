@@ -389,6 +389,7 @@ Friend Class o77CadSolicBenef
 		Else
 			BuscaChave = True
 		End If
+		mRegistro.Close()
 		mRegistro = Nothing
 	End Function
 	
@@ -467,6 +468,7 @@ Friend Class o77CadSolicBenef
 				Proximo = mRegistro.Fields("m").Value + 1
 			End If
 		End If
+		mRegistro.Close()
 		mRegistro = Nothing
 	End Function
 	
