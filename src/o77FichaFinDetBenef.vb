@@ -692,6 +692,9 @@ Erro_Rotina:
                 End If
                 mvarRetorno = eRetorno.Sucesso
                 SqlDr = ""
+                If mvarTipoBanco = eDBTbFormat.eSQLServer Then
+                    SqlDr = "Begin "
+                End If
                 mControleQuebra = 0
 
             Else
@@ -1129,6 +1132,10 @@ Erro_Rotina:
 
         On Error Resume Next
 
+        If Not mvarDset Is Nothing Then
+            mvarDset.Close()
+        End If
+
         mvarDset = Nothing
 
     End Sub
@@ -1150,7 +1157,7 @@ Erro_Rotina:
     End Sub
 
     ''' <summary>
-    ''' Only the recordset reference is dropped; the connection is left to the caller.
+    ''' Only the recordset is closed and dropped; the connection is left to the caller.
     ''' </summary>
     Protected Overridable Overloads Sub Dispose(ByVal disposing As Boolean)
         Class_Terminate_VB6()
