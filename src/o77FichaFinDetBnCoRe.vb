@@ -170,6 +170,7 @@ Private Const ctObj As String = "o77FichaFinDetBnCoRe"
     End If
     
 NaoProximo:
+    If Not mDsetAux Is Nothing Then mDsetAux.Close()
     mDsetAux = Nothing
     Exit Function
 
@@ -397,6 +398,7 @@ Fim:
     mBuscaChave = True
 
 FimBusca:
+    If Not mDsetAux Is Nothing Then mDsetAux.Close()
     mDsetAux = Nothing
     Exit Function
 
@@ -505,6 +507,7 @@ MontaSQL:
     With CR77Lib.oSQL
         If Not .CR_Traduz(mSQL, False) Then
             Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, vbCritical, "Método: Salva", 0)
+            mRetorno = 2
             GoTo Fim
         Else
             mCnx.Execute(.CR_SQLGerado)
