@@ -339,14 +339,14 @@ Erro_GetTotalSet:
                 lModo = 1
             Else
                 mvarRetorno = 45
-                Exit Sub
+                GoTo Erro_SalvaFim
             End If
         Else
             If pModo <> 1 Then
                 lModo = 0
             Else
                 mvarRetorno = 15
-                Exit Sub
+                GoTo Erro_SalvaFim
             End If
         End If
 
