@@ -237,12 +237,12 @@ MontaSet_Error:
                 pInsert = 1
             Else
                 mvarRetorno = 45
-                Exit Sub
+                GoTo Salva_Exit
             End If
         Else
             If pModo = 1 Then
                 mvarRetorno = 15
-                Exit Sub
+                GoTo Salva_Exit
             Else
                 pInsert = 0
             End If
