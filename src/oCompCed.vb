@@ -193,12 +193,12 @@ L0:
                 Insert = 1
             Else
                 mvarRetorno = 45
-                Exit Sub
+                GoTo L1
             End If
         Else
             If pModo = 1 Then
                 mvarRetorno = 15
-                Exit Sub
+                GoTo L1
             Else
                 Insert = 0
             End If
