@@ -139,10 +139,13 @@ TrataErro:
             vSql = vSql & " AND cntCodBeneficio ='" & fTextoSql(mbpdCodBeneficio) & "'"
             vSql = vSql & " AND pfuTipoContrato = cntTipoContrato "
 
+            rsSet.Close()
+            rsSet = Nothing
             rsSet = mvarCn.Execute(vSql, , 0)
 
             If rsSet.EOF Then
                 fCriticaIdentificacao = -2
+                GoTo FinalizaFuncao
             Else
                 vNroContrato = rsSet.Fields("cntNroContrato").Value
             End If
@@ -166,6 +169,7 @@ TrataErro:
             vSql = vSql & " AND bpdNroDependente = 0"
             vSql = vSql & " AND bpdCodBeneficio ='" & fTextoSql(mbpdCodBeneficio) & "'"
 
+            rsSet.Close()
             rsSet = mvarCn.Execute(vSql, , 0)
 
             If rsSet.EOF Then
@@ -177,7 +181,7 @@ TrataErro:
             ' A dependent whose identification equals the holder's returns here with 0, before the
             ' degree checks run.
             If vIdentificacao = mbpdIdentificacao Then
-                Exit Function
+                GoTo FinalizaFuncao
             End If
         End If
 
@@ -204,6 +208,7 @@ TrataErro:
             vSql = vSql & " depCodPessoa = " & mbpdCodPessoa
             vSql = vSql & " AND depNroDepend = " & mbpdNroDependente
 
+            rsSet.Close()
             rsSet = mvarCn.Execute(vSql, , 0)
 
             If rsSet.EOF Then
@@ -232,6 +237,7 @@ TrataErro:
         vSql = vSql & " AND gdpTipoBeneficiario = '" & vTipoBeneficio & "'"
         vSql = vSql & " AND gdpSexoBenef = '" & vAux1 & "'"
 
+        rsSet.Close()
         rsSet = mvarCn.Execute(vSql, , 0)
 
         If rsSet.EOF Then
@@ -308,10 +314,12 @@ TrataErro:
             vSql = vSql & " AND cntCodBeneficio ='" & fTextoSql(mbpdCodBeneficio) & "'"
             vSql = vSql & " AND pfuTipoContrato = cntTipoContrato "
 
+            rsSet.Close()
             rsSet = mvarCn.Execute(vSql, , 0)
 
             If rsSet.EOF Then
                 fCriticaIdentificacaoARA = -2
+                GoTo FinalizaFuncao
             Else
                 vNroContrato = rsSet.Fields("cntNroContrato").Value
             End If
@@ -358,6 +366,7 @@ TrataErro:
             vNroContrato = rsSet.Fields("cntNroContrato").Value
         End If
 
+        rsSet.Close()
         fBuscaNroContrato = vNroContrato
         Exit Function
 
@@ -421,6 +430,7 @@ TrataErro:
 
             If RsSet.EOF Then
                 fGeraCodigoSalvo = "-9"
+                GoTo FinalizaFuncao
             Else
                 vNroContrato = RsSet.Fields("cntNroContrato").Value
             End If
@@ -927,6 +937,7 @@ TrataErro:
 
         If RsSet.EOF Then
             fGeraCodigo = "-9"
+            GoTo FinalizaFuncao
         Else
             vNroContrato = RsSet.Fields("cntNroContrato").Value
         End If
@@ -962,7 +973,12 @@ TrataErro:
                 ' Each call consumes one counter value, even if the generated code is never saved.
                 ' Right("000000" & n, 6) pads 42 to "000042" and keeps only the last six digits,
                 ' so 1000042 also gives "000042".
-                vNroSequencia = Right("000000" & ProxIdentificacao(), 6)
+                Dim vProxSeq As Integer = ProxIdentificacao()
+                If vProxSeq = -1 Then
+                    fGeraCodigo = "-1"
+                    GoTo FinalizaFuncao
+                End If
+                vNroSequencia = Right("000000" & vProxSeq, 6)
                 ' Layout: 3-character prefix, contract number, 6-digit sequence, 2-digit degree.
                 ' With prefix "272", contract "1234" and sequence 42, the result is
                 ' "272123400004200" (15 characters). This matches the positions
