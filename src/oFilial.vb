@@ -339,6 +339,7 @@ Friend Class oFilial
 			' The previous recordset is closed before mvarDset is replaced, so repeated calls do
 			' not leave earlier result sets open.
 			mvarDset.Close()
+			mvarDset = Nothing
 		End If
 		''
 		vSQL = "SELECT * FROM FILIAL WHERE filCodEmpresa = '" & Replace(mfilCodEmpresa, "'", "''") & "'"
