@@ -278,7 +278,7 @@ Friend Class oHistBenefIndiv
 		
 		
 		'UPGRADE_WARNING: Couldn't resolve default property of object Missing.Value. Haga clic para obtener más información: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-		mvarDset = mvarCn.Execute(sSQL, , ADODB.CommandTypeEnum.adCmdText + ADODB.ExecuteOptionEnum.adAsyncExecute)
+		mvarDset = mvarCn.Execute(sSQL, , ADODB.CommandTypeEnum.adCmdText)
 		
 		
 		If mvarDset.EOF Then
@@ -315,7 +315,7 @@ MontaSet_err:
 		sSQL = sSQL & " WHERE bhiCodPessoa = " & pCodPess
 		
 		'UPGRADE_WARNING: Couldn't resolve default property of object Missing.Value. Haga clic para obtener más información: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-		rs = mvarCn.Execute(sSQL, , ADODB.CommandTypeEnum.adCmdText + ADODB.ExecuteOptionEnum.adAsyncExecute)
+		rs = mvarCn.Execute(sSQL, , ADODB.CommandTypeEnum.adCmdText)
 		If Not rs.EOF Then
 			If Not IsDbNull(rs.Fields("M").Value) Then
 				GetNroPontos = rs.Fields("M").Value
@@ -361,7 +361,7 @@ GetNroPontos_error:
 		sSQL = sSQL & " AND bhiCodPlano ='" & Replace(mbhiCodPlano, "'", "''") & "'"
 		
 		'UPGRADE_WARNING: Couldn't resolve default property of object Missing.Value. Haga clic para obtener más información: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-		rs = mvarCn.Execute(sSQL, , ADODB.CommandTypeEnum.adCmdText + ADODB.ExecuteOptionEnum.adAsyncExecute)
+		rs = mvarCn.Execute(sSQL, , ADODB.CommandTypeEnum.adCmdText)
 		If rs.EOF Then
 			If pModo = 1 Or pModo = -1 Then
 				vModo = 1 'Inclusão - ForCE
