@@ -368,10 +368,9 @@ ErrorHandler:
 			SQL = SQL & " AND finCaracFolha=3"
 			SQL = SQL & " AND finCodPessoa=" & pCodPess
 			
-			' The first recordset is replaced here without being closed; only this second one is
-			' closed at the exit.
-			rs = mvarCn.Execute(SQL)
-			If Not rs.EOF Then
+			' The second query uses its own recordset; both recordsets are closed at the exit.
+			rs2 = mvarCn.Execute(SQL)
+			If Not rs2.EOF Then
 				REM_fTemCalculoLicPremio = True
 			End If
 		End If
