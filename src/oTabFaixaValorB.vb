@@ -353,7 +353,7 @@ Trata_Erro_Err:
         SalvaHdrTab = False
         vSQL = "SELECT * FROM BNF_TABELA_HEADER "
         vSQL = vSQL & " WHERE bthCodEmpresa= '" & fSQLTexto(mbtfCodEmpresa) & "'"
-        vSQL = vSQL & " AND bthCodTabela ='" & fSQLTexto(UCase(mbtfCodTabela)) & "'"
+        vSQL = vSQL & " AND bthCodTabela ='" & fSQLTexto(mbtfCodTabela) & "'"
 
         vDset = mvarCn.Execute(vSQL, , 0)
         If vDset.EOF Then
