@@ -1204,7 +1204,7 @@ Erro_sMostraGridBenef:
                 wGeraHist = 0
                 ' The insert privilege is checked before anything is cleared, so without it
                 ' the current fields stay as they are.
-                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crArquivosIncluir, 0) Then Exit Sub
+                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crArquivosIncluir, 0) Then Exit Select
                 lfLoading = True
                 sLimpaTela(True)
                 frEdicao.Caption = "Inclusão"
