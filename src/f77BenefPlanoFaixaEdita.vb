@@ -206,13 +206,19 @@ CRTBAR1_Clica_err:
                 .TipoBeneficiario = txTpBenef.Text
                 .NroFaixa = CShort(txNroFaixa.Text)
                 Call .MontaSet(2)
-                ' When the row is not found, the value fields stay blank.
+                ' When the row is not found, the value fields stay blank and are disabled.
                 If .Retorno = 0 Then
                     txValor.Text = VB6Methods.Format6(.VALOR, "#,##0.00000", 0, 0)
                     txIdadeInicial.Text = CStr(.IdadeInicial)
                     txIdadeLimite.Text = CStr(.IdadeLimite)
                     txPercEmp.Text = VB6Methods.Format6(.PercEmpresa, "##0.00000", 0, 0)
                     txNroPontos.Text = CStr(.NroPontos)
+                Else
+                    txValor.Enabled = False
+                    txIdadeInicial.Enabled = False
+                    txIdadeLimite.Enabled = False
+                    txPercEmp.Enabled = False
+                    txNroPontos.Enabled = False
                 End If
             End With
         Else
