@@ -243,22 +243,22 @@ L1:         CR77Lib.oErr.CR_TrataErros(Err.Number, ErrorToString(), 0, "Carrega 
                 If CR77Lib.oLib.CR_fValidaCompetencia(CStr(txeDtIniVigencia.FormattedText)) Then
                     CR77Lib.oErr.CR_Msg(535, 16, "Crítica")
                     txeDtIniVigencia.SetFocus()
-                    Exit Sub
+                    GoTo L3
                 End If
                 If optOperacao(0).Value Then
                     If Trim(txCodBenef.Text) = "" Then
                         CR77Lib.oErr.CR_Msg(475, 16, "Crítica")
                         cmdPlst(0).SetFocus()
-                        Exit Sub
+                        GoTo L3
                     End If
                     If Trim(txCodPlano.Text) = "" Then
                         CR77Lib.oErr.CR_Msg(476, 16, "Crítica")
                         cmdPlst(1).SetFocus()
-                        Exit Sub
+                        GoTo L3
                     End If
                     If txCodBenef.Text = B_Beneficio.CodBeneficio And txCodPlano.Text = B_Beneficio.CodPlano And cbFaixa.ListIndex + 1 = B_Beneficio.NroFaixa Then
                         CR77Lib.oErr.CR_Msg(539, 16, "Crítica")
-                        Exit Sub
+                        GoTo L3
                     End If
                     If Trim(txPtsUsados.Text) = "" Then
                         txPtsUsados.Text = CStr(0)
@@ -266,7 +266,7 @@ L1:         CR77Lib.oErr.CR_TrataErros(Err.Number, ErrorToString(), 0, "Carrega 
                         If Not VBLibrary.VB6Methods.IsNumeric6(txPtsUsados.Text) Then
                             CR77Lib.oErr.CR_Msg(168, 16, "Crítica")
                             txPtsUsados.SetFocus()
-                            Exit Sub
+                            GoTo L3
                         End If
                     End If
                 End If
@@ -277,7 +277,7 @@ L1:         CR77Lib.oErr.CR_TrataErros(Err.Number, ErrorToString(), 0, "Carrega 
                         lsCargo = CR77Lib.oModObj.CR_f76GetCodCargoPessoa(B_BEN.B_apbCodPessoa)
                         If Not CR77Lib.oModObj.CR_f76GetBenefVincCargo(P_EmpBenef, txCodBenef.Text, P_EmpCargo, lsCargo) Then
                             CR77Lib.oErr.CR_Msg(570, 16, "Crítica")
-                            Exit Sub
+                            GoTo L3
                         End If
                     End If
                 End If
