@@ -579,7 +579,7 @@ TrataErro:
         TxRubrica.Text = .TextMatrix(grGrid.RowSel, 10)
         ' The rubric code is read from column 10 as a number. A non-numeric cell makes this
         ' conversion fail.
-        TxRubricaNome.Text = oModObj.CR_fGetRubNome("000", CShort(.TextMatrix(grGrid.RowSel, 10)))
+        TxRubricaNome.Text = oModObj.CR_fGetRubNome(P_EmpRubrica, CShort(.TextMatrix(grGrid.RowSel, 10)))
         TxFornecedor.Text = .TextMatrix(grGrid.RowSel, 12)
         TxFornecedorNome.Text = .TextMatrix(grGrid.RowSel, 13)
         TxBeneficio.Text = .TextMatrix(grGrid.RowSel, 14)
