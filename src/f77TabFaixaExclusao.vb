@@ -41,7 +41,7 @@ Friend Class f77TabFaixaExclusao
 
 		txTabela.Text = f77TabFaixas.txCodTab.Text
 		Label1.Caption = f77TabFaixas.txDenom.Text
-		txData.Text = f77TabFaixas.txeDtIni.Text
+		txData.Text = B_BEN.AT_dDtIniVig
 	End Sub
 
 	Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
