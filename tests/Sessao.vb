@@ -95,9 +95,9 @@ Public Module Sessao
                Next
            End Sub)
         ' the session's user, and its company started for the objects in use (a test may have logged in again)
-        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then I05InicioTests.Entra("ADMIN")
+        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then InicioTests.Entra("ADMIN")
         Ui(Sub()
-               If HSIS.CodEmpresa <> "" AndAlso oModObj.CR_CodEmpresa <> HSIS.CodEmpresa Then I05InicioTests.Seleciona(HSIS.CodEmpresa)
+               If HSIS.CodEmpresa <> "" AndAlso oModObj.CR_CodEmpresa <> HSIS.CodEmpresa Then InicioTests.Seleciona(HSIS.CodEmpresa)
            End Sub)
         UltimasMensagens()
     End Sub

@@ -1,18 +1,18 @@
 Imports CRToolBar80.crEnumTBBotoes
 
 ''' <summary>
-''' Issue 9 (J17-J19): the plans of a benefit (f76BenefPlanos, f77BenefPlanoEdita), their value bands
+''' The plans of a benefit (f76BenefPlanos, f77BenefPlanoEdita), their value bands
 ''' (f77BenefPlanoFaixaEdita) and the annual readjustment (f77BenefPlanoAjusteAnual, F77VisualizaReajuste), opened as
-''' a user does: company 002, Cadastros › Benefícios Flexíveis, benefit 09AM, "Planos". Data: tests/data/i09.sql.
+''' a user does: company 002, Cadastros › Benefícios Flexíveis, benefit 09AM, "Planos". Data: tests/data/planos.sql.
 ''' </summary>
-Public Class I09PlanosTests
+Public Class PlanosTests
     Implements IDisposable
 
     Private Const Imprime As CRToolBar80.crEnumTBBotoes = 9
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i09.sql")
+        Sessao.Recarrega("planos.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
                EscolheEmpresa("002")

@@ -1,11 +1,11 @@
-''' <summary>Issue 17 (J36-J41): Benefícios Individuais › Opção Individual, opened as a user does: company 001,
+''' <summary>Benefícios Individuais › Opção Individual, opened as a user does: company 001,
 ''' the menu, a person typed in the selector.</summary>
-Public Class I17OpcaoIndividualTests
+Public Class OpcaoIndividualTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i17.sql")
+        Sessao.Recarrega("opcaoindividual.sql")
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Opcoes(False, True, True)
@@ -54,7 +54,7 @@ Public Class I17OpcaoIndividualTests
         Return String.Join("|", Enumerable.Range(0, g.Cols).Select(Function(c) g.get_TextMatrix(r, c)))
     End Function
 
-    ''' <summary>J36: the collaborator's beneficiaries (relation from TIPO_DEPEND) and points total / used / balance.</summary>
+    ''' <summary>The collaborator's beneficiaries (relation from TIPO_DEPEND) and points total / used / balance.</summary>
     <Fact>
     Public Sub Seleciona_MostraBeneficiariosEPontos()
         Seleciona("1701")
@@ -67,7 +67,7 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("", UltimasMensagens())
     End Sub
 
-    ''' <summary>J37: "..." and SALVA set the person's total points (a wrong number gets the code's message).</summary>
+    ''' <summary>"..." and SALVA set the person's total points (a wrong number gets the code's message).</summary>
     <Fact>
     Public Sub Pontos_GravaOTotalDaPessoa()
         Seleciona("1701")
@@ -129,7 +129,7 @@ Public Class I17OpcaoIndividualTests
         Return CStr(Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', bhiNroBeneficiario, bhiDataOcorrencia, bhiTipoOcorrencia, bhiCodBeneficio, bhiCodPlano, bhiNroFaixaEsp, bhiNroPtsUsados, bhiNroFaixa) ORDER BY bhiDataOcorrencia, bhiNroBeneficiario SEPARATOR ', ') AS V FROM BNF_HIST_INDIV WHERE bhiCodPessoa = " & pessoa & " AND bhiDataOcorrencia >= '" & desde & "'"))
     End Function
 
-    ''' <summary>J38: a dependant's benefit is included, its band changed and then removed; each step asks for the
+    ''' <summary>A dependant's benefit is included, its band changed and then removed; each step asks for the
     ''' history date and writes a history row with the band's points (negative on removal).</summary>
     <Fact>
     Public Sub BeneficiosContratados_IncluiAlteraEExcluiComHistorico()
@@ -166,7 +166,7 @@ Public Class I17OpcaoIndividualTests
         Return Ui(Function() Visivel(Of F)())
     End Function
 
-    ''' <summary>J39: the holder's history: an occurrence is included (the empty date gets the code's message), one
+    ''' <summary>The holder's history: an occurrence is included (the empty date gets the code's message), one
     ''' edited and one removed; back on the main screen the points used are read again.</summary>
     <Fact>
     Public Sub Historico_IncluiAlteraEExcluiOcorrencias()
@@ -251,7 +251,7 @@ Public Class I17OpcaoIndividualTests
         Espera(Function() ed.IsDisposed AndAlso p.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crBotaoExcluir))
     End Sub
 
-    ''' <summary>J40: the collaborator's schedule: the son's inclusion, the holder's change of band and the wife's
+    ''' <summary>The collaborator's schedule: the son's inclusion, the holder's change of band and the wife's
     ''' removal (both chosen in the list of contracted benefits) are scheduled for 2025/03, then the holder's is
     ''' deleted. An invalid competence and a proposal equal to the current benefit get the code's messages.</summary>
     <Fact>
@@ -312,7 +312,7 @@ Public Class I17OpcaoIndividualTests
         Return IO.File.ReadAllText(CRRelMgr80.CRGerenciadorRelatorios.UltimoArquivo)
     End Function
 
-    ''' <summary>J41: "Beneficiários por Benefício" of the company for 17AM on 01/09/2024 rebuilds BENEF_COLAB (bands
+    ''' <summary>"Beneficiários por Benefício" of the company for 17AM on 01/09/2024 rebuilds BENEF_COLAB (bands
     ''' fixed on the option or found by age) and hands the report its selection; the history report of the selected
     ''' collaborator gets the period and benefit. Dates the code checks get its messages.</summary>
     <Fact>
@@ -349,7 +349,7 @@ Public Class I17OpcaoIndividualTests
         Assert.Equal("Data inválida ou não informada. | A data final é anterior à data inicial.", UltimasMensagens())
     End Sub
 
-    ''' <summary>J41 for a branch and a lotação: only their people go to BENEF_COLAB (every benefit when none is
+    ''' <summary>For a branch and a lotação: only their people go to BENEF_COLAB (every benefit when none is
     ''' picked); the lotação must be chosen when asked for.</summary>
     <Fact>
     Public Sub Imprime_PorFilialELotacao()

@@ -1,13 +1,13 @@
 ''' <summary>
-''' Issue 5: the start (J1), company selection (J2), exit (J6) and the rules they rest on. Data: tests/data/i05.sql
+''' The start, company selection, exit and the rules they rest on. Data: tests/data/inicio.sql
 ''' (USR05: level 1, company 001 only, no right on reports and options; a pending request of company 002).
 ''' </summary>
-Public Class I05InicioTests
+Public Class InicioTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i05.sql")
+        Sessao.Recarrega("inicio.sql")
         UltimasMensagens()
     End Sub
 

@@ -1,4 +1,4 @@
--- Issue 9 (J17-J19, plans of a benefit, their value bands and the annual readjustment). Company 002 keeps its
+-- Plans of a benefit, their value bands and the annual readjustment. Company 002 keeps its
 -- benefits in company 001 (EMPRESA_DESCRITOR of tests/data/base.sql). Load after base*.sql.
 
 INSERT INTO BENEFICIO (bnfCodEmpresa, bnfCodBeneficio, bnfDenominacao, bnfCodPrestador, bnfReserva, bnfNroPontos, bnfPontosPorFaixa, bnfHabilitado, bnfAssistMedica) VALUES

@@ -1,4 +1,4 @@
--- Issue 13 (J25-J27): benefit deduction entries, reimbursements/co-participation, the financial-record print.
+-- Benefit deduction entries, reimbursements/co-participation, the financial-record print.
 -- People 1301-1302 of company 001, pay items 1351-1352, benefits 1301-1302, payroll type 0001 (reloading is safe).
 DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa IN (1301, 1302); DELETE FROM PESSOA_PESS WHERE pesCodPessoa IN (1301, 1302);
 DELETE FROM PESSOA_FISICA WHERE pfiCodPessoa IN (1301, 1302); DELETE FROM PESSOA_FUNC WHERE pfuCodPessoa IN (1301, 1302);

@@ -1,13 +1,13 @@
-''' <summary>Issue 20 (J48-J49): Relatórios › Resumo Financeiro (the detailed form for customization CST0139) and
-''' Relatórios › Especiais, opened as a user does: company 001, the menu. Data: tests/data/i20.sql.</summary>
-Public Class I20ResumoTests
+''' <summary>Relatórios › Resumo Financeiro (the detailed form for customization CST0139) and
+''' Relatórios › Especiais, opened as a user does: company 001, the menu. Data: tests/data/resumo.sql.</summary>
+Public Class ResumoTests
     Implements IDisposable
 
     Private ReadOnly mCustomInicio As String
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i20.sql")
+        Sessao.Recarrega("resumo.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         mCustomInicio = Ui(Function() HSIS.CustomID)
         Ui(Sub()
@@ -64,7 +64,7 @@ Public Class I20ResumoTests
         Return IO.File.ReadAllText(CRRelMgr80.CRGerenciadorRelatorios.UltimoArquivo)
     End Function
 
-    ''' <summary>J48: the sheets of 2024/03, sheet 0103 and group 20 by company. Line 1 (health): cost 300+300+500,
+    ''' <summary>The sheets of 2024/03, sheet 0103 and group 20 by company. Line 1 (health): cost 300+300+500,
     ''' discounts 60+90+100, net 850 for 3 people, 283.33 each; line 2 (meal): cost 400 for 1 person, discounts 40+25,
     ''' net 335; the last line carries the head count (3). Then with the real-cost table CR20 (1200 and 900 in place of
     ''' the cost): nets 950 (316.67 each of 3) and 835.</summary>
@@ -152,7 +152,7 @@ Public Class I20ResumoTests
         Assert.Equal("", Linhas("BNF_BENEFICIO_RESUMO"))
     End Sub
 
-    ''' <summary>J48 for CST0139: Analítico adds one row per person and line (2001: 300-60, 400-40; 2002: 300-90;
+    ''' <summary>For CST0139: Analítico adds one row per person and line (2001: 300-60, 400-40; 2002: 300-90;
     ''' 2003: 500-100 and a discount of 25) to the company summary and prints rbrsfo; Sintético clears them and
     ''' prints rbrsfn.</summary>
     <Fact>
@@ -176,7 +176,7 @@ Public Class I20ResumoTests
         Assert.Equal("", UltimasMensagens())
     End Sub
 
-    ''' <summary>J49: Relatórios › Especiais lists the reports that need only the company and prints the chosen one
+    ''' <summary>Relatórios › Especiais lists the reports that need only the company and prints the chosen one
     ''' with its screen's selection.</summary>
     <Fact>
     Public Sub Especiais_ImprimeORelatorioEscolhido()

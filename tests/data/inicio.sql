@@ -1,4 +1,4 @@
--- Issue 5 (the start, company selection, exit): a second module user with fewer rights than ADMIN and a
+-- The start, company selection and exit: a second module user with fewer rights than ADMIN and a
 -- pending benefit request of company 002. Load after base*.sql (reloading is safe).
 DELETE FROM SIS_USUARIO WHERE usuCodUsuario = 'USR05'; DELETE FROM SIS_USUARIO_MODULO WHERE umoCodUsuario = 'USR05';
 DELETE FROM SIS_USUARIO_RECURSO WHERE ureCodUsuario = 'USR05'; DELETE FROM SIS_USUARIO_EMPRESA WHERE uemCodUsuario = 'USR05';

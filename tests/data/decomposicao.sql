@@ -1,5 +1,5 @@
--- Issue 12 (J24, eSocial decomposition of a benefit deduction): a small case worked out by hand in
--- tests/I12DecomposicaoTests.vb. Company 002 (its benefits belong to company 001 through EMPRESA_DESCRITOR),
+-- eSocial decomposition of a benefit deduction: a small case worked out by hand in
+-- tests/DecomposicaoTests.vb. Company 002 (its benefits belong to company 001 through EMPRESA_DESCRITOR),
 -- year 2012, people 1201-1203, benefits 12AM / 12TS / 12TB. Load after tests/data/base*.sql.
 
 INSERT INTO FILIAL (filCodEmpresa, filNroFilial, filNomeFilial, filHabilitado) VALUES ('002', 2, 'Filial Contagem', 0);

@@ -1,4 +1,4 @@
--- Issue 8 (J11-J16, benefits register and its job positions). Company 002 keeps its benefits and suppliers
+-- Benefits register and its job positions. Company 002 keeps its benefits and suppliers
 -- in company 001 (EMPRESA_DESCRITOR of tests/data/base.sql) and its own job positions. Load after base*.sql.
 
 -- 08AM active, health (DIRF), used by an individual option: its deletion is refused.

@@ -1,4 +1,4 @@
--- Issue 18 (J42, global scheduling): people 1801-1806 of company 001 with person type, GPS, contract type, union,
+-- Global scheduling: people 1801-1806 of company 001 with person type, GPS, contract type, union,
 -- lotação, position and admission date to filter on; benefits 18AM (points per band) and 18VA (points per benefit).
 -- Load after base*.sql (reloading is safe).
 DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa BETWEEN 1801 AND 1806; DELETE FROM PESSOA_PESS WHERE pesCodPessoa BETWEEN 1801 AND 1806;

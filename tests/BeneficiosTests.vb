@@ -1,18 +1,18 @@
 Imports CRToolBar80.crEnumTBBotoes
 
 ''' <summary>
-''' Issue 8 (J11-J16): Cadastros › Benefícios Flexíveis (f77BenefCadGuiaNovo) — browse, create and edit (f77BenefEdita),
+''' Cadastros › Benefícios Flexíveis (f77BenefCadGuiaNovo) — browse, create and edit (f77BenefEdita),
 ''' delete, print (f77BenefImprime), the "Cargos Vinculados" tab and its print (f77BenefCargoImprime). Data:
-''' tests/data/i08.sql; company 002, whose benefits and suppliers are company 001's and whose positions are its own.
+''' tests/data/beneficios.sql; company 002, whose benefits and suppliers are company 001's and whose positions are its own.
 ''' </summary>
-Public Class I08BeneficiosTests
+Public Class BeneficiosTests
     Implements IDisposable
 
     Private Const Imprime As CRToolBar80.crEnumTBBotoes = 9
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i08.sql")
+        Sessao.Recarrega("beneficios.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
                EscolheEmpresa("002")

@@ -1,19 +1,19 @@
 Imports CRToolBar80.crEnumTBBotoes
 
 ''' <summary>
-''' Issue 10 (J20-J21): the historic plans of a competence, from the "Histórico/Composição Valores" tab of
+''' The historic plans of a competence, from the "Histórico/Composição Valores" tab of
 ''' Cadastros › Benefícios Flexíveis (f77BenefCadGuiaNovo): "Geração" copies the current plans and bands into the
 ''' history; "Edição" opens f77BenefPlanosHist with f77BenefPlanoHistEdita and f77BenefPlanoHistFaixaEdita.
-''' Data: tests/data/i10.sql; company 001, health benefit 10AM, the history of 2024/03.
+''' Data: tests/data/histplanos.sql; company 001, health benefit 10AM, the history of 2024/03.
 ''' </summary>
-Public Class I10HistPlanosTests
+Public Class HistPlanosTests
     Implements IDisposable
 
     Private Const Prompt As String = " Existem ocorrências de Plano Histórico para esta competência! Remove conteúdo anterior?"
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i10.sql")
+        Sessao.Recarrega("histplanos.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
                EscolheEmpresa("001")

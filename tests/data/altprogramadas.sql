@@ -1,4 +1,4 @@
--- Issue 19 (J43-J46, scheduled changes): people 1901-1903 of company 001, benefits 19AM (plans ENF and APT, points per
+-- Scheduled changes: people 1901-1903 of company 001, benefits 19AM (plans ENF and APT, points per
 -- band) and 19VA (plan CAR), what they have contracted and their scheduled changes. Load after base*.sql (reloading is safe).
 DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa BETWEEN 1901 AND 1903; DELETE FROM PESSOA_PESS WHERE pesCodPessoa BETWEEN 1901 AND 1903;
 DELETE FROM PESSOA_FISICA WHERE pfiCodPessoa BETWEEN 1901 AND 1903; DELETE FROM PESSOA_FUNC WHERE pfuCodPessoa BETWEEN 1901 AND 1903;

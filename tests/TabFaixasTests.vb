@@ -1,6 +1,6 @@
-''' <summary>Issue 15 (J31-J33): value-range tables, opened as a user of customization CST0027 does: company 001,
+''' <summary>Value-range tables, opened as a user of customization CST0027 does: company 001,
 ''' Cadastros › Tabelas de Faixas de Valores.</summary>
-Public Class I15TabFaixasTests
+Public Class TabFaixasTests
     Implements IDisposable
 
     Private ReadOnly mCustomInicio As String
@@ -8,7 +8,7 @@ Public Class I15TabFaixasTests
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i15.sql")
+        Sessao.Recarrega("tabfaixas.sql")
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         mCustomInicio = Ui(Function() HSIS.CustomID)

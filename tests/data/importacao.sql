@@ -1,4 +1,4 @@
--- Issue 14 (health-plan import, J28-J30): people 1401-1403 of company 001 on payroll sheet 14.01 of
+-- Health-plan import: people 1401-1403 of company 001 on payroll sheet 14.01 of
 -- competence 2014/05, pay item 1401, supplier/benefit of their own. BNF_IMP_ESTRUT starts empty (the
 -- layout screen makes the default rows). Load after db/schema*.sql and tests/data/base*.sql.
 DELETE FROM FICHAFINANC_DETALHE_BENEF_CORE WHERE finCodPessoa BETWEEN 1401 AND 1409;

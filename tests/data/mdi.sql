@@ -1,4 +1,4 @@
--- Issue 7 (the MDI form's own jobs): a user under restricted hours (the test adds and removes the period),
+-- The MDI form's own jobs: a user under restricted hours (the test adds and removes the period),
 -- and two customizations of module 2: one runs a program of this machine, the other names a missing one.
 DELETE FROM SIS_USUARIO WHERE usuCodUsuario = 'USR07'; DELETE FROM SIS_USUARIO_MODULO WHERE umoCodUsuario = 'USR07';
 DELETE FROM SIS_USUARIO_EMPRESA WHERE uemCodUsuario = 'USR07'; DELETE FROM SIS_RESTRICAO_HORARIO WHERE rhoCodUsuario = 'USR07';

@@ -1,20 +1,20 @@
 ''' <summary>
-''' Issue 12 (J24): "Decomposição do Benefício" of f77BenefCadGuiaNovo opens f77DecompBenefESocial, whose
-''' "Geração Decomposição" writes FICHAFINANC_DETALHE_BENEF. Data: tests/data/i12.sql (company 002, year 2012).
+''' "Decomposição do Benefício" of f77BenefCadGuiaNovo opens f77DecompBenefESocial, whose
+''' "Geração Decomposição" writes FICHAFINANC_DETALHE_BENEF. Data: tests/data/decomposicao.sql (company 002, year 2012).
 ''' Worked by hand (pValor = the payroll's deduction under the benefit's rubric; employee share = band value less
 ''' the company's percent; the last beneficiary - the holder - takes pValor less the others' shares):
 ''' 1201 Feb 425.00: dependant 2 (6 y, ENF band 1: 80 - 25%) 60.00, dependant 1 (28 y, band 2: 150 - 20%) 120.00,
 ''' holder 425 - 180 = 245.00; March 430.00: 60.00, 120.00, 250.00 (dependant 3 is born after the period).
 ''' 1202 Feb 150.00: dependant 1 (APT band 1: 120 - 0%) 120.00, holder 150 - 120 = 30.00. 1203: no option.
 ''' </summary>
-Public Class I12DecomposicaoTests
+Public Class DecomposicaoTests
     Implements IDisposable
 
     Private Const Antigas As String = "1201/0/201111/501=66.66 SUP0; 1201/0/201201/501=77.77 SUPA; "
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i12.sql")
+        Sessao.Recarrega("decomposicao.sql")
         Ui(Sub()
                With Telas.MDIBenef.cbEmpresa
                    For i As Integer = 0 To .ListCount - 1

@@ -1,20 +1,20 @@
 Imports System.Threading
 
 ''' <summary>
-''' Issue 7: the MDI form's own jobs (J3 password, J4 lock, J5 toolbar titles, J7 automatic lock, J8 calendar,
-''' J9 calculator, J10 recorder, J47 options, J50 customizations, J51 help, J52 session info). Data:
-''' tests/data/i07.sql (USR07 under restricted hours; customizations C07A, a program of this machine, and C07B,
+''' The MDI form's own jobs (password, lock, toolbar titles, automatic lock, calendar,
+''' calculator, recorder, options, customizations, help, session info). Data:
+''' tests/data/mdi.sql (USR07 under restricted hours; customizations C07A, a program of this machine, and C07B,
 ''' a missing one).
 ''' </summary>
-Public Class I07MDITests
+Public Class MDITests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i07.sql")
+        Sessao.Recarrega("mdi.sql")
         CRCalUnv80.CRCalendario.EscolhaAutomatica = Nothing
         CROpcMgr80.CRGerenciadorOpcoes.EscolhaAutomatica = Nothing
-        Ui(Sub() I05InicioTests.Seleciona("001"))
+        Ui(Sub() InicioTests.Seleciona("001"))
         UltimasMensagens()
     End Sub
 
@@ -24,7 +24,7 @@ Public Class I07MDITests
                    VBLibrary.VB6Methods.Unload6(f)
                Next
            End Sub)
-        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then I05InicioTests.Entra("ADMIN")
+        If Ui(Function() HSIS.UsrNome) <> "ADMIN" Then InicioTests.Entra("ADMIN")
     End Sub
 
     Private Shared Sub Executa(ByVal sql As String)
@@ -43,14 +43,14 @@ Public Class I07MDITests
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text.StartsWith(titulo))
     End Function
 
-    ''' <summary>J3: "Altera a Senha..." is accepted by the sign-in service and leaves its audit row.</summary>
+    ''' <summary>"Altera a Senha..." is accepted by the sign-in service and leaves its audit row.</summary>
     <Fact>
     Public Sub TrocaDeSenha_RegistraNaTrilha()
         Ui(Sub() Telas.MDIBenef.mnuArqOpc(2).PerformClick())
         Assert.Equal(1L, Trilha("ADMIN", "Troca de Senha"))
     End Sub
 
-    ''' <summary>J4: locking is refused while a screen is open; locked, the menus are off and the status says so;
+    ''' <summary>Locking is refused while a screen is open; locked, the menus are off and the status says so;
     ''' unlocking asks the user (internal login): Cancel keeps it locked, OK turns the menus on again.</summary>
     <Fact>
     Public Sub Bloqueio_RecusadoComTelaAbertaEDesbloqueio()
@@ -87,7 +87,7 @@ Public Class I07MDITests
         End Try
     End Sub
 
-    ''' <summary>J5: "Mostra títulos Toolbar" off: a screen opened afterwards shows its toolbar without captions.</summary>
+    ''' <summary>"Mostra títulos Toolbar" off: a screen opened afterwards shows its toolbar without captions.</summary>
     <Fact>
     Public Sub TitulosDaToolbar_LidosPelaTelaQueAbre()
         Try
@@ -111,7 +111,7 @@ Public Class I07MDITests
         Return "Módulo bloqueado. Desbloquear para o usuário " & usuario & "?"
     End Function
 
-    ''' <summary>J7: USR07 works under restricted hours, with no idle limit. The start chain's timer leaves the
+    ''' <summary>USR07 works under restricted hours, with no idle limit. The start chain's timer leaves the
     ''' module alone outside his period and locks it when the period begins (audit row, menus and Sair off); a
     ''' generation is running, so the login waits for input. The user moves the mouse: the prompt stays open across
     ''' ticks, asked once, the module locked; Cancel keeps it locked and it asks again; OK unlocks it once.</summary>
@@ -119,9 +119,9 @@ Public Class I07MDITests
     Public Sub BloqueioAutomatico_HorarioRestritoEDesbloqueioNaEntrada()
         Dim pedidos As Integer, resposta As MsgBoxResult = 0
         Try
-            I05InicioTests.Entra("USR07")
+            InicioTests.Entra("USR07")
             Ui(Sub()
-                   I05InicioTests.Seleciona("001")
+                   InicioTests.Seleciona("001")
                    I_ProcGeracaoAtivo = 1
                    CR_f77Inicializa(False, "", HSIS.NroModulo)
                End Sub)
@@ -174,7 +174,7 @@ Public Class I07MDITests
         End Try
     End Sub
 
-    ''' <summary>J8: the calendar opens on today and gives back the day picked.</summary>
+    ''' <summary>The calendar opens on today and gives back the day picked.</summary>
     <Fact>
     Public Sub Calendario_DevolveODiaEscolhido()
         UiInicia(Sub() Botao("CALENDAR"))
@@ -191,7 +191,7 @@ Public Class I07MDITests
         Assert.Equal(New Date(2024, 5, 17), Ui(Function() I_dArgRet))
     End Sub
 
-    ''' <summary>J9: with a "Calculadora" window open nothing is started; otherwise calc.exe is started, and its
+    ''' <summary>With a "Calculadora" window open nothing is started; otherwise calc.exe is started, and its
     ''' absence on this machine ends in the error message, the module going on.</summary>
     <Fact>
     Public Sub Calculadora_JaAbertaOuAusente()
@@ -207,7 +207,7 @@ Public Class I07MDITests
         Assert.True(Ui(Function() Telas.MDIBenef.Visible AndAlso Telas.MDIBenef.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault))
     End Sub
 
-    ''' <summary>J10: the screen recorder BIN\GRAVATELA.EXE is not on this machine: the code's error message.
+    ''' <summary>The screen recorder BIN\GRAVATELA.EXE is not on this machine: the code's error message.
     ''' Module option 9/26 set to "1" hides its button when the module starts.</summary>
     <Fact>
     Public Sub GravadorDeTela_AusenteDaErroEOpcaoOculta()
@@ -216,7 +216,7 @@ Public Class I07MDITests
         Assert.Equal("visível", Ui(Function() BotaoGravador()))
         Executa("INSERT INTO SIS_OPCAO_MODULO VALUES (9, 26, '1')")
         Try
-            Assert.StartsWith("aberto|oculto|", I05InicioTests.EmNovaSessao(AddressOf BotaoGravador))
+            Assert.StartsWith("aberto|oculto|", InicioTests.EmNovaSessao(AddressOf BotaoGravador))
         Finally
             Executa("DELETE FROM SIS_OPCAO_MODULO WHERE opmNroModulo = 9")
         End Try
@@ -226,7 +226,7 @@ Public Class I07MDITests
         Return If(Telas.MDIBenef.Toolbar.Buttons("GRAVATELA").Item.Available, "visível", "oculto")
     End Function
 
-    ''' <summary>J47: the options dialog saves what the user changed and the module takes it at once (option 2 is
+    ''' <summary>The options dialog saves what the user changed and the module takes it at once (option 2 is
     ''' inverted: checked means no history).</summary>
     <Fact>
     Public Sub Opcoes_GravaERecarrega()
@@ -254,7 +254,7 @@ Public Class I07MDITests
         End Try
     End Sub
 
-    ''' <summary>J50: the Customização menu lists the module's customizations; one runs its program (audit row),
+    ''' <summary>The Customização menu lists the module's customizations; one runs its program (audit row),
     ''' a missing program ends in the error message.</summary>
     <Fact>
     Public Sub Customizacoes_ListaEExecuta()
@@ -277,7 +277,7 @@ Public Class I07MDITests
         End Try
     End Sub
 
-    ''' <summary>J51: help (toolbar or menu) opens AJUDA\CRBen77.chm; no such file here: the code's message.</summary>
+    ''' <summary>Help (toolbar or menu) opens AJUDA\CRBen77.chm; no such file here: the code's message.</summary>
     <Fact>
     Public Sub Ajuda_SemArquivoDaMensagem()
         Ui(Sub() Botao("AJUDA"))
@@ -286,7 +286,7 @@ Public Class I07MDITests
         Assert.EndsWith("AJUDA\CRBen77.chm", msg)
     End Sub
 
-    ''' <summary>J52: "Sobre o Mitadex..." shows the session's facts (user, company, database, no password).</summary>
+    ''' <summary>"Sobre o Mitadex..." shows the session's facts (user, company, database, no password).</summary>
     <Fact>
     Public Sub InfoSessao_MostraOsDadosDaSessao()
         UiInicia(Sub() Telas.MDIBenef.mnuAjuOpc(2).PerformClick())

@@ -1,4 +1,4 @@
--- Issue 17 (J36-J41, individual options): people 1701-1703 of company 001 with their dependants, benefits 17AM
+-- Individual options: people 1701-1703 of company 001 with their dependants, benefits 17AM
 -- (points per band) and 17VA (points per benefit, linked to position OPR01), the CST0001 health benefit 015,
 -- contracted benefits, history and scheduled changes. Load after base*.sql (reloading is safe).
 DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa BETWEEN 1701 AND 1703; DELETE FROM PESSOA_PESS WHERE pesCodPessoa BETWEEN 1701 AND 1703;

@@ -1,11 +1,11 @@
-''' <summary>Issue 16 (J34-J35): Cadastros › Solicitações de Benefícios, opened as a user does: company 001, the menu.
-''' Data: tests/data/i16.sql.</summary>
-Public Class I16SolicitacoesTests
+''' <summary>Cadastros › Solicitações de Benefícios, opened as a user does: company 001, the menu.
+''' Data: tests/data/solicitacoes.sql.</summary>
+Public Class SolicitacoesTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i16.sql")
+        Sessao.Recarrega("solicitacoes.sql")
         Ui(Sub()
                EscolheEmpresa("001")
                Telas.MDIBenef.mnuCadOpc(4).PerformClick()
@@ -87,7 +87,7 @@ Public Class I16SolicitacoesTests
         Espera(Function() fim)
     End Sub
 
-    ''' <summary>J34: the screen opens on the open requests of the company; Todos with a period and Aprovada.</summary>
+    ''' <summary>The screen opens on the open requests of the company; Todos with a period and Aprovada.</summary>
     <Fact>
     Public Sub Lista_AbertasEFiltradasPorSituacaoEPeriodo()
         Assert.Equal("1601|05/03/2024|1601-Lúcia Prado Nunes|Aberta|0 - Titular|16AM - Assistência Médica 16|RH|||1601" & vbLf &
@@ -113,7 +113,7 @@ Public Class I16SolicitacoesTests
         Assert.Equal(3, Grade().Split(ChrW(10)).Length)
     End Sub
 
-    ''' <summary>J35: Efetiva on the holder's request, then (editor closed) on her husband's: each option is saved and
+    ''' <summary>Efetiva on the holder's request, then (editor closed) on her husband's: each option is saved and
     ''' its request marked approved.</summary>
     <Fact>
     Public Sub Efetiva_GravaAOpcaoEAprovaASolicitacao()

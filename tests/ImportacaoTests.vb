@@ -1,15 +1,15 @@
 Imports System.IO
 
-''' <summary>Issue 14 (J28-J30): health-plan import, its file layout and deleting an imported lot, opened as a user does:
+''' <summary>Health-plan import, its file layout and deleting an imported lot, opened as a user does:
 ''' company 001, Benefícios Flexíveis, benefit 1401, Importa Histórico de Descontos; sheet 14.01 of 2014/05 or 2014/06.</summary>
-Public Class I14ImportacaoTests
+Public Class ImportacaoTests
     Implements IDisposable
 
     Private Shared ReadOnly Pasta As String = Path.Combine(Path.GetTempPath(), "admben-i14")
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i14.sql")
+        Sessao.Recarrega("importacao.sql")
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Directory.CreateDirectory(Pasta)

@@ -1,16 +1,16 @@
 Imports CRToolBar80.crEnumTBBotoes
 
 ''' <summary>
-''' Issue 11 (J22-J23): the supplier history (f77CadBenefFornecedor) and the deduction-rubric history
+''' The supplier history (f77CadBenefFornecedor) and the deduction-rubric history
 ''' (f77CadBenefRubrica) of a benefit, opened from the "Histórico/Composição Valores" tab of Cadastros › Benefícios
-''' Flexíveis. Data: tests/data/i11.sql; company 001, benefit 11AM, links of 2024/01 and 2024/07.
+''' Flexíveis. Data: tests/data/fornecedorrubrica.sql; company 001, benefit 11AM, links of 2024/01 and 2024/07.
 ''' </summary>
-Public Class I11FornecedorRubricaTests
+Public Class FornecedorRubricaTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i11.sql")
+        Sessao.Recarrega("fornecedorrubrica.sql")
         CRPLst80.PL.EscolhaAutomatica = Nothing
         AbreGuia()
         UltimasMensagens()

@@ -1,4 +1,4 @@
--- Issue 16 (J34-J35, benefit requests): people 1601-1602 of company 001, benefit 16AM with plan ENF (bands for
+-- Benefit requests: people 1601-1602 of company 001, benefit 16AM with plan ENF (bands for
 -- holders and dependants) and requests of companies 001 and 002. Load after base*.sql (reloading is safe).
 DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa IN (1601, 1602); DELETE FROM PESSOA_PESS WHERE pesCodPessoa IN (1601, 1602);
 DELETE FROM PESSOA_FISICA WHERE pfiCodPessoa IN (1601, 1602); DELETE FROM PESSOA_FUNC WHERE pfuCodPessoa IN (1601, 1602);

@@ -1,11 +1,11 @@
-''' <summary>Issue 19 (J43-J46): Benefícios Individuais › Alterações programadas, opened as a user does: company 001, the
+''' <summary>Benefícios Individuais › Alterações programadas, opened as a user does: company 001, the
 ''' menu, the competence typed, maybe a person in the selector; history on (module option).</summary>
-Public Class I19AltProgramadasTests
+Public Class AltProgramadasTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i19.sql")
+        Sessao.Recarrega("altprogramadas.sql")
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Opcoes(True)
@@ -63,7 +63,7 @@ Public Class I19AltProgramadasTests
 
     Private Const Inicio As String = "1901 1 19AM ENF 1 2, 1902 0 19AM ENF 2 1"
 
-    ''' <summary>J43: 2025/03 for everyone: 1901 gets 19VA, his wife moves to APT (history: leaves ENF, joins APT), 1902 leaves 19AM; the history (date
+    ''' <summary>2025/03 for everyone: 1901 gets 19VA, his wife moves to APT (history: leaves ENF, joins APT), 1902 leaves 19AM; the history (date
     ''' 01/03/2025, band caption, the person's points) is written, and only 2025/03 is marked executed.</summary>
     <Fact>
     Public Sub Processa_TodosDaCompetencia()
@@ -80,7 +80,7 @@ Public Class I19AltProgramadasTests
         Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) AS V FROM SIS_TRILHA_AUDITORIA WHERE traTexto = 'Processamento/Todos'")))
     End Sub
 
-    ''' <summary>J44: "Desfaz as Alterações" puts the options back as they were, deletes the history written on that date
+    ''' <summary>"Desfaz as Alterações" puts the options back as they were, deletes the history written on that date
     ''' and marks the changes pending again.</summary>
     <Fact>
     Public Sub Desfaz_VoltaAoQueEra()
@@ -93,7 +93,7 @@ Public Class I19AltProgramadasTests
         Assert.Equal("1903 0 202401 1 1, 1902 0 202402 1 1, 1901 0 202503 1 0, 1901 1 202503 0 0, 1902 0 202503 2 0, 1902 0 202504 1 0", Programadas())
     End Sub
 
-    ''' <summary>J43 for the selected person: 1902's changes are listed (person, operation, benefit, plan, band, points) and
+    ''' <summary>For the selected person: 1902's changes are listed (person, operation, benefit, plan, band, points) and
     ''' only his 2025/04 inclusion is processed; the list then shows it executed.</summary>
     <Fact>
     Public Sub Processa_SoAPessoaSelecionada()
@@ -109,7 +109,7 @@ Public Class I19AltProgramadasTests
         Assert.Contains("Inclui  a partir de 2025/04(14)", arvore())
     End Sub
 
-    ''' <summary>J43 "Limpa programação passada": the executed changes up to 2024/12 are deleted, the pending ones stay; no
+    ''' <summary>"Limpa programação passada": the executed changes up to 2024/12 are deleted, the pending ones stay; no
     ''' history date is asked and nothing can be undone.</summary>
     <Fact>
     Public Sub Limpa_ProgramacaoPassadaExecutada()
@@ -121,7 +121,7 @@ Public Class I19AltProgramadasTests
         Assert.Equal(Inicio, Opcoes())
     End Sub
 
-    ''' <summary>J45: EXCLUI deletes every scheduled change of the selected person once confirmed (a "No" keeps them);
+    ''' <summary>EXCLUI deletes every scheduled change of the selected person once confirmed (a "No" keeps them);
     ''' the selector is reset and the tree emptied.</summary>
     <Fact>
     Public Sub Exclui_ProgramacaoDaPessoa()
@@ -168,7 +168,7 @@ Public Class I19AltProgramadasTests
         Assert.Equal("", Historico())
     End Sub
 
-    ''' <summary>J46: IMPRIME opens the print screen for the selected person; the report rbprbn gets the selection formula
+    ''' <summary>IMPRIME opens the print screen for the selected person; the report rbprbn gets the selection formula
     ''' of the choices (lotação of branch 2, both pending and executed, one benefit, a period) and its formulas.</summary>
     <Fact>
     Public Sub Imprime_FormulaDaSelecao()

@@ -1,4 +1,4 @@
--- Issue 10 (J20-J21, historic plans of a competence). Company 001; benefit 10AM is a health benefit
+-- Historic plans of a competence. Company 001; benefit 10AM is a health benefit
 -- (bnfAssistMedica = 1), so its "Histórico/Composição Valores" tab is enabled. Load after base*.sql.
 DELETE FROM BENEFICIO WHERE bnfCodBeneficio LIKE '10%'; DELETE FROM BNF_BENEFICIO_PLANO WHERE bnpCodBeneficio LIKE '10%';
 DELETE FROM BNF_PLANO_VALOR WHERE bpvCodBeneficio LIKE '10%'; DELETE FROM BNF_BENEFICIO_HIST_PLANO WHERE bnpCodBeneficio LIKE '10%';

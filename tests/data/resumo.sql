@@ -1,4 +1,4 @@
--- Issue 20 (J48-J49, financial summary): payroll of 2024/03 of people 2001-2003 of company 001 (sheets 0103, monthly,
+-- Financial summary: payroll of 2024/03 of people 2001-2003 of company 001 (sheets 0103, monthly,
 -- and 0104, an advance left out), rubric group 20 with its lines 1 (health: 2011 cost, 2012 discount) and 2 (meal:
 -- 2021 cost, 2022 discount), the real-cost table CR20 and sheet 0103 of 2024/02. Load after base*.sql (reloading is safe).
 DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa BETWEEN 2001 AND 2003; DELETE FROM PESSOA_PESS WHERE pesCodPessoa BETWEEN 2001 AND 2003;

@@ -1,11 +1,11 @@
-''' <summary>Issue 18 (J42): Benefícios Individuais › Programação Global, opened as a user does: company 001, the menu,
+''' <summary>Benefícios Individuais › Programação Global, opened as a user does: company 001, the menu,
 ''' the benefit and plan from the pick-lists, the people from the selection tabs or the person selector.</summary>
-Public Class I18ProgrGlobalTests
+Public Class ProgrGlobalTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i18.sql")
+        Sessao.Recarrega("programacaoglobal.sql")
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()
@@ -85,7 +85,7 @@ Public Class I18ProgrGlobalTests
         Return resumo
     End Function
 
-    ''' <summary>J42: the people of two unions, one of them left out by hand, get the inclusion of 18AM/ENF band 1 with
+    ''' <summary>The people of two unions, one of them left out by hand, get the inclusion of 18AM/ENF band 1 with
     ''' the band's 12 points from 2025/03; the one who has the benefit is logged (BGLnnnnn.LOG, shown in f76Resumo); a
     ''' second run schedules nothing twice.</summary>
     <Fact>
@@ -115,7 +115,7 @@ Public Class I18ProgrGlobalTests
                      "Inclusão de Benefício já Programada!(1801 - Helena Prado Nunes  Benef.: 18AM  Plano: ENF Beneficiário: 0)" & vbCrLf, segunda)
     End Sub
 
-    ''' <summary>J42 for one person (the selector): the exclusion of 18AM/ENF for 1803's dependants is scheduled with the
+    ''' <summary>For one person (the selector): the exclusion of 18AM/ENF for 1803's dependants is scheduled with the
     ''' dependants' band points negated; for 1801, whose dependants lack the benefit, the code's message stops it.</summary>
     <Fact>
     Public Sub ProgramacaoIndividual_ExcluiDosDependentes()

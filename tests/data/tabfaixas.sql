@@ -1,4 +1,4 @@
--- Issue 15 (value-range tables, J31-J33): tables of their own (codes I15...), global ("000") and local (001).
+-- Value-range tables: tables of their own (codes I15...), global ("000") and local (001).
 -- Load after db/schema*.sql and tests/data/base*.sql (reloading is safe).
 DELETE FROM BNF_TABELA_FAIXA WHERE btfCodTabela LIKE 'I15%';
 DELETE FROM BNF_TABELA_HEADER WHERE bthCodTabela LIKE 'I15%';

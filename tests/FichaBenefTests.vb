@@ -1,13 +1,13 @@
 Imports System.Reflection
 
-''' <summary>Issue 13 (J25-J27): deduction entries of the benefit ledger, reimbursements/co-participation and the
+''' <summary>Deduction entries of the benefit ledger, reimbursements/co-participation and the
 ''' ledger print, opened as a user does: company 001, Benefícios Flexíveis, a health benefit, Histórico de Descontos.</summary>
-Public Class I13FichaBenefTests
+Public Class FichaBenefTests
     Implements IDisposable
 
     Public Sub New()
         Sessao.Inicia()
-        Sessao.Recarrega("i13.sql")
+        Sessao.Recarrega("fichabenef.sql")
         UltimasMensagens()
         CRPLst80.PL.EscolhaAutomatica = Nothing
         Ui(Sub()

@@ -1,4 +1,4 @@
--- Issue 11 (J22-J23, supplier and deduction-rubric history of a benefit). Company 001, benefit 11AM (a health
+-- Supplier and deduction-rubric history of a benefit. Company 001, benefit 11AM (a health
 -- benefit, so the "Histórico/Composição Valores" tab is enabled). Load after base*.sql.
 DELETE FROM BENEFICIO WHERE bnfCodBeneficio LIKE '11%'; DELETE FROM BNF_BENEFICIO_FORNECEDOR WHERE CodBeneficio LIKE '11%';
 DELETE FROM BNF_BENEFICIO_RUBRICA WHERE CodBeneficio LIKE '11%';
