@@ -138,7 +138,7 @@ Friend Class f77CadBenefRubrica
 	End Sub
 	
 	Private Sub CRTBAR1_Clicado(ByVal button As VBLibrary.VB6Button) Handles CRTBAR1.Clicado
-		On Error GoTo erro_Renamed
+		On Error GoTo Trata_Erro
 		Dim Resp As Short
 		Select Case button.Key
 			Case "SAI"
@@ -226,13 +226,13 @@ Friend Class f77CadBenefRubrica
 fim:
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		Exit Sub
-erro_Renamed: 
+Trata_Erro: 
 		CR_s77ExibeMsg(Err, "Operação")
 		Resume fim
 	End Sub
 	
 	Private Sub sCarregaObjeto()
-		On Error GoTo erro_Renamed
+		On Error GoTo Trata_Erro
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 		fLoading = True
 		With oCadBRb
@@ -251,13 +251,13 @@ fim:
 		fLoading = False
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		Exit Sub
-erro_Renamed: 
+Trata_Erro: 
 		CR_s77ExibeMsg(Err, "Busca Dados")
 		Resume fim
 	End Sub
 	
 	Private Sub sCarregaGrade()
-		On Error GoTo erro_Renamed
+		On Error GoTo Trata_Erro
 		Dim iRow As Short
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 		fLoading = True
@@ -295,13 +295,13 @@ fim:
 		fLoading = False
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		Exit Sub
-erro_Renamed: 
+Trata_Erro: 
 		CR_s77ExibeMsg(Err, "Carga da Tela")
 		Resume fim
 	End Sub
 	
 	Private Sub sLimpaTela()
-		On Error GoTo erro_Renamed
+		On Error GoTo Trata_Erro
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 		fLoading = True
 		txDataCompet.Mask = ""
@@ -313,7 +313,7 @@ fim:
 		fLoading = False
 		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		Exit Sub
-erro_Renamed: 
+Trata_Erro: 
 		CR_s77ExibeMsg(Err, "Limpeza da Tela")
 		Resume fim
 	End Sub
