@@ -291,7 +291,7 @@ L4:
 					txDenomPlano.Text = .DenomPlano
 					txFaixa.Text = .NroFaixa
 					txPontos.Text = CStr(.NroPontos)
-					txPtsUsados.Text = CStr(If(B_BEN.P_bhiTipoOcorr = 2, -CInt(.NroPontosUsados), CInt(.NroPontosUsados)))
+					txPtsUsados.Text = CStr(If(B_BEN.P_bhiTipoOcorr = 2, -.NroPontosUsados, .NroPontosUsados))
 					txObserv.Text = .Observacao
 					
 					Call sBuscaFaixa()
