@@ -3,7 +3,7 @@ Imports VBLibrary
 ''' <summary>
 ''' Shared services of the module: the session objects (oErr, oLib, oModObj, oAudit, oSQL,
 ''' oProgresso, oFAD), the owners of the shared tables (P_Emp*), the access check and the helpers
-''' the screens call. CR77Lib.2.vb holds the start chain.
+''' the screens call. CR77Lib.Inicializacao.vb holds the start chain.
 ''' </summary>
 Partial Module CR77Lib
     Public oErr As New CR77Erro
