@@ -38,7 +38,7 @@ Partial Friend Class f77DecompBenefESocial
     ''' pick current record or all records again after every change. While the box is unchecked,
     ''' both choices stay disabled and unset.
     ''' </summary>
-    Private Sub chkRemoveDecompCalcFolha_Click() Handles chkRemoveDecompCalcFolha.Click 'Fases 15 e 16
+    Private Sub chkRemoveDecompCalcFolha_Click() Handles chkRemoveDecompCalcFolha.Click
         optFolhaCorrente.Value = False
         optFolhaTodos.Value = False
         ' Index 1 of lblBenef1 belongs to this group. Index 0 belongs to the decomposition-removal
@@ -59,7 +59,7 @@ Partial Friend Class f77DecompBenefESocial
     ''' This handler follows the same reset-then-enable order as the one above, for the optProc
     ''' buttons and lblBenef1(0).
     ''' </summary>
-    Private Sub chkRemoveDecomposicao_Click() Handles chkRemoveDecomposicao.Click 'Fases 15 e 16
+    Private Sub chkRemoveDecomposicao_Click() Handles chkRemoveDecomposicao.Click
         optProcCorrente.Value = False
         optProcTodos.Value = False
         lblBenef1(0).Caption = ""
