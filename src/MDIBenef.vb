@@ -75,7 +75,7 @@ Partial Friend Class MDIBenef
                 .CR_PermanentKey = "SOFTWARE"
                 .CR_SubKey = "Mitadex\" & HSIS.VERSAO
                 ' Remembers the last company per Windows user, under a key for each version.
-                Dim xRet3566 As Short : xRet3566 = .CR_GravaValor("UltimaSelecao", "Empresa", HSIS.CodEmpresa)
+                .CR_GravaValor("UltimaSelecao", "Empresa", HSIS.CodEmpresa)
             End With
             With oModObj
                 .CR_NroWSAtual = HSIS.NroEstacao
