@@ -371,7 +371,7 @@ Err_GetNome:
         Dim ExisteReg As Short
         Dim rs As ADODB.Recordset
 
-        On Error GoTo Err_SalvaDestinoAverbacoes
+        On Error GoTo Err_Salva
 
         Sql = "SELECT * FROM BNF_PLANO_VALOR_TEMP"
         Sql = Sql & " WHERE "
@@ -461,7 +461,7 @@ TrataSaida:
         rs = Nothing
 
         Exit Sub
-Err_SalvaDestinoAverbacoes:
+Err_Salva:
         Call CR_TrataErros(Err.Number, Err.Description, 0, "Método: Salva")
         mvarRetorno = 2
         Resume TrataSaida
