@@ -295,7 +295,7 @@ L1:
 
     End Function
 
-    Private Sub f77CadSolicBenef_Selecao(ByVal bEfetiva As Boolean) Handles of77Benef.Selecao
+    Private Sub of77Benef_Selecao(ByVal bEfetiva As Boolean) Handles of77Benef.Selecao
 
         ' Only a confirmed selection passes the request to oCadSolic.Edita as approved.
         If bEfetiva Then
