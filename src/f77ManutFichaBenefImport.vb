@@ -240,7 +240,6 @@ Erro_Padrao:
             .set_TextMatrix(intLin, 2, "Data") 'Nome Campo
             .set_TextMatrix(intLin, 3, "Data") 'Tipo Campo
             .set_TextMatrix(intLin, 4, "10") 'Tamanho
-            .set_TextMatrix(intLin, 5, "")    'Observação
             .set_TextMatrix(intLin, 5, "Formato DD/MM/AAAA")    'Observação
 
             intLin = 7
