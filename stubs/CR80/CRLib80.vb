@@ -64,7 +64,7 @@ Namespace CRLib80
 
         ''' <summary>Text for inside '...': quotes doubled.</summary>
         Public Function CR_fCheckTexto(ByVal pTexto As Object) As String
-            Return Replace(CStr(pTexto & ""), "'", "''")
+            Return Replace(pTexto & "", "'", "''")
         End Function
 
         ''' <summary>Number (or number text in the current culture) as an SQL literal with '.' decimals.</summary>
@@ -96,7 +96,7 @@ Namespace CRLib80
 
         ''' <summary>The value right-aligned in pTamanho characters, padded on the left with pCaracter.</summary>
         Public Function CR_fAjustaDireita(ByVal pValor As Object, ByVal pTamanho As Short, ByVal pCaracter As String) As String
-            Dim s As String = CStr(pValor & "")
+            Dim s As String = pValor & ""
             If s.Length >= pTamanho Then Return s
             Return New String(If(pCaracter = "", " "c, pCaracter(0)), pTamanho - s.Length) & s
         End Function
@@ -104,7 +104,7 @@ Namespace CRLib80
         ''' <summary>A competence yyyymm (literals such as "/" ignored): 0 when valid.</summary>
         Public Function CR_fValidaCompetencia(ByVal pCompetencia As String) As crEnumValCompetencia
             Dim s As String = ""
-            For Each c As Char In CStr(pCompetencia & "")
+            For Each c As Char In pCompetencia & ""
                 If Char.IsDigit(c) Then s &= c
             Next
             If s.Length <> 6 Then Return crEnumValCompetencia.crCompetenciaInvalida
@@ -122,7 +122,7 @@ Namespace CRLib80
             cmd.CommandType = ADODB.CommandTypeEnum.adCmdText
             cmd.CommandText = sql
             For i As Integer = 0 To valores.Length - 1
-                Dim s As String = CStr(valores(i) & "")
+                Dim s As String = valores(i) & ""
                 cmd.Parameters.Append(cmd.CreateParameter("p" & i, ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, s.Length), valores(i)))
             Next
             Return cmd.Execute()

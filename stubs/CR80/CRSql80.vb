@@ -32,7 +32,7 @@ Namespace CRSql80
         End Property
 
         Public Function CR_Traduz(ByVal pSql As String, Optional ByVal pExibe As Boolean = False) As Boolean
-            Dim s As String = CStr(pSql & ""), sb As New StringBuilder, i As Integer = 0
+            Dim s As String = pSql & "", sb As New StringBuilder, i As Integer = 0
             Dim clausula As String = "", anterior As String = ""   ' last clause keyword; last word (or symbol) written
             mMsgErro = ""
             mGerado = s
