@@ -1,4 +1,4 @@
-' Stand-in for the VB6 migration runtime's helper modules (VB6Methods, VB6ArrayMethods, VB6FileMethods, VB6VariantMethods, VB6Support, VB6SpecialMethods, Compatibility).
+' Stand-in for the VB6 migration runtime's helper modules (VB6Methods, VB6ArrayMethods, VB6FileMethods, VB6VariantMethods, VB6Support, VB6SpecialMethods).
 Imports System.Globalization
 Imports System.IO
 Imports System.Runtime.CompilerServices
