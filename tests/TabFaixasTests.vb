@@ -117,6 +117,8 @@ Public Class TabFaixasTests
            End Sub)
         Assert.Equal("Faixa fora de ordem: o limite superior deve ser maior que o da faixa anterior e menor que o da seguinte.", UltimasMensagens())
         Assert.Equal("3", Faixas("btfCodTabela = 'I15IRRF' AND btfDtInicVigencia = '2024-01-01'"))
+        ' the refused band is cancelled, so the screen closes without asking
+        Ui(Sub() Tela.cmdOper(3).PerformClick())
     End Sub
 
     <Fact>
