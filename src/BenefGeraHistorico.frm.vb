@@ -30,6 +30,7 @@ Partial Class f76BenefGeraHistorico
             Exit Sub
         End If
 
+        lfCancela = False
         Unload6(Me)
 
     End Sub
@@ -38,8 +39,8 @@ Partial Class f76BenefGeraHistorico
         setaHelpContextID(Me)
         CR_s76CenterForm(Me)
 
-        ' Form_Unload reads this flag to choose the result.
-        lfCancela = False
+        ' Form_Unload reads this flag to choose the result; only the OK button clears it.
+        lfCancela = True
         If IsDate6(P_bhiDataOcorr) Then
             txeDtOcorr.Text = CStr(P_bhiDataOcorr)
         End If
@@ -54,8 +55,8 @@ Partial Class f76BenefGeraHistorico
     End Sub
 
     Private Sub Form_Unload(ByRef Cancel As Short) Handles MyBase.Unload
-        ' Only the cancel button sets lfCancela, so any other close reports 1 and copies both
-        ' fields back.
+        ' Only the OK button, once both fields pass, clears lfCancela; any other close reports -1
+        ' and copies nothing back.
         If lfCancela Then
             P_bhiGeraHist = -1
             Exit Sub

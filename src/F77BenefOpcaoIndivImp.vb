@@ -106,9 +106,10 @@ L1:
 
     Private Sub chkLotacao_Click() Handles chkLotacao.Click
 
-        ' Unchecking blanks the shown code and disables the picker button.
+        ' Unchecking blanks the chosen code and disables the picker button.
         If Me.chkLotacao.Value = CheckBoxConstants.vbUnchecked Then
             Me.txLotac.Text = ""
+            Me.sLotac = ""
             Me.cmdPlst(0).Enabled = False
         Else
             Me.cmdPlst(0).Enabled = True

@@ -149,6 +149,17 @@ Public Class OpcaoIndividualTests
                e.cbFaixa.ListIndex = 1
            End Sub)
         ComHistorico(Sub() e.CRTBAR1.CR_ClicaBotao(6), "01/08/2024")
+        ' the history dialog closed from its title bar cancels the removal
+        Dim antes As String = Opcoes(1701)
+        UiInicia(Sub()
+                     e.grBnfDep.ClicaCelula(1, 0)
+                     e.CRTBAR1.CR_ClicaBotao(5)
+                 End Sub)
+        Espera(Function() Visivel(Of f76BenefGeraHistorico)() IsNot Nothing)
+        Dim h As f76BenefGeraHistorico = Ui(Function() Visivel(Of f76BenefGeraHistorico)())
+        Ui(Sub() h.Close())
+        Espera(Function() h.IsDisposed)
+        Assert.Equal(antes, Opcoes(1701))
         ComHistorico(Sub()
                          e.grBnfDep.ClicaCelula(1, 0)
                          e.CRTBAR1.CR_ClicaBotao(5)
@@ -156,7 +167,7 @@ Public Class OpcaoIndividualTests
         Assert.Equal("0 17AM ENF 2 1 1, 1 17AM ENF 2 2 0", Opcoes(1701))
         Assert.Equal("2 2024-07-15 0 17AM ENF 1 4 Faixa 1-Valor: 80,00000, 2 2024-08-01 1 17AM ENF 2 5 Faixa 2 Valor: 90,00000, " &
                      "2 2024-08-31 2 17AM ENF 2 -5 Faixa 2 Valor: 90,00000", Historico(1701, "2024-07-01"))
-        Assert.Equal("Confirma a exclusão?", UltimasMensagens())
+        Assert.Equal("Confirma a exclusão? | Confirma a exclusão?", UltimasMensagens())
     End Sub
 
     ''' <summary>Opens a modal screen with what acao does and returns it once shown.</summary>
@@ -371,7 +382,13 @@ Public Class OpcaoIndividualTests
         Dim r As String = Relatorio()
         Assert.Contains("rbbecl.rpt", r)
         Assert.Contains("Fórmula 2: QbrLot= 1", r)
-        Assert.Equal("Lotação não informada.", UltimasMensagens())
+        ' another branch drops the chosen lotação: checked again, it must be picked again
+        Ui(Sub()
+               imp.cbFilial.ListIndex = 0
+               imp.chkLotacao.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked
+               imp.CRTBAR1.CR_ClicaBotao(9)
+           End Sub)
+        Assert.Equal("Lotação não informada. | Lotação não informada.", UltimasMensagens())
     End Sub
 
     ''' <summary>A dismissed person: the selector asks whether to go on (No clears it, Yes shows the beneficiaries)
