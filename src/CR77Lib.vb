@@ -31,7 +31,7 @@ Partial Module CR77Lib
     Public I_ModBloqInatRestAcesso As Boolean
     Public I_RestricaoHorario As Short
     Public I_TempoMaxInatividade As Short
-    Public I_TempoAnterior As Short
+    Public I_TempoAnterior As Integer
     Public I_dArgRet As Date
 
     Public CR_oRegConexao As TD_ConexaoAtiva

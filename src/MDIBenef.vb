@@ -374,7 +374,7 @@ Erro:
 
     Private Sub Timer1_Timer() Handles Timer1.Timer
         '--------------------------------------------------------------------------------
-        Dim wTempoRestante As Short,
+        Dim wTempoRestante As Integer,
             PerfilAcesso As CRLgnMgr80.CRPerfil
 
         Dim LocalLastInputInfo As LASTINPUTINFO
@@ -382,7 +382,7 @@ Erro:
         Call GetLastInputInfo(LocalLastInputInfo)
         ' Idle time in whole seconds since the last keyboard or mouse input, rounded by
         ' FormatNumber; for example 90500 ms since last input gives 91.
-        wTempoRestante = CShort(FormatNumber(((GetTickCount - LocalLastInputInfo.dwTime) / 1000), 0))
+        wTempoRestante = CInt(FormatNumber(((GetTickCount - LocalLastInputInfo.dwTime) / 1000), 0))
         If Not I_ModBloqInatRestAcesso Then
             ' Saved on every unlocked tick so that, once locked, the check below can tell whether
             ' the user has touched the input since.
