@@ -166,7 +166,7 @@ Partial Friend Class f77BenefProgrImprime
                 intTpRes = 3
             End If
             'verifica a 1a opção com 2 tipos
-        ElseIf optOpc(3).Value = True Then
+        ElseIf optOpc(3).Value = True Or optOpc(4).Value = True Then
             If optOpcEmis(2).Value = True Then
                 intTpRes = 3
             End If

@@ -213,8 +213,15 @@ Public Class AltProgramadasTests
                         " {BNF_BENEF_ALTPROG.apbCompetVigencia} >= 202504 AND {BNF_BENEF_ALTPROG.apbCompetVigencia} <= 202512 AND " &
                         " {MATRICULA_EXTERNA.mteUltSituacao} <> '3' AND  {BNF_BENEF_ALTPROG.apbCodBeneficio} = '19AM'" & vbLf, relatorio)
         Assert.Contains("Fórmula 1: TpRes= 3" & vbLf & "Fórmula 2: Periodo= 'Período: 2025/04 a 2025/12'" & vbLf & "Fórmula 3: NPag= 1", relatorio)
-        ' the selected person
+        ' the selected person, after a print by company, is grouped by lotação
+        Ui(Sub()
+               Telas.f77BenefProgrImprime.optOpc(1).Value = True
+               Telas.f77BenefProgrImprime.optOpcEmis(0).Value = True
+           End Sub)
+        Assert.Contains("Fórmula 1: TpRes= 1" & vbLf, imprime().Replace(vbCr, ""))
         Ui(Sub() Telas.f77BenefProgrImprime.optOpc(4).Value = True)
-        Assert.Contains("{MATRICULA_EXTERNA.mteCodEmpresa} = '001' AND {MATRICULA_EXTERNA.mteCodPessoa} = 1901 AND ", imprime())
+        relatorio = imprime().Replace(vbCr, "")
+        Assert.Contains("{MATRICULA_EXTERNA.mteCodEmpresa} = '001' AND {MATRICULA_EXTERNA.mteCodPessoa} = 1901 AND ", relatorio)
+        Assert.Contains("Fórmula 1: TpRes= 3" & vbLf, relatorio)
     End Sub
 End Class
