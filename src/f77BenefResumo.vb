@@ -101,7 +101,7 @@ Partial Friend Class f77BenefResumo
 
         Sql = Sql & " Where"
         Sql = Sql & " tbfCodEmpresa ='" & sEmpTabela & "'"
-        Sql = Sql & " AND tbfCodTabela ='" & Replace(txTbFx.Text, "'", "''") & " '"
+        Sql = Sql & " AND tbfCodTabela ='" & Replace(txTbFx.Text, "'", "''") & "'"
         Sql = Sql & " AND tbfDtInicVigencia = " & CR77Lib.oLib.CR_FormatData(wIniVg, CR77LibLogin.HSIS.BDClasse)
 
         Sql = Sql & " AND tbfNroFaixa = " & Val(pLinha)

@@ -104,7 +104,7 @@ Partial Friend Class f77BenefResumoDetalhe
         Sql = Sql & " TABELA_FAIXA"
         Sql = Sql & " Where"
         Sql = Sql & " tbfCodEmpresa ='" & fSqlTexto(sEmpTabela) & "'"
-        Sql = Sql & " AND tbfCodTabela ='" & fSqlTexto(txTbFx.Text) & " '"
+        Sql = Sql & " AND tbfCodTabela ='" & fSqlTexto(txTbFx.Text) & "'"
         Sql = Sql & " AND tbfDtInicVigencia = " & CR77Lib.oLib.CR_FormatData(wIniVg, CR77LibLogin.HSIS.BDClasse)
         Sql = Sql & " AND tbfNroFaixa = " & Val(pLinha)
 
@@ -469,7 +469,8 @@ TrataErro:
         o76BenefResumo.Exclui()
 
         o76BenefResumoDetalhe.CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
-        o76BenefResumoDetalhe.Exclui()
+        ' Form_Load hides frSnAn when the detail table is missing; then there is none to clear.
+        If frSnAn.Visible Then o76BenefResumoDetalhe.Exclui()
         ' nroPoslot is the number of leading cost-centre characters that form a group. With
         ' sub-division it comes from the chosen structure level; otherwise 17 takes the whole
         ' code. For example, with 4 the codes ABCD01 and ABCD02 fall into the group ABCD.
@@ -1358,9 +1359,9 @@ TrataErro:
         End With
 
         ' When this check on the detail table fails, the summary/detail choice is hidden and
-        ' opSnAn(0) is cleared.
+        ' opSnAn(0), the summary, is set, so sImprime writes no detail rows.
         If Not CR77Lib.oModObj.CR_f77ExisteColunaTabela("BNF_BENEFICIO_RESUMO_DETALHE", "*") Then
-            opSnAn(0).Value = False
+            opSnAn(0).Value = True
             frSnAn.Visible = False
         End If
 

@@ -176,6 +176,24 @@ Public Class ResumoTests
         Assert.Equal("", UltimasMensagens())
     End Sub
 
+    ''' <summary>For CST0139 without the detail table: the choice is hidden and the summary (rbrsfn) prints.</summary>
+    <Fact>
+    Public Sub ResumoDetalhe_SemTabelaDeDetalheImprimeOSintetico()
+        Ui(Sub() HSIS.CustomID = "CST0139")
+        Ui(Sub() HSIS.BDConexao.Execute("RENAME TABLE BNF_BENEFICIO_RESUMO_DETALHE TO BNF_BENEFICIO_RESUMO_DETALHE_X"))
+        Try
+            CRRelMgr80.CRGerenciadorRelatorios.UltimoArquivo = ""
+            Dim t As f77BenefResumoDetalhe = Abre("2024/03")
+            Assert.False(Ui(Function() t.frSnAn.Visible))
+            Imprime(t, 1, "20")
+            Assert.Contains("rbrsfn.rpt", Pedido())
+            Assert.NotEqual("", Linhas("BNF_BENEFICIO_RESUMO"))
+            Assert.Equal("", UltimasMensagens())
+        Finally
+            Ui(Sub() HSIS.BDConexao.Execute("RENAME TABLE BNF_BENEFICIO_RESUMO_DETALHE_X TO BNF_BENEFICIO_RESUMO_DETALHE"))
+        End Try
+    End Sub
+
     ''' <summary>Relatórios › Especiais lists the reports that need only the company and prints the chosen one
     ''' with its screen's selection.</summary>
     <Fact>
