@@ -1460,8 +1460,15 @@ TrataErro:
             Exit Function
         End If
         On Error GoTo TrataErro
-        vSql = " & mvarBDEsquema & """
-        mvarDset = mvarCn.Execute(vSql, , 0)
+        ' Counts the rows MontaSet loads for this person, dependant and benefit.
+        vSql = "SELECT COUNT(*) AS c FROM " & mvarBDEsquema & "CST_BNF_PESSOA_DOC WHERE bpdCodPessoa = ? AND bpdNroDependente = ? AND bpdCodBeneficio = ?"
+        Dim cmd As New Command
+        cmd.ActiveConnection = mvarCn
+        cmd.CommandText = vSql
+        cmd.Parameters.Append(cmd.CreateParameter("p0", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, 12, mbpdCodPessoa))
+        cmd.Parameters.Append(cmd.CreateParameter("p1", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, 6, mbpdNroDependente))
+        cmd.Parameters.Append(cmd.CreateParameter("p2", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, Len(mbpdCodBeneficio) + 1, mbpdCodBeneficio))
+        rsTempSet = cmd.Execute()
         If Not rsTempSet.EOF Then
             CalcNroRegs = rsTempSet.Fields("c").Value
         End If
