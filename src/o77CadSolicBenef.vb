@@ -429,7 +429,7 @@ Friend Class o77CadSolicBenef
 		mSql = Nothing
 	End Sub
 	
-	Public Function Proximo(ByVal pCodEmpresa As String) As Short
+	Public Function Proximo(ByVal pCodEmpresa As String) As Integer
 		'--------------------------------------------------------------------------------
 		'Devolve o próximo código disponível
 		'--------------------------------------------------------------------------------
